@@ -1,0 +1,166 @@
+Imports System
+Imports System.Data
+Imports System.Data.Common
+Imports System.Collections.Generic
+
+Imports CysaTo.FactoryClasses
+Imports CysaTo.HelperClasses
+Imports CysaTo.EntityClasses
+Imports CysaTo.RelationClasses
+
+Imports SD.LLBLGen.Pro.ORMSupportClasses
+
+Namespace DaoClasses
+	''' <summary>Class which is used to execute dynamic, not prefetch optimized queries on the UsuarioCamposEntidadCajaMasterEntidad table.</summary>
+	Public Class UsuarioCamposEntidadCajaMasterEntidadDAO
+		Inherits DaoBase
+
+		''' <summary>
+		''' CTor
+		''' </summary>
+		Public Sub New()
+			' Each instance builds its own SQL Server query engine. The entity name string and the
+			' factory must name the same link entity.
+			MyBase.New(InheritanceInfoProviderSingleton.GetInstance(), New SD.LLBLGen.Pro.DQE.SqlServer.DynamicQueryEngine(), InheritanceHierarchyType.None, "UsuarioCamposEntidadCajaMasterEntidadEntity", New CysaTo.FactoryClasses.UsuarioCamposEntidadCajaMasterEntidadEntityFactory())
+		End Sub
+
+		''' <summary>
+		''' CTor. Constructs a new DAO instance using the specified parameters. To be used by derived classes.
+		''' </summary>
+		''' <param name="inheritanceInfoProviderToUse">The inheritance info provider to use for determining relations and field's.</param>
+		''' <param name="dqeToUse">The DynamicQueryEngine instance to use for queries.</param>
+		''' <param name="typeOfInheritance">The hierarchy type to use. Specific DQE's don't always have the same support for the different hierarchy types</param>
+		''' <param name="entityName">Name of the entity.</param>
+		''' <param name="entityFactory">The entity factory.</param>
+		Friend Sub New(ByVal inheritanceInfoProviderToUse As IInheritanceInfoProvider, ByVal dqeToUse As DynamicQueryEngineBase, ByVal typeOfInheritance As InheritanceHierarchyType, ByVal entityName As String, ByVal entityFactory As IEntityFactory)
+			' Lets a derived class in this assembly pass its own query engine, hierarchy type,
+			' entity name or factory.
+			MyBase.New(inheritanceInfoProviderToUse, dqeToUse, typeOfInheritance, entityName, entityFactory)
+		End Sub
+
+
+		''' <summary>Retrieves entities of type 'UsuarioCamposEntidadCajaMasterEntidadEntity' using a relation of type 'n:1'</summary>
+		''' <param name="containingTransaction">A transaction object in which the action can take place or Nothing if it's not part of a transaction.</param>
+		''' <param name="collectionToFill">collection to fill</param>
+		''' <param name="maxNumberOfItemsToReturn">The maximum number of items to return with this retrieval query.</param>
+		''' <param name="sortClauses">The order by specifications for the sorting, if any.</param>
+		''' <param name="entityFactoryToUse">Factory to use when creating new entities</param>
+		''' <param name="Filter">Optional extra filter to be applied for the fetch, can be Nothing</param>
+		''' <param name="entidadInstance">Referenced instance of type 'Entidad'. This instance is used as the filter value.</param>
+		''' <param name="usuarioCamposEntidadCajaMasterInstance">Referenced instance of type 'UsuarioCamposEntidadCajaMaster'. This instance is used as the filter value.</param>
+		''' <returns>true if succeeded, false otherwise.</returns>
+		''' <remarks>The funcion Refresh() can be called to fill an entire collection with the defined fetch query in one call.
+		''' <br><br>
+		''' -- See "LLBLGenPro_Runtime_Framework.chm, Section Paging", for a description of paging, how to use paging etc, resultset paging.<br>
+		''' -- See "LLBLGenPro_Runtime_Framework.chm, Section How to define custom queries for DynamicLists", for a description of DynamicLists.<br>
+		''' -- See "LLBLGenPro_Runtime_Framework.chm, Section How to detect if a created instance is already present in the pool", for a description of
+		''' how to detect if an instance of an entity is already in the pool<br>
+		''' </remarks>
+		Public Overloads Function GetMulti(ByVal containingTransaction As ITransaction, ByVal collectionToFill As IEntityCollection, ByVal maxNumberOfItemsToReturn As Long, ByVal sortClauses As ISortExpression, ByVal entityFactoryToUse As IEntityFactory, ByVal Filter As IPredicateExpression, ByVal entidadInstance As IEntity, ByVal usuarioCamposEntidadCajaMasterInstance As IEntity, ByVal pageNumber As Integer, ByVal pageSize As Integer) As Boolean
+			' The caller's factory is set on the base before the fetch and stays on this instance
+			' for later calls.
+			MyBase.EntityFactoryToUse = entityFactoryToUse
+			' create a relation set with the additional join relations.
+			Dim relationsToExecute As IRelationCollection = Nothing
+			Dim fieldsToSelect As IEntityFields = EntityFieldsFactory.CreateEntityFieldsObject(CysaTo.EntityType.UsuarioCamposEntidadCajaMasterEntidadEntity)
+
+			' Create the filter based on the foreign key fields in the other entity side, but add the extra filter.
+			Dim filterInstance As IPredicateExpression = CreateFilterUsingForeignKeys(entidadInstance, usuarioCamposEntidadCajaMasterInstance, fieldsToSelect)
+			' The extra filter is joined with AND to the key filter. If both instances and the
+			' extra filter are Nothing, the fetch is unfiltered.
+			If Not (Filter Is Nothing) Then
+				filterInstance.AddWithAnd(Filter)
+			End If
+
+			' No joins are needed, since both key columns are on this link table.
+			Return MyBase.PerformGetMultiAction(containingTransaction, collectionToFill, maxNumberOfItemsToReturn, sortClauses, filterInstance, relationsToExecute, Nothing, Nothing, pageNumber, pageSize)
+		End Function
+
+
+		''' <summary>Retrieves the data from the persistent medium which each property value list in the property value matrix, using the filter and the relations specified, which will be filled with
+		''' data retrieved from the persistent medium specified. This function is used for scalar queries</summary>
+		''' <param name="maxNumberOfItemsToReturn">The maximum number of items to return with this retrieval query.</param>
+		''' <param name="sortClauses">The order by specifications for the sorting, if any.</param>
+		''' <param name="selectFilter">The select filter to use.</param>
+		''' <returns>Filled data table.</returns>
+		''' <remarks>Used to retrieve raw data, not entity objects. Used for htmllist databinding and e.g. summary queries.
+		''' <br><br>See "LLBLGenPro_Runtime_Framework.chm, Section How to define custom queries for DynamicLists", for a description of DynamicLists.</remarks>
+		Public Overridable Shadows Function GetMultiAsDataTable(ByVal maxNumberOfItemsToReturn As Long, ByVal sortClauses As ISortExpression, ByVal selectFilter As IPredicate, ByVal relations As IRelationCollection, ByVal pageNumber As Integer, ByVal pageSize As Integer) As DataTable
+			' Shadows hides the base member by name, so a call through a DaoBase-typed variable
+			' does not reach this method.
+			Return MyBase.PerformGetMultiAsDataTableAction(maxNumberOfItemsToReturn, sortClauses, selectFilter, relations, pageNumber, pageSize)
+		End Function
+
+
+		Public Overloads Function DeleteMulti(ByVal containingTransaction As ITransaction, ByVal entidadInstance as IEntity, ByVal usuarioCamposEntidadCajaMasterInstance as IEntity) As Integer
+			Dim deleteRestriction As IPredicateExpression = Nothing
+			Dim fieldsToSelect As IEntityFields = EntityFieldsFactory.CreateEntityFieldsObject(CysaTo.EntityType.UsuarioCamposEntidadCajaMasterEntidadEntity)
+
+			' Each Nothing argument drops its own condition. With both Nothing the restriction is
+			' empty, and the delete is not limited to any Entidad or master.
+			deleteRestriction = CreateFilterUsingForeignKeys(entidadInstance, usuarioCamposEntidadCajaMasterInstance, fieldsToSelect)
+
+			Return MyBase.DeleteMulti(containingTransaction, deleteRestriction)
+		End Function
+
+		Public Overloads Function UpdateMulti(ByVal entityWithNewValues as IEntity, ByVal containingTransaction As ITransaction, ByVal entidadInstance As IEntity, ByVal usuarioCamposEntidadCajaMasterInstance As IEntity) As Integer
+			Dim fieldsToSelect As IEntityFields = EntityFieldsFactory.CreateEntityFieldsObject(CysaTo.EntityType.UsuarioCamposEntidadCajaMasterEntidadEntity)
+			' Same rule as the delete: each instance that is Nothing widens the set of link rows
+			' that receive the new values.
+			Dim updateRestriction As IPredicateExpression = CreateFilterUsingForeignKeys(entidadInstance, usuarioCamposEntidadCajaMasterInstance, fieldsToSelect)
+
+			Return MyBase.UpdateMulti(entityWithNewValues, containingTransaction, updateRestriction)
+		End Function
+
+		''' <summary>
+		''' Determines the connection to use. If transactionToUse is filled, it will use the connection present there, otherwise it will create a new
+		''' connection for that transaction object.
+		''' </summary>
+		''' <param name="transactionToUse">If filled, the transaction to use. The connection used will be the connection available in that transaction
+		''' </param>
+		Protected Overrides Function DetermineConnectionToUse(ByVal transactionToUse As ITransaction) As IDbConnection
+			' Uses the transaction's connection when one is given, through the shared helper.
+			Return DbUtils.DetermineConnectionToUse(transactionToUse)
+		End Function
+
+		''' <summary>
+		''' Creates a new DataAdapter object, ready to use.
+		''' </summary>
+		Protected Overrides Function CreateDataAdapter() As DbDataAdapter
+			' The adapter comes from the shared helper so every DAO uses the same provider.
+			Return DbUtils.CreateDataAdapter()
+		End Function
+
+
+#Region "Upward Filter creation code"
+
+		''' <summary>
+		''' Creates a new filter which will filter out entities based on the values of the fields referenced in a relation to other entity types.
+    ''' </summary>
+    ''' <param name="entidadInstance">Instance of an 'Entidad'the fields in this entity refer to. The fields in the current entity are filtered based on the
+    ''' value of the referenced field.</param><param name="usuarioCamposEntidadCajaMasterInstance">Instance of an 'UsuarioCamposEntidadCajaMaster'the fields in this entity refer to. The fields in the current entity are filtered based on the
+    ''' value of the referenced field.</param><param name="fieldsToReturn">The fields to return. These define the foreign key fields.</param>
+		Private Function CreateFilterUsingForeignKeys(ByVal entidadInstance as IEntity, ByVal usuarioCamposEntidadCajaMasterInstance As IEntity, ByVal fieldsToReturn As IEntityFields) As IPredicateExpression
+			' Conditions are added only for the instances given, and PredicateExpression.Add joins
+			' them with AND. For example, passing only a master returns its link rows for every
+			' Entidad.
+			Dim toReturn As New PredicateExpression()
+
+			If Not (entidadInstance Is Nothing) Then
+				' Index 0 is taken as the Entidad foreign key, and index 1 below as the master
+				' foreign key. Reordering the entity's fields changes which columns are compared.
+				' DirectCast throws for an instance of any other entity type.
+				toReturn.Add(New FieldCompareValuePredicate(fieldsToReturn(0), ComparisonOperator.Equal, DirectCast(entidadInstance, EntidadEntity).Identidad))
+			End If
+			If Not (usuarioCamposEntidadCajaMasterInstance Is Nothing) Then
+				toReturn.Add(New FieldCompareValuePredicate(fieldsToReturn(1), ComparisonOperator.Equal, DirectCast(usuarioCamposEntidadCajaMasterInstance, UsuarioCamposEntidadCajaMasterEntity).IdusuarioCamposEntidadCajaMaster))
+			End If
+
+			Return toReturn
+
+		End Function
+
+#End Region
+
+	End Class
+End Namespace

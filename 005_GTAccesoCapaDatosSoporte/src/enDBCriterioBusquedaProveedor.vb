@@ -1,0 +1,11 @@
+''' <summary>
+''' CampoUsuario is 6 here, the same as in enDBCriterioBusquedaCliente.
+''' </summary>
+Public Enum enDBCriterioBusquedaProveedor
+    NombreProveedor = 1
+    CodigoProveedor = 2
+    NIFProveedor = 3
+    CuentaProveedor = 4
+    NotasProveedor = 5
+    CampoUsuario = 6
+End Enum

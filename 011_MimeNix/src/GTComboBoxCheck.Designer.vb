@@ -1,0 +1,110 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class GTComboBoxCheck
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+
+            If _clickOutsideControl IsNot Nothing Then
+                _clickOutsideControl.StopListen()
+                _clickOutsideControl = Nothing
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(GTComboBoxCheck))
+        Me.lblItemSelecionada = New MimeNix.GTHighlightLabel
+        Me.btnDropDown = New MimeNix.GTBoton
+        Me.clbComboBoxItems = New MimeNix.GTListBoxCheck
+        Me.SuspendLayout()
+        '
+        'lblItemSelecionada
+        '
+        Me.lblItemSelecionada.EsActivado = False
+        Me.lblItemSelecionada.ItemDato = Nothing
+        Me.lblItemSelecionada.Location = New System.Drawing.Point(0, 0)
+        Me.lblItemSelecionada.Name = "lblItemSelecionada"
+        Me.lblItemSelecionada.PuedeTienerFocus = False
+        Me.lblItemSelecionada.RadiusFondo = 4.0R
+        Me.lblItemSelecionada.Size = New System.Drawing.Size(202, 20)
+        Me.lblItemSelecionada.TabIndex = 2
+        Me.lblItemSelecionada.TabStop = False
+        Me.lblItemSelecionada.ContenidoMargenIzquerdo = 0
+        Me.lblItemSelecionada.TieneBordeFocus = False
+        Me.lblItemSelecionada.TieneBordeNoFocus = False
+        '
+        'btnDropDown
+        '
+        Me.btnDropDown.BackColor = System.Drawing.Color.Transparent
+        Me.btnDropDown.BorderColor = System.Drawing.Color.Red
+        Me.btnDropDown.BorderWidth = 0
+        Me.btnDropDown.ButtonFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnDropDown.ButtonImage = CType(resources.GetObject("btnDropDown.ButtonImage"), System.Drawing.Image)
+        Me.btnDropDown.ButtonImageDisabled = Nothing
+        Me.btnDropDown.ButtonText = ""
+        Me.btnDropDown.FillColor1 = System.Drawing.Color.WhiteSmoke
+        Me.btnDropDown.FillColor2 = System.Drawing.Color.Gainsboro
+        Me.btnDropDown.FillColorHoover1 = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.btnDropDown.FillColorHoover2 = System.Drawing.Color.FromArgb(CType(CType(253, Byte), Integer), CType(CType(163, Byte), Integer), CType(CType(83, Byte), Integer))
+        Me.btnDropDown.FillColorMouseDown1 = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.btnDropDown.FillColorMouseDown2 = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(105, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.btnDropDown.FillColorSelected1 = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.btnDropDown.FillColorSelected2 = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.btnDropDown.FillGradientMode = System.Drawing.Drawing2D.LinearGradientMode.Vertical
+        Me.btnDropDown.FocusedRectangleColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.btnDropDown.IsSelected = False
+        Me.btnDropDown.Location = New System.Drawing.Point(294, 5)
+        Me.btnDropDown.Name = "btnDropDown"
+        Me.btnDropDown.RadiusLowerCorners = 4.0R
+        Me.btnDropDown.RadiusUpperCorners = 4.0R
+        Me.btnDropDown.ShowFocusedRectangle = True
+        Me.btnDropDown.ShowRightBorder = True
+        Me.btnDropDown.Size = New System.Drawing.Size(26, 26)
+        Me.btnDropDown.TabIndex = 1
+        Me.btnDropDown.TabStop = False
+        '
+        'clbComboBoxItems
+        '
+        Me.clbComboBoxItems.BackColor = System.Drawing.Color.Transparent
+        Me.clbComboBoxItems.ItemHeight = 15
+        Me.clbComboBoxItems.ItemTodosMostrar = False
+        Me.clbComboBoxItems.ItemTodosTexto = "[Todos]"
+        Me.clbComboBoxItems.Location = New System.Drawing.Point(3, 46)
+        Me.clbComboBoxItems.Name = "clbComboBoxItems"
+        Me.clbComboBoxItems.NroItemsMostrar = 8
+        Me.clbComboBoxItems.Size = New System.Drawing.Size(275, 128)
+        Me.clbComboBoxItems.TabIndex = 4
+        '
+        'GTComboBoxCheckList
+        '
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.BackColor = System.Drawing.Color.Transparent
+        Me.Controls.Add(Me.clbComboBoxItems)
+        Me.Controls.Add(Me.lblItemSelecionada)
+        Me.Controls.Add(Me.btnDropDown)
+        Me.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Name = "GTComboBoxCheckList"
+        Me.Size = New System.Drawing.Size(370, 227)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents btnDropDown As MimeNix.GTBoton
+    Friend WithEvents lblItemSelecionada As MimeNix.GTHighlightLabel
+    Friend WithEvents clbComboBoxItems As MimeNix.GTListBoxCheck
+
+End Class
