@@ -121,6 +121,11 @@ Public Enum ApunteFieldIndex
     IdImpExt
     ''' <summary>Dummy value which is the amount of fields of this enum</summary>
     AmountOfFields
+    ''' <summary>Nombres con los que otras partes llaman a campos de Apunte.</summary>
+    NumeroFacturaApunte = FacturaApunte : Factura = FacturaApunte
+    IdclienteDEPRECATED = Idcliente : IdclienteAlmacen = Idcliente : IdclienteVenta = Idcliente
+    IdproveedorDEPRECATED = Idproveedor : ClaveProveedor = Idproveedor
+    Idimportacion = IdImpExt
 End Enum
 
 ''' <summary>Enumeration which defines the field indexes for the entity 'ApunteTipo'.</summary>

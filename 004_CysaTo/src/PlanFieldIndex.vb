@@ -27,4 +27,6 @@ Public Enum PlanFieldIndex
 	EsBorradoPlan
 	', no incluir nada a partir de este valor.
 	AmountOfFields
+	''' <summary>Nombres con los que otras partes llaman a campos de Plan.</summary>
+	IdclienteCliente = Idcliente : IdproveedorProveedor = Idproveedor
 End Enum

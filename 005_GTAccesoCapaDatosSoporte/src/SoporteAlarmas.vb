@@ -95,7 +95,7 @@ Public Class SoporteAlarmas
             ' The company is set here and overwrites whatever the caller put on the entity.
             alarma.Idempresa = iActualEmpresaSeleccionadaID
             alarma.Save
-            If alarma.IdalarmaTipo = enDBAlarmaTipo.Entidad Then
+            If alarma.IdalarmaTipo = enDBAlarmaTipo.DefinidoManualmente Then
                 ' Passing False returns the collection already held by the entity, so the link
                 ' rows the caller attached are the ones saved.
                 trans.Add(alarma.GetMultiAlarmaEntidad(False))
@@ -122,7 +122,7 @@ Public Class SoporteAlarmas
         Try
             trans.Add(alarma)
             alarma.Save
-            If alarma.IdalarmaTipo = enDBAlarmaTipo.Entidad Then
+            If alarma.IdalarmaTipo = enDBAlarmaTipo.DefinidoManualmente Then
                 trans.Add(alarma.GetMultiAlarmaEntidad(False))
                 alarma.GetMultiAlarmaEntidad(False).SaveMulti
             End If
@@ -142,7 +142,7 @@ Public Class SoporteAlarmas
             trans.Add(alarma.GetMultiAlarmaEntidad(False))
             'remover todas las entidades asignadas a la alarma
             alarma.GetMultiAlarmaEntidad(False).DeleteMulti
-            If alarma.IdalarmaTipo = enDBAlarmaTipo.Entidad Then
+            If alarma.IdalarmaTipo = enDBAlarmaTipo.DefinidoManualmente Then
                 'agregar las entidades seleccionadas para el uso de la alarma a las que se aplicara
                 For Each iEntidad As Integer In lsEntidad
                     ' Each ID in lsEntidad becomes one new link row, and duplicate IDs are not

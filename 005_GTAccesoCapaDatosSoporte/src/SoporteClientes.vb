@@ -56,39 +56,39 @@ Public Class SoporteClientes
         MiFiltro.Add(ClienteFields.Idempresa = iEmpresaID)
         If bIncluirEliminados = False Then MiFiltro.Add(ClienteFields.EsBorradoCliente = False)
 
-        If dicCriterioBusqueda.ContainsKey(PanelBusquedaClientes.CriterioBusqueda.NombreCliente) Then
+        If dicCriterioBusqueda.ContainsKey(enDBCriterioBusquedaCliente.NombreCliente) Then
             If MiFiltro.Count = 0 Then
-                MiFiltro.Add(New FieldLikePredicate(ClienteFields.NombreCliente, "%" & CStr(dicCriterioBusqueda(PanelBusquedaClientes.CriterioBusqueda.NombreCliente)) & "%"))
+                MiFiltro.Add(New FieldLikePredicate(ClienteFields.NombreCliente, "%" & CStr(dicCriterioBusqueda(enDBCriterioBusquedaCliente.NombreCliente)) & "%"))
             Else
-                MiFiltro.AddWithAnd(New FieldLikePredicate(ClienteFields.NombreCliente, "%" & CStr(dicCriterioBusqueda(PanelBusquedaClientes.CriterioBusqueda.NombreCliente)) & "%"))
+                MiFiltro.AddWithAnd(New FieldLikePredicate(ClienteFields.NombreCliente, "%" & CStr(dicCriterioBusqueda(enDBCriterioBusquedaCliente.NombreCliente)) & "%"))
             End If
         End If
-        If dicCriterioBusqueda.ContainsKey(PanelBusquedaClientes.CriterioBusqueda.CodigoCliente) Then
+        If dicCriterioBusqueda.ContainsKey(enDBCriterioBusquedaCliente.CodigoCliente) Then
             If MiFiltro.Count = 0 Then
-                MiFiltro.Add(New FieldLikePredicate(ClienteFields.CodigoCliente, "%" & CStr(dicCriterioBusqueda(PanelBusquedaClientes.CriterioBusqueda.CodigoCliente)) & "%"))
+                MiFiltro.Add(New FieldLikePredicate(ClienteFields.CodigoCliente, "%" & CStr(dicCriterioBusqueda(enDBCriterioBusquedaCliente.CodigoCliente)) & "%"))
             Else
-                MiFiltro.AddWithAnd(New FieldLikePredicate(ClienteFields.CodigoCliente, "%" & CStr(dicCriterioBusqueda(PanelBusquedaClientes.CriterioBusqueda.CodigoCliente)) & "%"))
+                MiFiltro.AddWithAnd(New FieldLikePredicate(ClienteFields.CodigoCliente, "%" & CStr(dicCriterioBusqueda(enDBCriterioBusquedaCliente.CodigoCliente)) & "%"))
             End If
         End If
-        If dicCriterioBusqueda.ContainsKey(PanelBusquedaClientes.CriterioBusqueda.NIFCliente) Then
+        If dicCriterioBusqueda.ContainsKey(enDBCriterioBusquedaCliente.NIFCliente) Then
             If MiFiltro.Count = 0 Then
-                MiFiltro.Add(New FieldLikePredicate(ClienteFields.Nifcliente, "%" & CStr(dicCriterioBusqueda(PanelBusquedaClientes.CriterioBusqueda.NIFCliente)) & "%"))
+                MiFiltro.Add(New FieldLikePredicate(ClienteFields.Nifcliente, "%" & CStr(dicCriterioBusqueda(enDBCriterioBusquedaCliente.NIFCliente)) & "%"))
             Else
-                MiFiltro.AddWithAnd(New FieldLikePredicate(ClienteFields.Nifcliente, "%" & CStr(dicCriterioBusqueda(PanelBusquedaClientes.CriterioBusqueda.NIFCliente)) & "%"))
+                MiFiltro.AddWithAnd(New FieldLikePredicate(ClienteFields.Nifcliente, "%" & CStr(dicCriterioBusqueda(enDBCriterioBusquedaCliente.NIFCliente)) & "%"))
             End If
         End If
-        If dicCriterioBusqueda.ContainsKey(PanelBusquedaClientes.CriterioBusqueda.CuentaCliente) Then
+        If dicCriterioBusqueda.ContainsKey(enDBCriterioBusquedaCliente.CuentaCliente) Then
             If MiFiltro.Count = 0 Then
-                MiFiltro.Add(New FieldLikePredicate(ClienteFields.CuentaCliente, "%" & CStr(dicCriterioBusqueda(PanelBusquedaClientes.CriterioBusqueda.CodigoCliente)) & "%"))
+                MiFiltro.Add(New FieldLikePredicate(ClienteFields.CuentaCliente, "%" & CStr(dicCriterioBusqueda(enDBCriterioBusquedaCliente.CodigoCliente)) & "%"))
             Else
-                MiFiltro.AddWithAnd(New FieldLikePredicate(ClienteFields.CuentaCliente, "%" & CStr(dicCriterioBusqueda(PanelBusquedaClientes.CriterioBusqueda.CuentaCliente)) & "%"))
+                MiFiltro.AddWithAnd(New FieldLikePredicate(ClienteFields.CuentaCliente, "%" & CStr(dicCriterioBusqueda(enDBCriterioBusquedaCliente.CuentaCliente)) & "%"))
             End If
         End If
-        If dicCriterioBusqueda.ContainsKey(PanelBusquedaClientes.CriterioBusqueda.Notas) Then
+        If dicCriterioBusqueda.ContainsKey(enDBCriterioBusquedaCliente.NotasCliente) Then
             If MiFiltro.Count = 0 Then
-                MiFiltro.Add(New FieldLikePredicate(ClienteFields.NotasCliente, "%" & CStr(dicCriterioBusqueda(PanelBusquedaClientes.CriterioBusqueda.Notas)) & "%"))
+                MiFiltro.Add(New FieldLikePredicate(ClienteFields.NotasCliente, "%" & CStr(dicCriterioBusqueda(enDBCriterioBusquedaCliente.NotasCliente)) & "%"))
             Else
-                MiFiltro.AddWithAnd(New FieldLikePredicate(ClienteFields.NotasCliente, "%" & CStr(dicCriterioBusqueda(PanelBusquedaClientes.CriterioBusqueda.Notas)) & "%"))
+                MiFiltro.AddWithAnd(New FieldLikePredicate(ClienteFields.NotasCliente, "%" & CStr(dicCriterioBusqueda(enDBCriterioBusquedaCliente.NotasCliente)) & "%"))
             End If
         End If
 
@@ -112,7 +112,7 @@ Public Class SoporteClientes
                 ' Custom-field criteria use the key CamposPerso & "S" & the field's sequence, so
                 ' sequence 3 is looked up as CamposPerso & "S3"; a client with no value row for a
                 ' requested field is not rejected by that field.
-                strCampoPerso = PanelBusquedaClientes.CriterioBusqueda.CamposPerso & "S" & ucc.SingleUsuarioCamposClienteMaster.SecuenciaUsuarioCamposClienteMaster.ToString
+                strCampoPerso = enDBCriterioBusquedaCliente.CampoUsuario & "S" & ucc.SingleUsuarioCamposClienteMaster.SecuenciaUsuarioCamposClienteMaster.ToString
                 If dicCriterioBusqueda.ContainsKey(strCampoPerso) Then
                     ' The match is case-insensitive and by substring, so "ana" matches a stored
                     ' "MARIANA".

@@ -302,12 +302,12 @@ Public Class SoporteEntidades
             'Para entidad de banco y caja, se debe añadir todas las reglas 
             'de conciliación de movimiento basado en nombre de la entidad (UsuarioCamposEntidad)
             Select Case entidad.IdentidadTipo
-                Case CysaTo.enDBEntidadTipo.enBanco
+                Case enDBEntidadTipo.Banco
                     ' Both accessor calls pass False, so the second returns the collection
                     ' already enlisted rather than a fresh fetch. Keep the two calls in step.
                     trans.Add(entidad.GetMultiUsuarioCamposEntidadBancoMasterEntidad(False))
                     entidad.GetMultiUsuarioCamposEntidadBancoMasterEntidad(False).SaveMulti()
-                Case CysaTo.enDBEntidadTipo.enCaja
+                Case enDBEntidadTipo.Caja
                     trans.Add(entidad.GetMultiUsuarioCamposEntidadCajaMasterEntidad(False))
                     entidad.GetMultiUsuarioCamposEntidadCajaMasterEntidad(False).SaveMulti()
             End Select
@@ -356,10 +356,10 @@ Public Class SoporteEntidades
             'Para entidad de banco y caja, se debe añadir todas las reglas 
             'de conciliación de movimiento basado en nombre de la entidad (UsuarioCamposEntidad)
             Select Case entidad.IdentidadTipo
-                Case CysaTo.enDBEntidadTipo.enBanco
+                Case enDBEntidadTipo.Banco
                     trans.Add(entidad.GetMultiUsuarioCamposEntidadBancoMasterEntidad(False))
                     entidad.GetMultiUsuarioCamposEntidadBancoMasterEntidad(False).SaveMulti()
-                Case CysaTo.enDBEntidadTipo.enCaja
+                Case enDBEntidadTipo.Caja
                     trans.Add(entidad.GetMultiUsuarioCamposEntidadCajaMasterEntidad(False))
                     entidad.GetMultiUsuarioCamposEntidadCajaMasterEntidad(False).SaveMulti()
             End Select
@@ -418,12 +418,12 @@ Public Class SoporteEntidades
                 'Para entidad de banco y caja, se debe actualizar todas las reglas 
                 'de conciliación de movimiento basado en nombre de la entidad (UsuarioCamposEntidad)
                 Select Case entidad.IdentidadTipo
-                    Case CysaTo.enDBEntidadTipo.enBanco
+                    Case enDBEntidadTipo.Banco
                         ' Enlisted before SaveMulti so the rule rows commit or roll back
                         ' together with the entity.
                         trans.Add(entidad.GetMultiUsuarioCamposEntidadBancoMasterEntidad(False))
                         entidad.GetMultiUsuarioCamposEntidadBancoMasterEntidad(False).SaveMulti()
-                    Case CysaTo.enDBEntidadTipo.enCaja
+                    Case enDBEntidadTipo.Caja
                         trans.Add(entidad.GetMultiUsuarioCamposEntidadCajaMasterEntidad(False))
                         entidad.GetMultiUsuarioCamposEntidadCajaMasterEntidad(False).SaveMulti()
                 End Select

@@ -59,11 +59,11 @@ Public Class SoporteProveedores
         
         ' The search text is inserted between the % wildcards as given. Any % or _ it contains
         ' therefore acts as a wildcard too.
-        If dicCriterioBusqueda.ContainsKey(CType(enDBCriterioBusquedaProveedor.NombreComercial, Integer).ToString()) Then
+        If dicCriterioBusqueda.ContainsKey(CType(enDBCriterioBusquedaProveedor.NombreProveedor, Integer).ToString()) Then
             If filtroPrincipal.Count = 0 Then
-                filtroPrincipal.Add(New FieldLikePredicate(ProveedorFields.NombreProveedor, "%" & CType(dicCriterioBusqueda(CType(enDBCriterioBusquedaProveedor.NombreComercial, Integer).ToString()), String) & "%"))
+                filtroPrincipal.Add(New FieldLikePredicate(ProveedorFields.NombreProveedor, "%" & CType(dicCriterioBusqueda(CType(enDBCriterioBusquedaProveedor.NombreProveedor, Integer).ToString()), String) & "%"))
             Else
-                filtroPrincipal.AddWithAnd(New FieldLikePredicate(ProveedorFields.NombreProveedor, "%" & CType(dicCriterioBusqueda(CType(enDBCriterioBusquedaProveedor.NombreComercial, Integer).ToString()), String) & "%"))
+                filtroPrincipal.AddWithAnd(New FieldLikePredicate(ProveedorFields.NombreProveedor, "%" & CType(dicCriterioBusqueda(CType(enDBCriterioBusquedaProveedor.NombreProveedor, Integer).ToString()), String) & "%"))
             End If
         End If
         If dicCriterioBusqueda.ContainsKey(CType(enDBCriterioBusquedaProveedor.Codigo, Integer).ToString()) Then
@@ -73,18 +73,18 @@ Public Class SoporteProveedores
                 filtroPrincipal.AddWithAnd(New FieldLikePredicate(ProveedorFields.CodigoProveedor, "%" & CType(dicCriterioBusqueda(CType(enDBCriterioBusquedaProveedor.Codigo, Integer).ToString()), String) & "%"))
             End If
         End If
-        If dicCriterioBusqueda.ContainsKey(CType(enDBCriterioBusquedaProveedor.Nif, Integer).ToString()) Then
+        If dicCriterioBusqueda.ContainsKey(CType(enDBCriterioBusquedaProveedor.NIFProveedor, Integer).ToString()) Then
             If filtroPrincipal.Count = 0 Then
-                filtroPrincipal.Add(New FieldLikePredicate(ProveedorFields.Nifproveedor, "%" & CType(dicCriterioBusqueda(CType(enDBCriterioBusquedaProveedor.Nif, Integer).ToString()), String) & "%"))
+                filtroPrincipal.Add(New FieldLikePredicate(ProveedorFields.Nifproveedor, "%" & CType(dicCriterioBusqueda(CType(enDBCriterioBusquedaProveedor.NIFProveedor, Integer).ToString()), String) & "%"))
             Else
-                filtroPrincipal.AddWithAnd(New FieldLikePredicate(ProveedorFields.Nifproveedor, "%" & CType(dicCriterioBusqueda(CType(enDBCriterioBusquedaProveedor.Nif, Integer).ToString()), String) & "%"))
+                filtroPrincipal.AddWithAnd(New FieldLikePredicate(ProveedorFields.Nifproveedor, "%" & CType(dicCriterioBusqueda(CType(enDBCriterioBusquedaProveedor.NIFProveedor, Integer).ToString()), String) & "%"))
             End If
         End If
-        If dicCriterioBusqueda.ContainsKey(CType(enDBCriterioBusquedaProveedor.Cuenta, Integer).ToString()) Then
+        If dicCriterioBusqueda.ContainsKey(CType(enDBCriterioBusquedaProveedor.CuentaProveedor, Integer).ToString()) Then
             If filtroPrincipal.Count = 0 Then
-                filtroPrincipal.Add(New FieldLikePredicate(ProveedorFields.CuentaProveedor, "%" & CType(dicCriterioBusqueda(CType(enDBCriterioBusquedaProveedor.Cuenta, Integer).ToString()), String) & "%"))
+                filtroPrincipal.Add(New FieldLikePredicate(ProveedorFields.CuentaProveedor, "%" & CType(dicCriterioBusqueda(CType(enDBCriterioBusquedaProveedor.CuentaProveedor, Integer).ToString()), String) & "%"))
             Else
-                filtroPrincipal.AddWithAnd(New FieldLikePredicate(ProveedorFields.CuentaProveedor, "%" & CType(dicCriterioBusqueda(CType(enDBCriterioBusquedaProveedor.Cuenta, Integer).ToString()), String) & "%"))
+                filtroPrincipal.AddWithAnd(New FieldLikePredicate(ProveedorFields.CuentaProveedor, "%" & CType(dicCriterioBusqueda(CType(enDBCriterioBusquedaProveedor.CuentaProveedor, Integer).ToString()), String) & "%"))
             End If
         End If
         If dicCriterioBusqueda.ContainsKey(CType(enDBCriterioBusquedaProveedor.Notas, Integer).ToString()) Then

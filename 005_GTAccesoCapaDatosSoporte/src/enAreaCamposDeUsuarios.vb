@@ -7,4 +7,12 @@ Public Enum enAreaCamposDeUsuarios
     Proveedores = 3
     EntidadBancos = 4
     EntidadCajas = 5
+    ' Other names the callers use for the same areas.
+    Cliente = Clientes
+    Empresa = Empresas
+    Proveedor = Proveedores
+    EntidadBanco = EntidadBancos
+    EntidadesYCuentas_Bancos = EntidadBancos
+    EntidadCaja = EntidadCajas
+    EntidadesYCuentas_Caja = EntidadCajas
 End Enum

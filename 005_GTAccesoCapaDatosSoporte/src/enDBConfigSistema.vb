@@ -19,4 +19,24 @@ Public Enum enDBConfigSistema
     UltimoArchivoImportacionSeperador = 302
     UltimoArchivoImportacionRuta = 303
     UltimoArchivoImportacionFilterIndex = 304
+    ' Other names the callers use for the same keys.
+    eSMTPServer = SMTPServer
+    eSMTPPort = SMTPPuerto
+    eSMTPUsername = SMTPCuenta
+    eSMTPPwd = SMTPContrasena
+    eSMTPAUTHType = SMTPAutentificacion
+    INICIALES_USUARIO_DEFAULT_LOGIN = InicialesUltimoUsuarioConectado
+    CS100_CreadoPorUltimaVez = InicialesUltimoUsuarioConectado
+    Idioma = IdiomaUltimoUsuarioConectado
+    CS101_FechaUltimoBackup = IdiomaUltimoUsuarioConectado
+    BBDDRespaldoPorDefectoArchivo = UltimoArchivoRespaldo
+    BBDD_BackupName = UltimoArchivoRespaldo
+    BBDDRespaldoPorDefectoVerificarSobreescribir = UltimoArchivoRespaldoReescrito
+    BBDDRespaldoPorDefectoEnviarPorEmail = UltimoArchivoRespaldoEnviadoPorEmail
+    BBDDRespaldoPorDefectoDescripcion = UltimoArchivoRespaldoDescripcion
+    mtImportacionAplicacionDefault = UltimoArchivoImportacionAplicacione
+    mtImportacionTipoDefault = UltimoArchivoImportacionTipo
+    mtImportacionSeparadorDefault = UltimoArchivoImportacionSeperador
+    mtImportacionUltimoArchivoImportacionDirectorio = UltimoArchivoImportacionRuta
+    mtImportacionUltimoArchivoImportacionFilterIndex = UltimoArchivoImportacionFilterIndex
 End Enum

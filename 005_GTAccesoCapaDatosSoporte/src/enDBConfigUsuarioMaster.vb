@@ -13,4 +13,31 @@ Public Enum enDBConfigUsuarioMaster
     TamanoDeLaFuente = 9
     UltimaEmpresaConectada = 100
     UltimoPeriodoInicialDeEmpresa = 101
+    ' Other names the callers use for the same keys.
+    AlturaFila = AlturaDeLasFilasEnLasListas
+    PresentacionVisual_AlturaDeLasFilas = AlturaDeLasFilasEnLasListas
+    HeightListInPreferences = AlturaDeLasFilasEnLasListas
+    TamanoLetra = TamanoDeLaFuente
+    PresentacionVisual_TamanoDeLaFuente = TamanoDeLaFuente
+    FontSizeInPreferences = TamanoDeLaFuente
+    ColorRemanentesNegativos = ColorParaRemanentesNegativos
+    AspectoGrafico_ColorParaLosRemanentesNegativos = ColorParaRemanentesNegativos
+    ColorForNegativeRemanents = ColorParaRemanentesNegativos
+    ColorDiasNoLaborables = ColorParaLosDiasNoLaborables
+    AspectoGrafico_ColorParaLosDiasNoLaborables = ColorParaLosDiasNoLaborables
+    ColorForNonWorkingDay = ColorParaLosDiasNoLaborables
+    AspectoGrafico_SimboloDecimal = SimboloDecimal
+    DecimalSymbol = SimboloDecimal
+    NroDecimales = NroDeDecimales
+    AspectoGrafico_NumeroDeDecimales = NroDeDecimales
+    NrOfDecimals = NroDeDecimales
+    AspectoGrafico_SimboloSeparadorDeMillares = SimboloMillares
+    ThousandSymbol = SimboloMillares
+    AspectoGrafico_Mascara = Mascara
+    NrFormat = Mascara
+    PresentarMoneda = PresentarSimboloMoneda
+    AspectoGrafico_PresentarMoneda = PresentarSimboloMoneda
+    PresentMoneySymbol = PresentarSimboloMoneda
+    cu100_Empresa = UltimaEmpresaConectada
+    cu101_FechaUltimaConexion = UltimoPeriodoInicialDeEmpresa
 End Enum

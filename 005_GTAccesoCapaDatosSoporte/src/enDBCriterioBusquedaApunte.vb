@@ -17,4 +17,15 @@ Public Enum enDBCriterioBusquedaApunte
     EntidadDestino = 12
     ConceptoLibre = 13
     ConceptoLista = 14
+    ' Other names the callers use for the same criteria.
+    Estatus = TipoEstatusApunte
+    Cliente = ClienteApunte
+    Proveedor = ProveedorApunte
+    FechaInicial = FechaInicialApunte
+    FechaUltimo = FechaUltimoApunte
+    Saldo = SaldoApunte
+    Factura = FacturaApunte
+    Notas = NotasApunte
+    Concepto = ConceptoLibre
+    ListaConcepto = ConceptoLista
 End Enum

@@ -18,4 +18,21 @@ Public Enum enDBCriterioBusquedaPlanificacion
     PorcentajePlan = 14
     NotasPlan = 15
     Frequencia = 16
+    ' Other names the callers use for the same criteria.
+    ApunteTipos = TipoApuntePlan
+    EntidadTipos = EntidadTipo
+    EntidadDestinos = Entidad
+    PlanFrecuenciaTipos = TipoFrecuenciaPlan
+    Cliente = ClientePlan
+    Proveedor = ProveedorPlan
+    Concepto = ConceptoPlan
+    Conceptos = ConceptoListaPlan
+    NroApuntesPlanificados = NroApuntesPlan
+    FechaInicio = FechaInicialPlan
+    FechaFinal = FechaUltimoPlan
+    SaldoApuntesPorPlanificar = SaldoPlan
+    FacturaReferencia = FacturaPlan
+    PorcentajeApunte = PorcentajePlan
+    NotasPlanificacion = NotasPlan
+    FrequencyRange = Frequencia
 End Enum

@@ -8,4 +8,11 @@ Public Enum enDBCriterioBusquedaProveedor
     CuentaProveedor = 4
     NotasProveedor = 5
     CampoUsuario = 6
+    ' Other names the callers use for the same criteria.
+    Nombre = NombreProveedor
+    Codigo = CodigoProveedor
+    Numero_De_Identificacion_Fiscal = NIFProveedor
+    Cuenta_Bancaria = CuentaProveedor
+    Notas = NotasProveedor
+    CamposDeUsuario = CampoUsuario
 End Enum

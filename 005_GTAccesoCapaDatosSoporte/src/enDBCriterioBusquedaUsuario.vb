@@ -9,4 +9,12 @@ Public Enum enDBCriterioBusquedaUsuario
     GrupoUsuario = 5
     Empresas = 6
     NotasUsuario = 7
+    ' Other names the callers use for the same criteria.
+    iniciales = InicialesUsuario
+    nombreCompleto = NombreUsuario
+    idioma = IdiomaUsuario
+    email = EmailUsuario
+    usuarioGrupo = GrupoUsuario
+    empresa = Empresas
+    notas = NotasUsuario
 End Enum

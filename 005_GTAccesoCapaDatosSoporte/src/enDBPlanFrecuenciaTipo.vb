@@ -11,4 +11,9 @@ Public Enum enDBPlanFrecuenciaTipo
     Semestral = 7
     Anual = 8
     RangoDeDias = 9
+    ' No frequency chosen yet; no row has this value.
+    Ninguno = 0
+    ' Other names the callers use for the same values.
+    [DEFAULT] = Ninguno
+    CadaDias = RangoDeDias
 End Enum

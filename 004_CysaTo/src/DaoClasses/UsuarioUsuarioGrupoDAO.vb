@@ -96,12 +96,12 @@ Namespace DaoClasses
 				' The instance must be a UsuarioEntity, otherwise DirectCast throws
 				' InvalidCastException. Predicates added here are joined with And, so passing both
 				' instances matches only the single user-group link.
-				toReturn.Add(New FieldCompareValuePredicate(fieldsToReturn(UsuarioUsuarioGrupoFieldIndex.Usu_Idusuario), ComparisonOperator.Equal, DirectCast(usuarioInstance, UsuarioEntity).Idusuario))
+				toReturn.Add(New FieldCompareValuePredicate(fieldsToReturn(UsuarioUsuarioGrupoFieldIndex.Idusuario), ComparisonOperator.Equal, DirectCast(usuarioInstance, UsuarioEntity).Idusuario))
 			End If
 			If usuarioGrupoInstance IsNot Nothing Then
 				' The instance must be a UsuarioGrupoEntity, otherwise DirectCast throws
 				' InvalidCastException.
-				toReturn.Add(New FieldCompareValuePredicate(fieldsToReturn(UsuarioUsuarioGrupoFieldIndex.UsuGrp_IdusuarioGrupo), ComparisonOperator.Equal, DirectCast(usuarioGrupoInstance, UsuarioGrupoEntity).IdusuarioGrupo))
+				toReturn.Add(New FieldCompareValuePredicate(fieldsToReturn(UsuarioUsuarioGrupoFieldIndex.IdusuarioGrupo), ComparisonOperator.Equal, DirectCast(usuarioGrupoInstance, UsuarioGrupoEntity).IdusuarioGrupo))
 			End If
 			Return toReturn
 		End Function

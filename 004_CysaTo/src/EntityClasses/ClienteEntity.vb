@@ -610,6 +610,11 @@ Namespace EntityClasses
 				Return GetMultiUsuarioCamposClienteMasterCliente(False)
 			End Get
 		End Property
+
+		''' <summary>UsuarioCamposClienteMasterCliente con el nombre que usan los llamadores.</summary>
+		Public Function MultiUsuarioCamposClienteMasterCliente() As CysaTo.CollectionClasses.UsuarioCamposClienteMasterClienteCollection
+			Return Me.UsuarioCamposClienteMasterCliente
+		End Function
 		''' <summary> Gets / sets the lazy loading flag for UsuarioCamposClienteMasterCliente</summary>
 		<System.Diagnostics.CodeAnalysis.SuppressMessage("Microsoft.Performance", "CA1811:AvoidUncalledPrivateCode")> _
 		<Browsable(False)> _

@@ -380,6 +380,11 @@ Namespace EntityClasses
 				Return GetMultiEmpresaUsuario(False)
 			End Get
 		End Property
+
+		''' <summary>EmpresaUsuario con el nombre que usan los llamadores.</summary>
+		Public Function MultiEmpresaUsuario() As CysaTo.CollectionClasses.EmpresaUsuarioCollection
+			Return Me.EmpresaUsuario
+		End Function
 		<System.ComponentModel.Browsable(False)> _
 		Public Property AlwaysFetchEmpresaUsuario() As Boolean
 			Get
@@ -434,6 +439,11 @@ Namespace EntityClasses
 				Return GetMultiGrupoEmpresaEmpresa(False)
 			End Get
 		End Property
+
+		''' <summary>GrupoEmpresaEmpresa con el nombre que usan los llamadores.</summary>
+		Public Function MultiGrupoEmpresaEmpresa() As CysaTo.CollectionClasses.GrupoEmpresaEmpresaCollection
+			Return Me.GrupoEmpresaEmpresa
+		End Function
 		<System.ComponentModel.Browsable(False)> _
 		Public Property AlwaysFetchGrupoEmpresaEmpresa() As Boolean
 			Get
@@ -569,6 +579,11 @@ Namespace EntityClasses
 				Return GetMultiUsuarioCamposEmpresaMasterEmpresa(False)
 			End Get
 		End Property
+
+		''' <summary>UsuarioCamposEmpresaMasterEmpresa con el nombre que usan los llamadores.</summary>
+		Public Function MultiUsuarioCamposEmpresaMasterEmpresa() As CysaTo.CollectionClasses.UsuarioCamposEmpresaMasterEmpresaCollection
+			Return Me.UsuarioCamposEmpresaMasterEmpresa
+		End Function
 		<System.ComponentModel.Browsable(False)> _
 		Public Property AlwaysFetchUsuarioCamposEmpresaMasterEmpresa() As Boolean
 			Get

@@ -630,6 +630,10 @@ Namespace EntityClasses
 				Return Me.GetMultiUsuarioCollectionViaEmpresaUsuario(False)
 			End Get
 		End Property
+		''' <summary>UsuarioCollectionViaEmpresaUsuario con el nombre que usan los llamadores.</summary>
+		Public Function MultiUsuarioCollectionViaEmpresaUsuario() As CysaTo.CollectionClasses.UsuarioCollection
+			Return Me.UsuarioCollectionViaEmpresaUsuario
+		End Function
 
 
 		<Browsable(False)>

@@ -519,7 +519,7 @@ Namespace EntityClasses
         ''' <summary> Retrieves in an efficient way all related entities of type 'ClienteEntity' in a collection.</summary>
         ''' <param name="forceFetch">if true it will discard any changes currently in the currently loaded related entities and will refetch the collection from the persistent storage.</param>
         ''' <returns>Filled collection if succeeded, false otherwise.</returns>
-        Public Function GetMultiClienteCollectionViaApunte(ByVal forceFetch As Boolean) As CollectionClasses.ClienteCollection
+        Public Overloads Function GetMultiClienteCollectionViaApunte(ByVal forceFetch As Boolean) As CollectionClasses.ClienteCollection
             ' No filter parameter is offered. Passing the collection's own factory leaves it
             ' unchanged, and the rows are limited only by this entity's relation.
             Return GetMultiClienteCollectionViaApunte(forceFetch, _clienteCollectionViaApunte.EntityFactoryToUse)

@@ -714,6 +714,10 @@ Namespace EntityClasses
                 Return GetMultiGrupoEmpresaEmpresa(False)
             End Get
         End Property
+        ''' <summary>GrupoEmpresaEmpresa con el nombre que usan los llamadores.</summary>
+        Public Function MultiGrupoEmpresaEmpresa() As GrupoEmpresaEmpresaCollection
+            Return Me.GrupoEmpresaEmpresa
+        End Function
 
         ''' <summary>Gets / sets the lazy loading flag for GrupoEmpresaEmpresa. When set to true, GrupoEmpresaEmpresa is always refetched from the persistent storage.</summary>
         <Browsable(False)> _
@@ -751,6 +755,10 @@ Namespace EntityClasses
                 Return GetMultiEmpresaCollectionViaGrupoEmpresaEmpresa(False)
             End Get
         End Property
+        ''' <summary>EmpresaCollectionViaGrupoEmpresaEmpresa con el nombre que usan los llamadores.</summary>
+        Public Function MultiEmpresaCollectionViaGrupoEmpresaEmpresa() As EmpresaCollection
+            Return Me.EmpresaCollectionViaGrupoEmpresaEmpresa
+        End Function
 
         ''' <summary>Gets / sets the lazy loading flag for EmpresaCollectionViaGrupoEmpresaEmpresa. When set to true, it is always refetched from the persistent storage.</summary>
         <Browsable(False)> _

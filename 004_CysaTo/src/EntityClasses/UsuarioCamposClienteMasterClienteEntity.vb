@@ -207,6 +207,10 @@ Namespace EntityClasses
                 End If
             End Set
         End Property
+        ''' <summary>UsuarioCamposClienteMaster con el nombre que usan los llamadores.</summary>
+        Public Function SingleUsuarioCamposClienteMaster() As UsuarioCamposClienteMasterEntity
+            Return Me.UsuarioCamposClienteMaster
+        End Function
 
         <Browsable(False)> _
         Public Property AlwaysFetchUsuarioCamposClienteMaster() As Boolean

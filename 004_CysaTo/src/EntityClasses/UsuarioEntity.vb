@@ -2095,6 +2095,10 @@ Namespace EntityClasses
 				Return GetMultiUsuarioGrupoCollectionViaUsuarioUsuarioGrupo(False)
 			End Get
 		End Property
+		''' <summary>UsuarioGrupoCollectionViaUsuarioUsuarioGrupo con el nombre que usan los llamadores.</summary>
+		Public Function MultiUsuarioGrupoCollectionViaUsuarioUsuarioGrupo() As UsuarioGrupoCollection
+			Return Me.UsuarioGrupoCollectionViaUsuarioUsuarioGrupo
+		End Function
 
 		''' <summary> Gets / sets a value indicating whether the UsuarioGrupoCollectionViaUsuarioUsuarioGrupo should always be refetched from the persistent storage.</summary>
 		<Browsable(False)> _

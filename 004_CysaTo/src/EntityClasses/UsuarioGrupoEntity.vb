@@ -408,6 +408,10 @@ Namespace EntityClasses
 				Return GetMultiUsuarioPermisoCollectionViaUsuarioGrupoUsuarioPermiso(False)
 			End Get
 		End Property
+		''' <summary>UsuarioPermisoCollectionViaUsuarioGrupoUsuarioPermiso con el nombre que usan los llamadores.</summary>
+		Public Function MultiUsuarioPermisoCollectionViaUsuarioGrupoUsuarioPermiso() As CysaTo.CollectionClasses.UsuarioPermisoCollection
+			Return Me.UsuarioPermisoCollectionViaUsuarioGrupoUsuarioPermiso
+		End Function
 
 		''' <summary>Gets or sets whether the related UsuarioPermisoEntity instances are fetched each time the property is read.</summary>
 		<Browsable(False)> _

@@ -19,7 +19,7 @@ Namespace StoredProcedureCallerClasses
 		''' <param name="eliminarLogs">Input parameter</param>
 		''' <param name="transactionToUse">Optional transaction object to use. If not specified, a default connection will be opened.</param>
 		''' <returns>Integer denoting rows affected.</returns>
-		Public Overloads Shared Function SpEliminarUsuario(ByVal idusuario As System.Int32, ByVal eliminarPermanente As System.Boolean, ByVal eliminarLogs As System.Boolean, ByVal transactionToUse As SD.LLBLGen.Pro.ORMSupportClasses.ITransaction) As Integer
+		Public Shared Function SpEliminarUsuario(ByVal idusuario As System.Int32, ByVal eliminarPermanente As System.Boolean, ByVal eliminarLogs As System.Boolean, ByVal transactionToUse As SD.LLBLGen.Pro.ORMSupportClasses.ITransaction) As Integer
             Dim parameters As SqlParameter()
             ' ReDim takes the upper bound, not the length. parameters(2) gives three slots,
             ' indexes 0 to 2, one per input parameter.
@@ -54,7 +54,7 @@ Namespace StoredProcedureCallerClasses
 		''' <param name="returnValue">Output parameter that will contain the StoredProcedure's ReturnValue.</param>
 		''' <param name="transactionToUse">Optional transaction object to use. If not specified, a default connection will be opened.</param>
 		''' <returns>Integer denoting rows affected.</returns>
-		Public Overloads Shared Function SpEliminarUsuario(ByVal idusuario As System.Int32, ByVal eliminarPermanente As System.Boolean, ByVal eliminarLogs As System.Boolean, ByRef returnValue As System.Int32, ByVal transactionToUse As SD.LLBLGen.Pro.ORMSupportClasses.ITransaction) As Integer
+		Public Shared Function SpEliminarUsuario(ByVal idusuario As System.Int32, ByVal eliminarPermanente As System.Boolean, ByVal eliminarLogs As System.Boolean, ByRef returnValue As System.Int32, ByVal transactionToUse As SD.LLBLGen.Pro.ORMSupportClasses.ITransaction) As Integer
             Dim parameters As SqlParameter()
             ' Upper bound 3 gives four slots: the three inputs at 0 to 2 and the return-value slot
             ' at 3. The read after the call depends on that position.
@@ -411,7 +411,7 @@ Namespace StoredProcedureCallerClasses
 		''' <param name="eliminarPermanente">Input parameter</param>
 		''' <param name="eliminarLogs">Input parameter</param>
 		''' <returns>Integer denoting rows affected.</returns>
-		Public Overloads Shared Function SpEliminarUsuarioCamposProveedorMaster(ByVal idusuarioCamposProveedorMaster As System.Int32, ByVal eliminarPermanente As System.Boolean, ByVal eliminarLogs As System.Boolean) As Integer
+		Public Shared Function SpEliminarUsuarioCamposProveedorMaster(ByVal idusuarioCamposProveedorMaster As System.Int32, ByVal eliminarPermanente As System.Boolean, ByVal eliminarLogs As System.Boolean) As Integer
             Dim parameters As SqlParameter()
             ReDim parameters(2)
             ' The supplier variant binds by this exact name. The id is passed as given, with no

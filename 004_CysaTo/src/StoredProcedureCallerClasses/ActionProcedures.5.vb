@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports System
-Imports System.EnterpriseServices
 Imports System.Data
 Imports System.Data.SqlClient
 Imports SD.LLBLGen.Pro.ORMSupportClasses

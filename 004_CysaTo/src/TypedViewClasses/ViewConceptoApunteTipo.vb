@@ -18,7 +18,6 @@ Namespace TypedViewClasses
 	<Serializable(), System.ComponentModel.DesignerCategory("Code"), ToolboxItem(True), DesignTimeVisible(True)> _
 	Public Class ViewConceptoApunteTipoTypedView
 		Inherits TypedViewBase(Of ViewConceptoApunteTipoRow)
-		Implements ITypedView
 		
 		Private _columnIdconcepto As DataColumn
 		Private _columnIdapunteTipo As DataColumn

@@ -13,7 +13,6 @@ Namespace TypedViewClasses
 	<Serializable(), DesignerCategory("Code"), ToolboxItem(True), DesignTimeVisible(True)> _
 	Public Class ViewEntidadTesoreriaDiaraTypedView
 		Inherits TypedViewBase(Of ViewEntidadTesoreriaDiaraRow)
-		Implements ITypedView
 		Private _columnIdentidad As System.Data.DataColumn
 		Private _columnIdentidadTipo As System.Data.DataColumn
 		Private _columnNombreEntidad As System.Data.DataColumn
@@ -168,7 +167,7 @@ Namespace TypedViewClasses
 
 		''' <summary> Gets an IEntityFields object with the fields of this typed view</summary>
 		''' <returns>IEntityFields object with the fields of this typed view</returns>
-		Public Overridable Function GetFields() As IEntityFields Implements ITypedView.GetFields
+		Public Overridable Function GetFields() As IEntityFields
 			Return EntityFieldsFactory.CreateTypedViewEntityFieldsObject(TypedViewType.ViewEntidadTesoreriaDiaraTypedView)
 		End Function
 
@@ -362,7 +361,7 @@ Namespace TypedViewClasses
 		''' CustomProperties, not a per-instance copy.
 		''' </summary>
 		<Browsable(False)> _
-		Public Overridable ReadOnly Property CustomPropertiesOfType() As Hashtable Implements ITypedView.CustomPropertiesOfType
+		Public Overridable ReadOnly Property CustomPropertiesOfType() As Hashtable
 			Get
 				Return CustomProperties
 			End Get
@@ -376,7 +375,7 @@ Namespace TypedViewClasses
 		''' Same shared object as FieldsCustomProperties, keyed by column name.
 		''' </summary>
 		<Browsable(False)> _
-		Public Overridable ReadOnly Property FieldsCustomPropertiesOfType() As Hashtable Implements ITypedView.FieldsCustomPropertiesOfType
+		Public Overridable ReadOnly Property FieldsCustomPropertiesOfType() As Hashtable
 			Get
 				Return FieldsCustomProperties
 			End Get
