@@ -573,6 +573,14 @@ Namespace SD.LLBLGen.Pro.ORMSupportClasses
     <Serializable()>
     Public MustInherit Class TypedViewBase(Of TRow As DataRow)
         Inherits DataTable
+        Implements IEnumerable(Of TRow)
+        ''' <summary>The rows, typed (the callers walk a typed view with For Each).</summary>
+        Public Function GetEnumerator() As IEnumerator(Of TRow) Implements IEnumerable(Of TRow).GetEnumerator
+            Return Rows.Cast(Of TRow)().GetEnumerator()
+        End Function
+        Private Function GetEnumeratorSinTipo() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return GetEnumerator()
+        End Function
         Protected Sub New()
         End Sub
         Protected Sub New(tableName As String)
