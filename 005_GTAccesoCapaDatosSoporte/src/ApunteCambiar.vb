@@ -45,10 +45,13 @@ Public Class ApunteCambiar
 #End Region
 
 #Region "Propiedades"
-    Public ReadOnly Property Apunte As ApunteEntity
+    Public Property Apunte As ApunteEntity
         Get
             Return _apunte
         End Get
+        Set(ByVal value As ApunteEntity)
+            _apunte = value
+        End Set
     End Property
 
     Public ReadOnly Property FechaOriginal As Date
