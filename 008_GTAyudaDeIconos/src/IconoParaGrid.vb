@@ -148,7 +148,7 @@ Public Class IconoParaGrid
     ''' Returns the bitmap the digits are drawn on, in the 14, 17 or 20 sizes for Baja, Media and
     ''' Alto. Any entity type other than Banco or Caja, or any other height, returns Nothing.
     ''' </summary>
-    Private Shared Function ObtenerBaseIconoParaEntidad(ByVal entidadTipo As enDBEntidadTipo, ByVal alturaDeLaFile As enAlturaDeLaFila) As System.Drawing.Bitmap
+    Friend Shared Function ObtenerBaseIconoParaEntidad(ByVal entidadTipo As enDBEntidadTipo, ByVal alturaDeLaFile As enAlturaDeLaFila) As System.Drawing.Bitmap
 
         ObtenerBaseIconoParaEntidad = Nothing
 

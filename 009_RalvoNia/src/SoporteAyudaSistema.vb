@@ -632,6 +632,16 @@ Public MustInherit Class BaseThread
     End Set
   End Property
 
+  ' -----------------------------------------------------------------------
+  ' Punto de entrada del hilo: New Thread(AddressOf obj.IniciarThread).
+  ' Cada clase derivada lo sobreescribe para hacer su trabajo, dejar
+  ' BaseThreadExitoso, MsjError y MsjResultado, y poner BaseThreadCorriendo
+  ' en False al terminar. La base no tiene trabajo que hacer: solo termina.
+  ' -----------------------------------------------------------------------
+  Public Overridable Sub IniciarThread()
+    BaseThreadCorriendo = False
+  End Sub
+
 End Class
 
 ' -----------------------------------------------------------------------

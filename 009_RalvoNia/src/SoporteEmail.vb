@@ -141,3 +141,14 @@ Public Class SoporteEmail
 
 
 End Class
+
+''' <summary>
+''' Textos (TomarTexto) de los mensajes de SoporteEmail. El del puerto es el mismo que usa la
+''' pantalla de preferencias del sistema para un puerto no valido.
+''' </summary>
+Public Enum EN_MSJS_ID
+    eERROR_SMTP_PORT_CONFIG_VALUE = 61600
+    eERROR_SMTP_SERVER_CONFIG_VALUE = 61602
+    eEMAIL_NO_ES_VALIDO = 61603
+    eERROR_USUARIO_SIN_EMAIL_ADDRESS = 61604
+End Enum

@@ -12,4 +12,45 @@ Public Enum enIconIDTipo
     TransferenciaCajaACaja = 8
     DecrementoBanco = 9
     DecrementoCaja = 10
+
+    ''' <summary>
+    ''' Sin tipo: valor inicial antes de conocer el tipo del apunte.
+    ''' </summary>
+    NODEFINIDO = 0
+    enitCalendario = NODEFINIDO
+    apunte_Transfererencia = NODEFINIDO
+
+    ' Otros nombres de los mismos tipos (iconos de grid, notificaciones, busqueda e informes).
+    ApunteTipoCobro = Cobro
+    ApunteProyecto = Cobro
+    enitTarea = Cobro
+    ApunteTipoPago = Pago
+    AnyadirCobro = Pago
+    enitDocumentosCobrar = Pago
+    ApunteTipoIncrementoBanco = IncrementoBanco
+    Pagos = IncrementoBanco
+    enitFacturaPagar = IncrementoBanco
+    ApunteTipoIncrementoCaja = IncrementoCaja
+    Seguro = IncrementoCaja
+    enitFacturaCobrar = IncrementoCaja
+    ApunteTipoTransferenciaBancoABanco = TransferenciaBancoABanco
+    TraBancoAPagos = TransferenciaBancoABanco
+    enitNotaEntrada = TransferenciaBancoABanco
+    apunte_AjusteIngreso = TransferenciaBancoABanco
+    ApunteTipoTransferenciaBancoACaja = TransferenciaBancoACaja
+    TraBancoDeCobros = TransferenciaBancoACaja
+    enitNotaSalida = TransferenciaBancoACaja
+    entidad_Banco = TransferenciaBancoACaja
+    ApunteTipoTransferenciaCajaABanco = TransferenciaCajaABanco
+    TraCajaABanco = TransferenciaCajaABanco
+    enitVencimientoAbiertoLeasing = TransferenciaCajaABanco
+    entidad_TarjetaCredito = TransferenciaCajaABanco
+    ApunteTipoTransferenciaCajaACaja = TransferenciaCajaACaja
+    Transferencia = TransferenciaCajaACaja
+    enitNomina = TransferenciaCajaACaja
+    entidad_Cobrador = TransferenciaCajaACaja
+    ApunteTipoDecrementoBanco = DecrementoBanco
+    RecepcionDeCobro = DecrementoBanco
+    ApunteTipoDecrementoCaja = DecrementoCaja
+    EnvioDeDocumentoApagar = DecrementoCaja
 End Enum
