@@ -184,7 +184,11 @@ Public Class EmpresaExportar
             ' The access rules are set after the content is written, while the stream is still
             ' open. If this call fails, the function returns False even though the file already
             ' holds the full XML.
-            File.SetAccessControl(strRutaArchivoYNombre, ObtenerSeguridadDeArchivo)
+            Try
+                File.SetAccessControl(strRutaArchivoYNombre, ObtenerSeguridadDeArchivo)
+            Catch exPlataforma As PlatformNotSupportedException
+                ' Access rules are Windows file ACLs: where the platform has none (Mono), the file keeps its folder's.
+            End Try
 
         Catch ex As Exception
             strMsjErr = MitaVo.SoporteDeIdiomas.TomarTextoConArgs(49604, strRutaArchivoYNombre) & Environment.NewLine & Environment.NewLine & TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)

@@ -91,7 +91,11 @@ Public Class EmpresaImportar
 
             ' The security from ObtenerSeguridadDeArchivo is applied before the file is opened. If
             ' applying it throws, the file is not read and the same 49602 message is returned.
-            File.SetAccessControl(strRutaArchivoYNombre, ObtenerSeguridadDeArchivo())
+            Try
+                File.SetAccessControl(strRutaArchivoYNombre, ObtenerSeguridadDeArchivo())
+            Catch exPlataforma As PlatformNotSupportedException
+                ' Access rules are Windows file ACLs: where the platform has none (Mono), the file keeps its folder's.
+            End Try
 
             ser = New XmlSerializer(GetType(EspejoEmpresa))
             fs = New FileStream(strRutaArchivoYNombre, FileMode.Open)
@@ -1062,7 +1066,7 @@ Public Class EmpresaImportar
                 alarma.NotasAlarma = espejoEmpresaAlarma.NotasAlarma
 
                 ' Si la alarma es de Entidad, agregar en la relación 
-                If espejoEmpresaAlarma.IDAlarmaTipo = enAlarmaTipo.Entidad Then
+                If espejoEmpresaAlarma.IDAlarmaTipo = GTAccesoCapaDatosSoporte.enDBAlarmaTipo.DefinidoManualmente Then
                     For Each iIDEntidadVieja As Integer In espejoEmpresaAlarma.AlarmaEntidades
                         alarmaEntidad = alarma.GetMultiAlarmaEntidad(False).AddNew
                         alarmaEntidad.Identidad = espejoEmpresa.ObtenerEntidadNuevoDesdeNuevo(iIDEntidadVieja)

@@ -7,4 +7,9 @@ Public Enum enImportacionApunteEstatus
     Pendiente
     'Valor omitido 2, proviene de la tabla Apunte Estatus
     Aplicado = 3
+    ''' <summary>
+    ''' frmImportarGenerel's names: an issued entry is still pending, a processed one is applied.
+    ''' </summary>
+    Emitido = Pendiente
+    Procesado = Aplicado
 End Enum

@@ -5,4 +5,8 @@ Public Enum enImportacionApunteTipo
     Ninguno = 0
     Pago = 1
     Cobro = 2
+    ''' <summary>
+    ''' frmImportarGenerel's name for a supplier's invoice row: it is paid, so it is a Pago.
+    ''' </summary>
+    Factura = Pago
 End Enum
