@@ -135,9 +135,9 @@ Partial Public Class Aplicacion
         '-- MANEJAR LOGIN
         Application.Run(objForm)
 
-        ' Application.Run returns once the login form closes. Only the Entrar result leads on to
+        ' Application.Run returns once the login form closes. Only the OK result leads on to
         ' the main window.
-        If CType(objForm, ElviLin.frmLogin).ResultadoDePantalla = enResultadoDePantalla.Entrar Then
+        If CType(objForm, ElviLin.frmLogin).ResultadoDePantalla = enResultadoDePantalla.OK Then
             objForm.Dispose()
             objForm = Nothing
             '-- INICIAR APP

@@ -94,7 +94,7 @@ Public Class ManejarBBDD
         Dim blnBBDDExiste As Boolean = False
         Dim blnBBDDCreada As Boolean = False
 
-        DalvoLio.SQLExpressAyuda.Producto = DalvoLio.SQLExpressAyuda.enProducto.SQLExpress
+        DalvoLio.SQLExpressAyuda.Producto = DalvoLio.SQLExpressAyuda.enProducto.GestionTesoreria
         DalvoLio.SQLExpressAyuda.LlevarTextos(TomarTexto(16031),
                                                     TomarTexto(79631),
                                                     TomarTexto(79602),
@@ -212,7 +212,7 @@ Public Class ManejarBBDD
                     If Not ManejarRespaldo(strMesajeError) Then blnOk = False
                 Case enResultadoDePantalla.No
                     blnOk = True
-                Case enResultadoDePantalla.Cancelar
+                Case enResultadoDePantalla.Cancel
                     strMesajeError = TomarTexto(79608)
                     blnOk = False
             End Select

@@ -279,7 +279,7 @@ Partial Public Class frmAplicacion
         ' CType throws InvalidCastException if _actualPantallaAccion does not match the dialog's
         ' real type. The Vis handlers set both together to keep them in step.
         frm = CType(Me._frmActualPantalla, ElviLin.frmEmpresaSelecionandaCambiar)
-        If frm.ResultadoDePantalla = ElviLin.enResultadoDePantalla.Completado Then
+        If frm.ResultadoDePantalla = ElviLin.enResultadoDePantalla.OK Then
 
             SistemaPreferencias.EmpresaSeleccionada.LlevarEmpresa(frm.Empresa)
             ' The timer is restarted only after the new company has been stored, so its next cycle
@@ -322,7 +322,7 @@ Partial Public Class frmAplicacion
         If frm.CerrarSistema = True Then
             ' The informational message is shown only when the restore was cancelled. The
             ' application closes either way once CerrarSistema is set.
-            If frm.ResultadoDePantalla = ElviLin.enResultadoDePantalla.Cancelado Then
+            If frm.ResultadoDePantalla = ElviLin.enResultadoDePantalla.Cancel Then
                 ElviLin.AyudaPantalla.MostrarMensajeModal( _
                     Me, _
                     MitaVo.SoporteDeIdiomas.TomarTexto(78201), _
@@ -491,7 +491,7 @@ Partial Public Class frmAplicacion
         ' whole time.
         frm.ShowDialog(Me)
 
-        If frm.ResultadoDePantalla = ElviLin.enResultadoDePantalla.Completado Then
+        If frm.ResultadoDePantalla = ElviLin.enResultadoDePantalla.OK Then
             Me.ManejarLogin()
             Me.Show()
 

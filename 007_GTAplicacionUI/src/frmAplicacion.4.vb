@@ -126,7 +126,7 @@ Partial Public Class frmAplicacion
 
         ' Only a confirmed dialog sets the company. Cancelling warns the user and returns
         ' False, which makes ManejarLogin abort.
-        If pantallaEmpresez.ResultadoDePantalla = enResultadoDePantalla.ConfirmarAgregarEditarDatos Then
+        If pantallaEmpresez.ResultadoDePantalla = enResultadoDePantalla.OK Then
 
             'en este momento solo llevamos la empresa creada
             SistemaPreferencias.EmpresaSeleccionada.LlevarEmpresa(pantallaEmpresez.Empresa)
@@ -134,7 +134,7 @@ Partial Public Class frmAplicacion
 
         Else
 
-            AyudaPantalla.MostrarMensajeModal(Me, SoporteDeIdiomas.TomarTexto(10000), SoporteDeIdiomas.TomarTexto(16901), frmMsgBox.enMsgBoxTipo.Critical, frmMsgBox.enMsgBoxBotones.btnOK)
+            AyudaPantalla.MostrarMensajeModal(Me, SoporteDeIdiomas.TomarTexto(10000), SoporteDeIdiomas.TomarTexto(16901), frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.btnOK)
 
         End If
 
@@ -153,7 +153,7 @@ Partial Public Class frmAplicacion
         pantallaEmpresez.ShowDialog(Me)
 
         ' Cancelling leaves the selected company unchanged and returns False.
-        If pantallaEmpresez.ResultadoDePantalla = enResultadoDePantalla.ConfirmarAgregarEditarDatos Then
+        If pantallaEmpresez.ResultadoDePantalla = enResultadoDePantalla.OK Then
 
             SistemaPreferencias.EmpresaSeleccionada.LlevarEmpresa(pantallaEmpresez.Empresa)
             Return True
