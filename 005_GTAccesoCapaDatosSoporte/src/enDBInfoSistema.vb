@@ -8,15 +8,16 @@ Public Enum enDBInfoSistema
     CL = 4
     CV = 5
     EM = 6
-    ' Keys first stored by later versions: last use, licence check, licence holder.
-    TULU = 7
-    CQN = 8
+    ' Keys first stored by later versions: licence holder.
     RazonSocial = 9
     Distribuidor = 10
     ' Other names the callers use for the same keys.
     DBVersion = VersioneDB
     DBCreada = TI
-    DBCreada_UVU = TULU
+    DBCreada_UVU = TUVU
+    ' The last use (read with TI as the trial by frmAplicacion) and the licence key.
+    TULU = TUVU
+    CQN = CL
     CodigoValidacion = CV
     ClaveAutorizacion = CV
     CodigoLlaveLegitimaResultado = CL

@@ -19,6 +19,11 @@ Partial Public Class Aplicacion
     ''' </summary>
     Private Shared _splash As frmSplash = Nothing
 
+    ''' <summary>
+    ''' Hilo de la pantalla de Splash
+    ''' </summary>
+    Private Shared _tSplash As Thread = Nothing
+
 #Region "Inicio de la Aplicación"
 
     ''' <summary>
@@ -210,9 +215,40 @@ Partial Public Class Aplicacion
     End Sub
 
     Public Shared Sub AbrirSplash()
-        Dim tSplash As Thread = New Thread(AddressOf SplashIniciar)
-        tSplash.Start()
+        _tSplash = New Thread(AddressOf SplashIniciar)
+        _tSplash.Start()
     End Sub
+
+    ''' <summary>
+    ''' Shows the current step on the splash, through the splash's own thread.
+    ''' </summary>
+    Public Shared Sub SplashActividadActualTexto(ByVal strActividadActual As String)
+        If SplashListo() Then
+            _splash.Invoke(New delActividadActual(AddressOf _splash.ActividadActual), strActividadActual)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Closes the splash, if one is open, and waits for its thread to end.
+    ''' </summary>
+    Public Shared Sub SplashCerrar()
+        If SplashListo() Then
+            _splash.Invoke(New EventHandler(AddressOf _splash.MataMe), Nothing, EventArgs.Empty)
+            _tSplash.Join()
+        End If
+        _splash = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' The splash is created on its own thread: while that thread runs, wait until the splash can
+    ''' take calls.
+    ''' </summary>
+    Private Shared Function SplashListo() As Boolean
+        While _tSplash IsNot Nothing AndAlso _tSplash.IsAlive AndAlso (_splash Is Nothing OrElse Not _splash.IsHandleCreated)
+            Thread.Sleep(20)
+        End While
+        Return _tSplash IsNot Nothing AndAlso _tSplash.IsAlive AndAlso _splash IsNot Nothing
+    End Function
 
 
 End Class

@@ -301,8 +301,8 @@ Partial Public Class frmAplicacion
         frm = CType(Me._frmActualPantalla, ElviLin.frmAbout)
         If frm.AL = True Then
 
-            ' LlevarTextos builds the title from ModoL, so it runs after jhawTkreL.
-            Call jhawTkreL()
+            ' LlevarTextos builds the title from ModoL, so it runs after ComprobarLicencia.
+            Call ComprobarLicencia()
             Call LlevarTextos()
 
             Me._CDSEnviar(enCDS.ActLicencia)
@@ -536,7 +536,7 @@ Partial Public Class frmAplicacion
     End Sub
 
     Private Sub _CDSActDiaNuevo(ByVal data As Object)
-        Call jhawTkreL()
+        Call ComprobarLicencia()
         Call LlevarTextos()
 
         ' If ModoL is Error after the daily refresh, the user is told and the application closes.
