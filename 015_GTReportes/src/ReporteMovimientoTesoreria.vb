@@ -442,12 +442,12 @@ Public Class ReporteMovimientoTesoreria
 
                 '' Las pasamos al dict.
                 For Each miEntidad As EntidadEntity In alEntidades
-                    ' Only Empleado and Cliente set a label here. Entities of these two types get
+                    ' Only Empleado and Caja set a label here. Entities of these two types get
                     ' the payment and collection labels respectively.
                     Select Case miEntidad.IdentidadTipo
                         Case enDBEntidadTipo.Empleado
                             strTipo = strTextoComprobantePago
-                        Case enDBEntidadTipo.Cliente
+                        Case enDBEntidadTipo.Caja
                             strTipo = strTextoComprobanteCobro
                     End Select
 
@@ -471,7 +471,7 @@ Public Class ReporteMovimientoTesoreria
                 Select Case miEntidad.IdentidadTipo
                     Case enDBEntidadTipo.Empleado
                         strTipo = strTextoComprobantePago
-                    Case enDBEntidadTipo.Cliente
+                    Case enDBEntidadTipo.Caja
                         strTipo = strTextoComprobanteCobro
                 End Select
 
@@ -483,14 +483,14 @@ Public Class ReporteMovimientoTesoreria
             Next
 
             ' Clientes
-            alEntidades = SoporteEntidades.ObtenerEntidadesParaReporte(SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa, enDBEntidadTipo.Cliente, lstEntidades, True, True)
+            alEntidades = SoporteEntidades.ObtenerEntidadesParaReporte(SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa, enDBEntidadTipo.Caja, lstEntidades, True, True)
 
             '' Las pasamos al dict.
             For Each miEntidad As EntidadEntity In alEntidades
                 Select Case miEntidad.IdentidadTipo
                     Case enDBEntidadTipo.Empleado
                         strTipo = strTextoComprobantePago
-                    Case enDBEntidadTipo.Cliente
+                    Case enDBEntidadTipo.Caja
                         strTipo = strTextoComprobanteCobro
                 End Select
 

@@ -200,17 +200,17 @@ Public Class ReporteNotificaciones
                 Case enumApunteTipo.Pago
                     dPagosNotificacionesTotales += apunte.SaldoApunte
                     Select Case apunte.EntidadDestino.IdentidadTipo
-                        Case enumTipoEntidadFinanciera.Banco
+                        Case enDBEntidadTipo.Banco
                             dBancoNotificacionesTotales -= apunte.SaldoApunte
-                        Case enumTipoEntidadFinanciera.Caja
+                        Case enDBEntidadTipo.Caja
                             dCajaNotificacionesTotales -= apunte.SaldoApunte
                     End Select
                 Case enumApunteTipo.Cobro
                     dCobrosNotificacionesTotales += apunte.SaldoApunte
                     Select Case apunte.EntidadDestino.IdentidadTipo
-                        Case enumTipoEntidadFinanciera.Banco
+                        Case enDBEntidadTipo.Banco
                             dBancoNotificacionesTotales += apunte.SaldoApunte
-                        Case enumTipoEntidadFinanciera.Caja
+                        Case enDBEntidadTipo.Caja
                             dCajaNotificacionesTotales += apunte.SaldoApunte
                     End Select
             End Select

@@ -343,12 +343,12 @@ Public Class ReporteTransferenciaIncrementoDecremento
                                                                                  listEntidad, True, True)
 
                 For Each vieEntidadesTipo In entidadCollection
-                    ' There is no Case Else, so a type other than Prestador or Cliente keeps
+                    ' There is no Case Else, so a type other than Prestador or Caja keeps
                     ' the label of the previous entity, or the empty string for the first one.
                     Select Case vieEntidadesTipo.IdentidadTipo
                         Case enDBEntidadTipo.Prestador
                             strEntidadTipo = strPrestador
-                        Case enDBEntidadTipo.Cliente
+                        Case enDBEntidadTipo.Caja
                             strEntidadTipo = strCliente
                     End Select
 
@@ -377,7 +377,7 @@ Public Class ReporteTransferenciaIncrementoDecremento
                 Select Case entidad.IdentidadTipo
                     Case enDBEntidadTipo.Prestador
                         strEntidadTipo = strPrestador
-                    Case enDBEntidadTipo.Cliente
+                    Case enDBEntidadTipo.Caja
                         strEntidadTipo = strCliente
                 End Select
 
@@ -390,14 +390,14 @@ Public Class ReporteTransferenciaIncrementoDecremento
                 End If
             Next
 
-            entidadCollection = SoporteEntidades.ObtenerEntidadesParaReporte(SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa, enDBEntidadTipo.Cliente, listEntidad, True, True)
+            entidadCollection = SoporteEntidades.ObtenerEntidadesParaReporte(SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa, enDBEntidadTipo.Caja, listEntidad, True, True)
 
             Dim entidadVieEntidadesTipo As EntidadEntity
             For Each entidadVieEntidadesTipo In entidadCollection
                 Select Case entidadVieEntidadesTipo.IdentidadTipo
                     Case enDBEntidadTipo.Prestador
                         strEntidadTipo = strPrestador
-                    Case enDBEntidadTipo.Cliente
+                    Case enDBEntidadTipo.Caja
                         strEntidadTipo = strCliente
                 End Select
 
