@@ -11,7 +11,7 @@ Public MustInherit Class BackgroundSkinBase
     Private _dicBackgroundSkinTexts As Dictionary(Of String, BackgroundSkinText) = Nothing
 
     ''' <summary>Añadir o cambiar o modificar un Texto de usuario, que se pondrá encima del Control como Título</summary>
-    Public Sub LlevarTextoTitulo(ByVal control As Control, ByVal strTexto As String, ByVal bEsRequerido As Boolean) Implements IBackgroundSkinBase.LlevarTextoTitulo
+    Public Sub LlevarTextoTitulo(ByVal control As Control, ByVal strTexto As String, Optional ByVal bEsRequerido As Boolean = False) Implements IBackgroundSkinBase.LlevarTextoTitulo
 
         ' Asterisk goes on first and colon last, so a required "Nombre" becomes "*Nombre:". An
         ' empty or blank caption gets neither mark.

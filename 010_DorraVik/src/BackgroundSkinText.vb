@@ -30,6 +30,39 @@ Public Class BackgroundSkinText
         Libre = 2
     End Enum
 
+#Region " Constructores "
+    ''' <summary>
+    ''' Texto situado en un Rectangle fijo (texto libre). El Control queda en Nothing.
+    ''' </summary>
+    Public Sub New(ByVal strKey As String, ByVal textoTipo As enTextoTipo, ByVal strTexto As String, ByVal baseRectangle As RectangleF, _
+                   ByVal textoAlinear As StringAlignment, ByVal textoFuente As Font, ByVal textoPencil As Brush, ByVal bMultiline As Boolean)
+        Me._strKey = strKey
+        Me._textoTipo = textoTipo
+        Me._strTexto = strTexto
+        Me._baseRectangle = baseRectangle
+        Me._textoAlinear = textoAlinear
+        Me._textoFuente = textoFuente
+        Me._textoPencil = textoPencil
+        Me._bMultiline = bMultiline
+    End Sub
+
+    ''' <summary>
+    ''' Texto situado según su Control (título de un campo). El BaseRectangle queda vacío; quien
+    ''' pinta lo calcula desde el Control.
+    ''' </summary>
+    Public Sub New(ByVal strKey As String, ByVal textoTipo As enTextoTipo, ByVal strTexto As String, ByVal control As System.Windows.Forms.Control, _
+                   ByVal textoAlinear As StringAlignment, ByVal textoFuente As Font, ByVal textoPencil As Brush, ByVal bMultiline As Boolean)
+        Me._strKey = strKey
+        Me._textoTipo = textoTipo
+        Me._strTexto = strTexto
+        Me._control = control
+        Me._textoAlinear = textoAlinear
+        Me._textoFuente = textoFuente
+        Me._textoPencil = textoPencil
+        Me._bMultiline = bMultiline
+    End Sub
+#End Region
+
     Public Property Key() As String
         Get
             Return Me._strKey

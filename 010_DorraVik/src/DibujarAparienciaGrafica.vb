@@ -461,6 +461,69 @@ Public Interface IBackgroundSkinBase
         Visualizar
         Buscar
         Exportar
+        ' Modos que las pantallas nombran por su cuenta y que ningún otro modo cubre.
+        Eliminar
+        Mantenimiento
+        ModoEnBlanco
+        CuadroDialogo
+        Modal
+        ValorDatosGuia
+        ' Otros nombres de los mismos modos, como los usan las pantallas. frmBase muestra Aceptar
+        ' y Cancelar en Agregar (Nuevo) y Editar (Changes), Buscar y Limpiar en Buscar (Busqueda) y
+        ' solo Cerrar en Visualizar (Cerrar).
+        Nuevo = Agregar
+        enModoInsertar = Agregar
+        modoAgregarRegistro = Agregar
+        AdicionarRegistro = Agregar
+        Alta = Agregar
+        AltaFormulario = Agregar
+        KAgregar = Agregar
+        ModoAgregar = Agregar
+        InsertFromListado = Agregar
+        ValorDatos = Agregar
+        BorrarDatosYEstablecerModoNuevo = Agregar
+        ImportarDatosModal = Agregar
+        Entrar = Agregar
+        Normal = Agregar
+        PantallaNueva = Agregar
+        Tematico = Agregar
+        Dialogo = Agregar
+        Catalogo = Agregar
+        General = Agregar
+        AppParams = Agregar
+        Changes = Editar
+        Modificar = Editar
+        Modificacion = Editar
+        modoEditarRegistro = Editar
+        KEditar = Editar
+        ModoEditar = Editar
+        enModoEditar = Editar
+        Edicion = Editar
+        Cambiar = Editar
+        Configuracion = Editar
+        EditarSoloLectura = Editar
+        Expandido = Editar
+        Busqueda = Buscar
+        consultar = Buscar
+        Cerrar = Visualizar
+        Consulta = Visualizar
+        modoVisualizarRegistro = Visualizar
+        KVisualizar = Visualizar
+        enModoVisualizar = Visualizar
+        Visualizacion = Visualizar
+        SoloVisualizacion = Visualizar
+        SoloLectura = Visualizar
+        ModoOnlyLectura = Visualizar
+        VerSoloLectura = Visualizar
+        Vista = Visualizar
+        Bloqueado = Visualizar
+        PREVISUALIZAR = Visualizar
+        Informacion = Visualizar
+        AbmView = Visualizar
+        Actualizar = Visualizar
+        Login = Visualizar
+        PantallaReportes = Visualizar
+        VerAuditoria = Visualizar
     End Enum
 
     ''' <summary>
@@ -470,7 +533,7 @@ Public Interface IBackgroundSkinBase
     ''' </summary>
     Sub LlevarTextoTitulo(ByVal control As Control, _
                         ByVal strTexto As String, _
-                        ByVal bEsRequerido As Boolean)
+                        Optional ByVal bEsRequerido As Boolean = False)
 
     ''' <summary>
     ''' En la pantalla tiene que llevar el texto obtenido de los recursos de traducción (IDIOMA)

@@ -119,6 +119,10 @@ Public Class ClickOutsideControlOLD
 	Private _ctrlTarget As Control
 	Private _excludeArea As Rectangle
 
+	Public Sub New(ByVal ctrlTarget As Control)
+		_ctrlTarget = ctrlTarget
+	End Sub
+
 	''' <summary>
 	''' Low-level mouse hook: with thread id 0 it sees mouse input for the whole desktop.
 	''' </summary>

@@ -41,11 +41,24 @@ Public Class GTCalendarioBox
         Grande = 1
         Medio = 2
         MesYDia = 3
+        ''' <summary>
+        ''' Names the callers also use: MoreOneCalendar (the desktop's several months) is Grande,
+        ''' FechaCortoInvertido (day, then month name) is MesYDia.
+        ''' </summary>
+        MoreOneCalendar = Grande
+        FechaCortoInvertido = MesYDia
     End Enum
     Public Enum enActualCalendarioVista
         Diaria = 1
         Semanal = 2
         Meses = 3
+        ''' <summary>
+        ''' Names the callers also use for the same three views.
+        ''' </summary>
+        Dia = Diaria
+        Dias = Diaria
+        Semana = Semanal
+        Mes = Meses
     End Enum
 #End Region
 

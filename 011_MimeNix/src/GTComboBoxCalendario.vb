@@ -175,7 +175,7 @@ Public Class GTComboBoxCalendario
                 Select Case e.KeyCode
                     Case Keys.Tab
                         ManejarSwitchDropDown(True)
-                        FocusControlePrevia(Me)
+                        AyudaControles.FocusControlePrevia(Me)
                 End Select
         End Select
 
@@ -428,6 +428,18 @@ Public Class GTComboBoxCalendario
         ''' FachaUltimo makes it the end, keeping its partner on or before it.
         ''' </summary>
         FachaUltimo = 2
+        ''' <summary>
+        ''' Names the callers also use: None, Ninguno, CalendarioSinRelacion and ENIGUAL are Nada;
+        ''' CalendarioInicial and Inicial are FechaInicial; CalendarioUltimo and Ultimo are FachaUltimo.
+        ''' </summary>
+        None = Nada
+        Ninguno = Nada
+        CalendarioSinRelacion = Nada
+        ENIGUAL = Nada
+        CalendarioInicial = FechaInicial
+        Inicial = FechaInicial
+        CalendarioUltimo = FachaUltimo
+        Ultimo = FachaUltimo
     End Enum
 
     Public Property CalendarioRelacionado() As GTComboBoxCalendario

@@ -30,6 +30,10 @@ Public Class GTToolTipEntidadDetalladoPorDia
         Banco = 1
         Caja = 2
         Ambos = 3
+        ''' <summary>
+        ''' The remaining balance (column Remanente) covers bank and cash: the same list as Ambos.
+        ''' </summary>
+        Remanente = Ambos
     End Enum
 
     'NOTA: No son Readonly su valor tienen que poder cambiar

@@ -28,6 +28,19 @@ Public MustInherit Class CampoValidacionBase
         ComboBoxEsribir = 25
         Botone = 30
         ImageView = 31
+        ' Tipos que frmBase distingue al recoger el ChangeLog y que ninguna clase de validación
+        ' de este proyecto crea.
+        GTCalendarioBox = 40
+        GTCalendarioBoxExtendido = 41
+        GTComboBoxCheckBinario = 42
+        GTTextBoxNumericoCantidadConUMCombo = 43
+        UltraTextEditor = 44
+        ' Otros nombres de los mismos tipos, con el nombre del control GT.
+        GTTextBox = TextBox
+        GTComboBoxCheck = ComboBoxCheck
+        GTComboBoxDropDownList = ComboBoxDropDownList
+        GTComboBoxIcono = ComboBoxIcono
+        GTComboBoxCalendario = ComboBoxCalendario
     End Enum
 
 
@@ -36,6 +49,51 @@ Public MustInherit Class CampoValidacionBase
         IntegersOnly = 2
         DoublesOnly = 3
         Moneda = 4
+        ' Otros nombres de los mismos tipos, como los usan las pantallas. Que el campo sea
+        ' requerido y su largo máximo se pasan aparte (bIsRequired, iMaxLength).
+        NoNulo = AllCharaceters
+        Requerido = AllCharaceters
+        RequeridoTexto = AllCharaceters
+        Obligatorio = AllCharaceters
+        Obligatoria = AllCharaceters
+        ObligatorioYLongitud = AllCharaceters
+        CampoRequerido_EmptyTrim = AllCharaceters
+        validaSoloRequerido = AllCharaceters
+        Texto = AllCharaceters
+        TextoNoNulo = AllCharaceters
+        TextoValido = AllCharaceters
+        TextoLibre = AllCharaceters
+        CampoTextoLibre = AllCharaceters
+        TextoSimpleConNumeros = AllCharaceters
+        SoloTextoContenido = AllCharaceters
+        ValidacionCampoTexto = AllCharaceters
+        enVTexto = AllCharaceters
+        Cualquier = AllCharaceters
+        Manual = AllCharaceters
+        alfanumerica = AllCharaceters
+        AlphaNumerico = AllCharaceters
+        AlfabeticoNumerico = AllCharaceters
+        Estandard = AllCharaceters
+        sCadEstandard = AllCharaceters
+        STANDARD = AllCharaceters
+        Basico = AllCharaceters
+        leve = AllCharaceters
+        StringToUpper = AllCharaceters
+        SoloTrim = AllCharaceters
+        porLongitud = AllCharaceters
+        ValidarLargo = AllCharaceters
+        Entero = IntegersOnly
+        Numerico = IntegersOnly
+        [Decimal] = DoublesOnly
+        Float = DoublesOnly
+        NUMERICO_DOUBLE = DoublesOnly
+        NumeroReal = DoublesOnly
+        TextoNumeroPositivoConDecimales = DoublesOnly
+        ' Moneda es el único tipo que acepta el signo menos.
+        DoubleConSigno = Moneda
+        Saldo = Moneda
+        CampoImporte = Moneda
+        Porcentaje = Moneda
     End Enum
 
 #Region " Atributos Privadas "

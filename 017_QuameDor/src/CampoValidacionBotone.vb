@@ -17,7 +17,7 @@ Public Class CampoValidacionBotone
 
     End Sub
 
-    Private Sub InitializeValidacion(ByVal owner As ICampoValidacion, _
+    Private Overloads Sub InitializeValidacion(ByVal owner As ICampoValidacion, _
                                     ByVal errProveedor As ErrorProvider, _
                                     ByVal btnTarget As GTBoton, _
                                     ByVal iIDIdiomaCampoNombre As Integer)

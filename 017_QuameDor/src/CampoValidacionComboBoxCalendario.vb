@@ -19,7 +19,7 @@ Public Class CampoValidacionComboBoxCalendario
         Me.InitializeValidacion(owner, errProveedor, ctrlTarget, iIDIdiomaCampoNombre)
     End Sub
 
-    Private Sub InitializeValidacion(ByVal owner As ICampoValidacion, _
+    Private Overloads Sub InitializeValidacion(ByVal owner As ICampoValidacion, _
                     ByVal errProveedor As ErrorProvider, _
                     ByVal ctrlTarget As GTComboBoxCalendario, _
                     ByVal iIDIdiomaCampoNombre As Integer)

@@ -23,7 +23,7 @@ Public Class CampoValidacionListBoxCheck
         InitializeValidacion(owner, errProveedor, validacionTipo, clbTarget, iIDIdiomaCampoNombre, bIsRequired)
     End Sub
 
-    Private Sub InitializeValidacion( _
+    Private Overloads Sub InitializeValidacion( _
             ByVal owner As ICampoValidacion, _
             ByVal errProveedor As System.Windows.Forms.ErrorProvider, _
             ByVal validacionTipo As enValidacionTipo, _

@@ -30,7 +30,7 @@ Public Class CampoValidacionTextBox
         InitializeValidacion(owner, errProveedor, validacionTipo, txtTarget, iIDIdiomaCampoNombre, strCampoNombre, bIsRequired, iMaxLength, -1)
     End Sub
 
-    Private Sub InitializeValidacion(ByVal owner As ICampoValidacion, ByVal errProveedor As System.Windows.Forms.ErrorProvider, ByVal validacionTipo As enValidacionTipo, ByVal txtTarget As GTTextBox, ByVal iIDIdiomaCampoNombre As Integer, ByVal strCampoNombre As String, ByVal bIsRequired As Boolean, ByVal iMaxLength As Integer, ByVal iMinLength As Integer)
+    Private Overloads Sub InitializeValidacion(ByVal owner As ICampoValidacion, ByVal errProveedor As System.Windows.Forms.ErrorProvider, ByVal validacionTipo As enValidacionTipo, ByVal txtTarget As GTTextBox, ByVal iIDIdiomaCampoNombre As Integer, ByVal strCampoNombre As String, ByVal bIsRequired As Boolean, ByVal iMaxLength As Integer, ByVal iMinLength As Integer)
 
         ' The text at construction becomes the original value that EsCampoCambiar compares
         ' against.

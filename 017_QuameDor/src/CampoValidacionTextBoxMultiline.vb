@@ -31,7 +31,7 @@ Public Class CampoValidacionTextBoxMultiline
         InitializeValidacion(owner, errProveedor, validacionTipo, txtTarget, iIDIdiomaCampoNombre, bIsRequired, iMaxLength, iMinLength)
     End Sub
 
-    Private Sub InitializeValidacion(ByVal owner As ICampoValidacion, ByVal errProveedor As System.Windows.Forms.ErrorProvider, ByVal validacionTipo As enValidacionTipo, ByVal txtTarget As GTTextBoxMultiline, ByVal iIDIdiomaCampoNombre As Integer, ByVal bIsRequired As Boolean, ByVal iMaxLength As Integer, ByVal iMinLength As Integer)
+    Private Overloads Sub InitializeValidacion(ByVal owner As ICampoValidacion, ByVal errProveedor As System.Windows.Forms.ErrorProvider, ByVal validacionTipo As enValidacionTipo, ByVal txtTarget As GTTextBoxMultiline, ByVal iIDIdiomaCampoNombre As Integer, ByVal bIsRequired As Boolean, ByVal iMaxLength As Integer, ByVal iMinLength As Integer)
 
         ' The text at construction becomes the original value for EsCampoCambiar.
         InitializeValidacion(owner, errProveedor, enCampoTipo.TextBoxMultiLine, validacionTipo, txtTarget, iIDIdiomaCampoNombre, String.Empty, bIsRequired, iMaxLength, iMinLength, txtTarget.Text)

@@ -17,7 +17,7 @@ Public Class CampoValidacionUltraCheckEditor
         InitializeValidacion(owner, errProveedor, uceTarget, iIDIdiomaCampoNombre)
     End Sub
 
-    Private Sub InitializeValidacion(ByVal owner As ICampoValidacion, ByVal errProveedor As System.Windows.Forms.ErrorProvider, ByVal uceTarget As UltraCheckEditor, ByVal iIDIdiomaCampoNombre As Integer)
+    Private Overloads Sub InitializeValidacion(ByVal owner As ICampoValidacion, ByVal errProveedor As System.Windows.Forms.ErrorProvider, ByVal uceTarget As UltraCheckEditor, ByVal iIDIdiomaCampoNombre As Integer)
 
         ' Always AllCharaceters and never required. The Checked state at construction is the
         ' original value.

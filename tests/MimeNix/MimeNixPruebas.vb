@@ -1,0 +1,142 @@
+Imports System.Drawing
+Imports System.Runtime.InteropServices
+Imports System.Windows.Forms
+Imports MimeNix
+Imports RalvoNia
+Imports Xunit
+
+''' <summary>
+''' GTListBoxCheck and GTComboBoxCheck report the items the user ticked. The mouse is driven at
+''' the X server (XTest), as a user's clicks. Needs a display (xvfb-run) and libXtst.
+''' </summary>
+Public Class MimeNixPruebas
+
+#Region " Raton "
+
+    <DllImport("libX11.so.6")>
+    Private Shared Function XOpenDisplay(ByVal strNombre As IntPtr) As IntPtr
+    End Function
+    <DllImport("libX11.so.6")>
+    Private Shared Function XFlush(ByVal display As IntPtr) As Integer
+    End Function
+    <DllImport("libX11.so.6")>
+    Private Shared Function XCloseDisplay(ByVal display As IntPtr) As Integer
+    End Function
+    <DllImport("libXtst.so.6")>
+    Private Shared Function XTestFakeMotionEvent(ByVal display As IntPtr, ByVal intPantalla As Integer, ByVal intX As Integer, ByVal intY As Integer, ByVal lngRetraso As UIntPtr) As Integer
+    End Function
+    <DllImport("libXtst.so.6")>
+    Private Shared Function XTestFakeButtonEvent(ByVal display As IntPtr, ByVal intBoton As UInteger, ByVal intPulsado As Integer, ByVal lngRetraso As UIntPtr) As Integer
+    End Function
+
+    ''' <summary>
+    ''' A left click in the middle of the control, then the events are let through.
+    ''' </summary>
+    Private Shared Sub Clic(ByVal ctrl As Control)
+        Dim pt As Point = ctrl.PointToScreen(New Point(ctrl.Width \ 2, ctrl.Height \ 2))
+        Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
+        Assert.NotEqual(IntPtr.Zero, display)
+        XTestFakeMotionEvent(display, -1, pt.X, pt.Y, UIntPtr.Zero)
+        XTestFakeButtonEvent(display, 1, 1, UIntPtr.Zero)
+        XTestFakeButtonEvent(display, 1, 0, UIntPtr.Zero)
+        XFlush(display)
+        XCloseDisplay(display)
+        Esperar(300)
+    End Sub
+
+    Private Shared Sub Esperar(ByVal intMs As Integer)
+        Dim dtFin As Date = Date.Now.AddMilliseconds(intMs)
+        While Date.Now < dtFin
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' The check boxes of a list's shown rows, top to bottom.
+    ''' </summary>
+    Private Shared Function Filas(ByVal lista As Control) As List(Of CheckBox)
+        Return lista.Controls.OfType(Of CheckBox)().Where(Function(c) c.Visible).OrderBy(Function(c) c.Top).ToList()
+    End Function
+
+    Private Shared Function NuevoFormulario() As Form
+        Dim frm As New Form()
+        frm.FormBorderStyle = FormBorderStyle.None
+        frm.StartPosition = FormStartPosition.Manual
+        frm.Location = New Point(0, 0)
+        frm.Size = New Size(400, 300)
+        Return frm
+    End Function
+
+#End Region
+
+    <Fact>
+    Public Sub GTListBoxCheck_DaLosItemsQueElUsuarioMarco()
+        Dim itemAvisado As SimpleItemCheckList = Nothing
+
+        Using frm As Form = NuevoFormulario()
+            Dim lista As New GTListBoxCheck()
+            lista.Location = New Point(10, 10)
+            lista.Width = 250
+            ' As the forms do: the list starts disabled until its screen enables its fields.
+            lista.Enabled = True
+            frm.Controls.Add(lista)
+            lista.BeginUpdate()
+            lista.AgregarItem(-1, "Banco", 1, False)
+            lista.AgregarItem(-1, "Caja", 2, False)
+            lista.AgregarItem(-1, "Cliente", 3, True)
+            lista.AgregarItem(-1, "Proveedor", 4, False)
+            lista.EndUpdate()
+            AddHandler lista.OnItemCheck, Sub(sender As GTListBoxCheck, item As SimpleItemCheckList) itemAvisado = item
+            frm.Show()
+            Esperar(300)
+
+            ' The user ticks Caja and Proveedor, and unticks Cliente.
+            Clic(Filas(lista)(1))
+            Clic(Filas(lista)(3))
+            Clic(Filas(lista)(2))
+
+            Assert.Equal(New Integer() {2, 4}, lista.CheckedItemsParaIntegerList.ToArray())
+            Assert.Equal(New String() {"Caja", "Proveedor"}, lista.CheckedItems.Select(Function(i) i.NombreItem).ToArray())
+            Assert.Equal(New Integer() {1, 3}, lista.UncheckedItems.Select(Function(i) i.ItemID).ToArray())
+            Assert.NotNull(itemAvisado)
+            Assert.Equal(3, itemAvisado.ItemID)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GTComboBoxCheck_DaLosItemsQueElUsuarioMarco()
+        Dim lsAvisados As New List(Of Integer)
+
+        Using frm As Form = NuevoFormulario()
+            Dim combo As New GTComboBoxCheck()
+            combo.Location = New Point(10, 10)
+            combo.Width = 250
+            frm.Controls.Add(combo)
+            combo.BeginUpdate()
+            combo.AgregarItem(-1, "Banco", 1, False)
+            combo.AgregarItem(-1, "Caja", 2, False)
+            combo.AgregarItem(-1, "Cliente", 3, False)
+            combo.EndUpdate()
+            AddHandler combo.OnItemCheck, Sub(sender As GTComboBoxCheck, item As SimpleItemCheckList) lsAvisados.Add(item.ItemID)
+            frm.Show()
+            Esperar(300)
+
+            ' The user opens the list with the arrow button, ticks Banco and Cliente, and closes it.
+            Dim lista As GTListBoxCheck = combo.Controls.OfType(Of GTListBoxCheck)().First()
+            Dim boton As GTBoton = combo.Controls.OfType(Of GTBoton)().First()
+            Clic(boton)
+            Assert.True(combo.EsDroppedDown)
+            Clic(Filas(lista)(0))
+            Clic(Filas(lista)(2))
+            Clic(boton)
+            Assert.False(combo.EsDroppedDown)
+
+            Assert.Equal(New Integer() {1, 3}, combo.CheckedItemsComoIdList.ToArray())
+            Assert.Equal(New String() {"Banco", "Cliente"}, combo.CheckedItems.Select(Function(i) i.NombreItem).ToArray())
+            Assert.Equal("[Banco], [Cliente]", combo.Controls.OfType(Of GTHighlightLabel)().First().Text)
+            Assert.Equal(New Integer() {1, 3}, lsAvisados.ToArray())
+        End Using
+    End Sub
+
+End Class
