@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 
 Public Class AyudaPantalla
     Public Shared Function MostrarMensajeModal(ByVal owner As System.Windows.Forms.IWin32Window, ByVal strTitulo As String, ByVal strMesaje As String, _
-                                                   ByVal msgBoxTipo As frmMsgBox.enMsgBoxTipo, ByVal msgBoxBotones As frmMsgBox.enMsgBoxBotones, _
+                                                   ByVal msgBoxTipo As frmMsgBox.enMsgBoxTipo, Optional ByVal msgBoxBotones As frmMsgBox.enMsgBoxBotones = frmMsgBox.enMsgBoxBotones.OK, _
                                                    Optional ByVal strButonCancelarTexto As String = "", Optional ByVal strButonSiTexto As String = "", Optional ByVal strButonNoTexto As String = "") As enResultadoDePantalla
         Dim frmMsg As frmMsgBox = Nothing
         Dim resultadoDePantalla As enResultadoDePantalla = enResultadoDePantalla.Cancel

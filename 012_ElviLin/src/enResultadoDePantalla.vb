@@ -10,4 +10,18 @@ Public Enum enResultadoDePantalla
     OK = 5
     Cancel = 6
     OKATodo = 7
+    ' Otros nombres con los que los plug-ins leen los mismos resultados: una pantalla aceptada
+    ' devuelve OK y una pregunta contestada con Si devuelve Si.
+    Aceptar = OK
+    Aceptado = OK
+    AceptarCerrar = OK
+    Agregado = OK
+    Cambiado = OK
+    Confirmado = OK
+    Guardo = OK
+    Sucess = OK
+    ClickBotonConfirmar = OK
+    ClickBotonSi = Si
+    Borrar = Si
+    UperPantalla = Si
 End Enum

@@ -1,4 +1,4 @@
-Imports DorraVik.IBackgroundSkinBase
+Imports enModoPantalla = DorraVik.IBackgroundSkinBase.enModoPantalla
 Imports QuameDor
 Imports MitaVo.SoporteDeIdiomas
 Imports RalvoNia.AyudaGeneral

@@ -602,13 +602,13 @@ Public Class frmApunteBuscarVisualizar
             rowSend(1) = ObtenerIconoParaEntidad(rEntidadDestino.EntidadDestino, SistemaPreferencias.UsuarioConectado.AlturaDeLaFila, 2)
             ' Entidad destino (para el order by)
             Select Case rEntidadDestino.EntidadDestino.IdentidadTipo
-                Case enTipoIdentidad.enTipoIdentidadCliente
+                Case enDBEntidadTipo.Cliente
                     ' Clients sort before suppliers and keep their sequence order inside each
                     ' group. For example, sequence 7 gives 1007 for a client and 2007 for a
                     ' supplier. For any other identity type the variable is not reset, so the row
                     ' gets the value left by the previous apunte, or -1 for the first one.
                     iEntidadOrden = 1000 + rEntidadDestino.EntidadDestino.SecuenciaEntidad
-                Case enTipoIdentidad.enTipoIdentidadProveedor
+                Case enDBEntidadTipo.Proveedor
                     iEntidadOrden = 2000 + rEntidadDestino.EntidadDestino.SecuenciaEntidad
             End Select
             ' Icono Estatus

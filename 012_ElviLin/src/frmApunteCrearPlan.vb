@@ -510,7 +510,7 @@ Public Class frmApunteCrearPlan
 
         ' Only an OK result keeps the created plan. Any other result closes this form and returns
         ' False.
-        If pantallaPlanificarAgregaEditar.ResultadoDePantalla = CysaTo.enResultadoDePantalla.OK Then
+        If pantallaPlanificarAgregaEditar.ResultadoDePantalla = enResultadoDePantalla.OK Then
             Me.EstaActualizadoLog = pantallaPlanificarAgregaEditar.EstaActualizadoLog
             Me._plan = pantallaPlanificarAgregaEditar.Plan
         Else

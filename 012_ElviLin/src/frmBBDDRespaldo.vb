@@ -1238,6 +1238,24 @@ Public Class frmBBDDRespaldo
 
         End Sub
 
+
+        ''' <summary>
+        ''' Entrada del hilo: escribe el respaldo, deja el resultado en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Overrides Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Me.ManejarSalvarRespaldoADisco()
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
     End Class
 
     ''' <summary>
@@ -1312,6 +1330,24 @@ Public Class frmBBDDRespaldo
             End Get
         End Property
 
+
+        ''' <summary>
+        ''' Entrada del hilo: lee los juegos de respaldo del archivo y cierra la pantalla de espera.
+        ''' </summary>
+        Public Overrides Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Me._lsBackups = Me.ObtenerBackupSets()
+            MyBase.BaseThreadExitoso = True
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
     End Class
 
 #End Region

@@ -535,6 +535,24 @@ Public Class frmBBDDRestauracion
                 Return _bCerrarSistema
             End Get
         End Property
+
+        ''' <summary>
+        ''' Entrada del hilo: restaura el juego de respaldo elegido, deja el resultado en BaseThread
+        ''' y cierra la pantalla de espera.
+        ''' </summary>
+        Public Overrides Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Me.ManejarRestaurarBBDD()
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
     End Class
 #End Region
 

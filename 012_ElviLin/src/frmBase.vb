@@ -288,7 +288,7 @@ Public Class frmBase
     ''' <summary>
     ''' Also sets Text, and hands the painter the plain value without any dirty star.
     ''' </summary>
-    Public Property Header() As String Implements IBackgroundSkinBase.Header
+    Public Property Header() As String
         Get
             Return _strHeader
         End Get
@@ -301,7 +301,7 @@ Public Class frmBase
             End If
         End Set
     End Property
-    Public Property HeaderImage() As Image Implements IBackgroundSkinBase.HeaderImage
+    Public Property HeaderImage() As Image
         Get
             Return _imgHeader
         End Get
@@ -313,7 +313,7 @@ Public Class frmBase
             End If
         End Set
     End Property
-    Public Property PermiteCambiarTamano() As Boolean Implements IBackgroundSkinBase.PermiteCambiarTamano
+    Public Property PermiteCambiarTamano() As Boolean
         Get
             Return _bPermiteCambiarTamano
         End Get
@@ -325,7 +325,7 @@ Public Class frmBase
             End If
         End Set
     End Property
-    Public Property PermiteCerrar() As Boolean Implements IBackgroundSkinBase.PermiteCerrar
+    Public Property PermiteCerrar() As Boolean
         Get
             Return _bPermiteCerrar
         End Get
@@ -337,7 +337,7 @@ Public Class frmBase
             End If
         End Set
     End Property
-    Public Property EstaActualizadoLog() As Boolean Implements IPantallaStandard.EstaActualizadoLog
+    Public Property EstaActualizadoLog() As Boolean
         Get
             Return _bEstaActualizadoLog
         End Get
@@ -918,7 +918,7 @@ Public Class frmBase
 
 #Region "Validaciones Basicas: ICampoValidacion y Pantalla en si"
 
-    Public ReadOnly Property ResultadoDePantalla() As enResultadoDePantalla
+    Public ReadOnly Property ResultadoDePantalla() As enResultadoDePantalla Implements IPantallaStandard.ResultadoDePantalla
         Get
             Return _resultadoDePantalla
         End Get

@@ -47,6 +47,37 @@ Public Class frmCamposDeUsuariosAgregarEditarVisualizar
 
 #End Region
 
+#Region "Enumerados"
+
+    ''' <summary>
+    ''' Ids de los textos de idioma (SoporteDeIdiomas.TomarTexto) de esta pantalla. Los campos
+    ''' comunes usan los ids de las demas pantallas (12014 notas, 12015 nombre) y los errores al
+    ''' guardar los generales (16006 agregar, 16007 editar); los propios siguen la serie 22xxx/23xxx
+    ''' de los campos de usuarios (222xx cabeceras, 224xx titulos, 236xx mensajes).
+    ''' </summary>
+    Private Enum enIdiomaTextos
+        Notas = 12014
+        Nombre = 12015
+        Msg_Error_En_Agregar_Dato = 16006
+        Msg_Error_En_Editar_Dato = 16007
+        CamposDeUsuariosAgregar = 22200
+        CamposDeUsuariosEditar = 22201
+        Logs = 22204
+        EsRequerido = 22400
+        Msg_Ya_Existe_Campo_Usuario = 23600
+    End Enum
+
+    ''' <summary>
+    ''' Longitudes maximas para la validacion: las de las columnas Nombre (NVARCHAR(50)) y Notas
+    ''' (NVARCHAR(250)) de las tablas UsuarioCampos*Master.
+    ''' </summary>
+    Private Enum enLongitudesParaValidacion
+        Nombre = 50
+        Comentarios = 250
+    End Enum
+
+#End Region
+
 #Region "Constructores"
 
     ''' <summary>

@@ -60,7 +60,7 @@ Public Class frmClienteBuscar
         ' 
         ' Busqueda campos de usuario
         '
-        _colClienteCamposDeUsuarios = CysaToSoporte.SoporteCamposDeUsuarios.ObtenerCamposDeUsuariosCliente(AlroVio.SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa, False)
+        _colClienteCamposDeUsuarios = GTAccesoCapaDatosSoporte.SoporteCamposDeUsuarios.ObtenerCamposDeUsuariosCliente(AlroVio.SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa, False)
 
     End Sub
     Private Sub InicializarControlesPresentacionVisual()

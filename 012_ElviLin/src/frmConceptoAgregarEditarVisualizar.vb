@@ -554,7 +554,7 @@ Public Class frmConceptoAgregarEditarVisualizar
         Catch ex As Exception
             'Preparamos el error 
             strMensajeError = Environment.NewLine & Environment.NewLine & DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-            MyBase.AyudaPantalla.MostrarMensajeModal(Me, Me.Header, SoporteDeIdiomas.TomarTextoConArgs(16006, strMensajeError), frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.OK)
+            AyudaPantalla.MostrarMensajeModal(Me, Me.Header, SoporteDeIdiomas.TomarTextoConArgs(16006, strMensajeError), frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.OK)
             bAceptar = False
         End Try
 
@@ -585,7 +585,7 @@ Public Class frmConceptoAgregarEditarVisualizar
             Catch ex As Exception
                 'Preparamos el error 
                 strMensajeError = Environment.NewLine & Environment.NewLine & DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-                MyBase.AyudaPantalla.MostrarMensajeModal(Me, Me.Header, SoporteDeIdiomas.TomarTextoConArgs(16007, strMensajeError), frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.OK)
+                AyudaPantalla.MostrarMensajeModal(Me, Me.Header, SoporteDeIdiomas.TomarTextoConArgs(16007, strMensajeError), frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.OK)
                 bAceptar = False
             End Try
         Else

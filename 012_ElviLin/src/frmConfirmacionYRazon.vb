@@ -18,6 +18,9 @@ Public Class frmConfirmacionYRazon
         Information = 1
         Advertencia = 2
         Pregunta = 3
+        ' Nombres con los que el escritorio pide la confirmacion de un borrado.
+        Eliminar = Pregunta
+        EliminacionConLogs = Pregunta
     End Enum
 
 

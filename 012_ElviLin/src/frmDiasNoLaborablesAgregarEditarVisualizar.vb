@@ -1,6 +1,6 @@
 Imports CysaTo.EntityClasses
 Imports DorraVik
-Imports DorraVik.IBackgroundSkinBase
+Imports enModoPantalla = DorraVik.IBackgroundSkinBase.enModoPantalla
 Imports QuameDor
 Imports GTAccesoCapaDatosSoporte
 Imports MimeNix

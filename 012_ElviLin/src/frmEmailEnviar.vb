@@ -474,6 +474,31 @@ Public Class frmEmailEnviar
             _strCuerpoEmail = strCuerpoEmail
             _lsArchivosAdjuntos = lsArchivosAdjuntos
         End Sub
+
+        ''' <summary>
+        ''' Entrada del hilo: envia el correo por el servidor SMTP de las preferencias del sistema,
+        ''' deja el resultado (o el mensaje de error) en BaseThread y cierra la pantalla de espera.
+        ''' </summary>
+        Public Overrides Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Dim strMsjError As String = String.Empty
+            Try
+                MyBase.BaseThreadExitoso = SoporteEmail.EnviarEmails(_from, _lsRecipient, _strAsunto, _strCuerpoEmail, _lsArchivosAdjuntos, strMsjError)
+                MyBase.MsjError = strMsjError
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
     End Class
     Private Function ManejarEnviarEmails() As Boolean
         Dim bOk As Boolean = False

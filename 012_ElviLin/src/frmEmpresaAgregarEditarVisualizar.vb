@@ -502,6 +502,42 @@ Public Class frmEmpresaAgregarEditarVisualizar
 
 #End Region
 
+
+        ''' <summary>
+        ''' Entrada del hilo: lleva los valores a la empresa y, en una sola transaccion, la guarda,
+        ''' reposiciona sus periodos y borra los logs de las opciones desmarcadas. Deja el resultado
+        ''' en BaseThread y cierra la pantalla de espera.
+        ''' </summary>
+        Public Overrides Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Dim trans As CysaTo.HelperClasses.Transaction = Nothing
+            MyBase.BaseThreadExitoso = False
+            If Me.ManejarLlevarEmpresa() Then
+                Try
+                    trans = New CysaTo.HelperClasses.Transaction(System.Data.IsolationLevel.ReadCommitted, "EditarEmpresa")
+                    If Me.ManejarEditarEmpresa(trans) AndAlso Me.ManejarPeriodosReposicionar(trans) AndAlso Me.ManejarEliminacionLogs(trans) Then
+                        trans.Commit()
+                        MyBase.BaseThreadExitoso = True
+                    Else
+                        trans.Rollback()
+                    End If
+                Catch ex As Exception
+                    MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+                    If trans IsNot Nothing Then trans.Rollback()
+                Finally
+                    If trans IsNot Nothing Then trans.Dispose()
+                End Try
+            End If
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
     End Class
 
 #End Region
@@ -1829,7 +1865,7 @@ Public Class frmEmpresaAgregarEditarVisualizar
             entidad = _empresa.Entidad.AddNew()
             entidad.SecuenciaEntidad = 1
             entidad.NombreEntidad = "Banco 1"
-            entidad.IdentidadTipo = enEntidadTipo.Banco
+            entidad.IdentidadTipo = enDBEntidadTipo.Banco
 
             entidad.FechaInicialEntidad = New Date(Date.Today.Year, 1, 1)
             entidad.SaldoInicialEntidad = 0
@@ -1842,7 +1878,7 @@ Public Class frmEmpresaAgregarEditarVisualizar
             entidad = _empresa.Entidad.AddNew()
             entidad.SecuenciaEntidad = 1
             entidad.NombreEntidad = "Caja 1"
-            entidad.IdentidadTipo = enEntidadTipo.Caja
+            entidad.IdentidadTipo = enDBEntidadTipo.Caja
 
             entidad.FechaInicialEntidad = New Date(Date.Today.Year, 1, 1)
             entidad.SaldoInicialEntidad = 0

@@ -540,6 +540,24 @@ Public Class frmEmpresaExportar
             End Try
         End Sub
 
+
+        ''' <summary>
+        ''' Entrada del hilo: exporta la empresa al archivo, deja el resultado en BaseThread y cierra
+        ''' la pantalla de espera.
+        ''' </summary>
+        Public Overrides Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Me.ManejarImportarEmpresa()
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
     End Class
 
 End Class

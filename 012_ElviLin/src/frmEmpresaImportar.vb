@@ -719,6 +719,24 @@ Public Class frmEmpresaImportar
             End Get
         End Property
 
+
+        ''' <summary>
+        ''' Entrada del hilo: lee el archivo exportado, deja el resultado en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Overrides Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Me.ManejarLeerExportarArchivo()
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
     End Class
 
     Private Class ThreadImportarEmpresa
@@ -761,6 +779,24 @@ Public Class frmEmpresaImportar
             End Try
         End Sub
 
+
+        ''' <summary>
+        ''' Entrada del hilo: importa la empresa leida, deja el resultado en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Overrides Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Me.ManejarImportarEmpresa()
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
     End Class
 
 #End Region 'Threaded Proccess

@@ -15,6 +15,10 @@ Public Class frmEmpresaSelecionandaCambiar
     Public Enum enPantallaAccione
         Selecionada = 1
         Cambiar = 2
+        ' Nombres con los que la aplicacion abre la pantalla: al entrar se elige la empresa y
+        ' desde la cinta se cambia.
+        empresaCambiar = Selecionada
+        PEMP_CEMP = Cambiar
     End Enum
 #End Region
 #Region "Variables Locales"

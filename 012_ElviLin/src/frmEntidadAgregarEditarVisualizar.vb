@@ -15,7 +15,7 @@ Imports MimeNix
 Imports DorraVik
 Imports DorraVik.ODibujarAparienciaGraficaBase
 Imports QuameDor
-Imports QuameDor.ICampoValidacion
+Imports ICampoValidacion = QuameDor.ICampoValidacion
 Imports AlroVio
 Imports AlroVio.SistemaPreferencias
 Imports TelsaTra

@@ -16,7 +16,7 @@ Imports CysaTo.RelationClasses
 Imports GTAccesoCapaDatosSoporte
 
 Imports DorraVik
-Imports DorraVik.IBackgroundSkinBase
+Imports enModoPantalla = DorraVik.IBackgroundSkinBase.enModoPantalla
 
 Imports GTAyudaDeIconos.IconoParaGrid
 Imports RalvoNia

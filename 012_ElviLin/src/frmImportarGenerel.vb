@@ -535,7 +535,7 @@ Public Class frmImportarGenerel
         Dim bResult As Boolean = True
         Dim iEmpresaId As Integer = -1
         Dim lsFileRow As List(Of List(Of String)) = Nothing
-        Dim enrespuesta As RalvoNia.enResultadoDePantalla = RalvoNia.enResultadoDePantalla.Nada
+        Dim enrespuesta As enResultadoDePantalla = enResultadoDePantalla.Nada
         Dim strRespuesta As String = String.Empty
         iEmpresaId = AlroVio.SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa
         lsFileRow = Nothing
@@ -1076,7 +1076,7 @@ Public Class frmImportarGenerel
         Dim lsProveedorNombreImportar As List(Of String) = Nothing
         Dim lsProveedorNifImportar As List(Of String) = Nothing
         Dim lsProveedorCodigoImportar As List(Of String) = Nothing
-        Dim enrespuesta As RalvoNia.enResultadoDePantalla = RalvoNia.enResultadoDePantalla.Cancel
+        Dim enrespuesta As enResultadoDePantalla = enResultadoDePantalla.Cancel
         Dim strMsj As String = String.Empty
         Dim strMsgError As String = String.Empty
 
@@ -1127,11 +1127,11 @@ Public Class frmImportarGenerel
                         enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strMsj, frmMsgBox.enMsgBoxTipo.Advertencia, frmMsgBox.enMsgBoxBotones.OKATodoOKCancelar, "")
 
                         Select Case enrespuesta
-                            Case RalvoNia.enResultadoDePantalla.OKATodo
+                            Case enResultadoDePantalla.OKATodo
                                 bResultOK = True
-                            Case RalvoNia.enResultadoDePantalla.OK
+                            Case enResultadoDePantalla.OK
 
-                            Case RalvoNia.enResultadoDePantalla.Cancel
+                            Case enResultadoDePantalla.Cancel
                                 bResultMensaje = False
                                 Exit For
                         End Select
@@ -1160,7 +1160,7 @@ Public Class frmImportarGenerel
         Dim bResultValidacionCodigo As Boolean = False
         Dim bResultValidacionumicoValor As Boolean = False
         Dim enClienteParaActuaziar As ClienteEntity = Nothing
-        Dim enrespuesta As RalvoNia.enResultadoDePantalla = RalvoNia.enResultadoDePantalla.Cancel
+        Dim enrespuesta As enResultadoDePantalla = enResultadoDePantalla.Cancel
         Dim strMsj As String = String.Empty
         Dim strVerifymsg As String = String.Empty
         Dim egpa As AlroVio.EmpresaSeleccionada = Nothing
@@ -1323,16 +1323,16 @@ Public Class frmImportarGenerel
                         enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strVerifymsg, frmMsgBox.enMsgBoxTipo.Advertencia, frmMsgBox.enMsgBoxBotones.SiATodoSiNoNoATodoCancelar, "")
 
                         Select Case enrespuesta
-                            Case RalvoNia.enResultadoDePantalla.SiATodo
+                            Case enResultadoDePantalla.SiATodo
                                 bImportarSiATodo = True
-                            Case RalvoNia.enResultadoDePantalla.Si
+                            Case enResultadoDePantalla.Si
 
-                            Case RalvoNia.enResultadoDePantalla.No
+                            Case enResultadoDePantalla.No
                                 bResultValidacionumicoValor = False
-                            Case RalvoNia.enResultadoDePantalla.NoATodo
+                            Case enResultadoDePantalla.NoATodo
                                 bResultValidacionumicoValor = False
                                 bImportarNoATodo = True
-                            Case RalvoNia.enResultadoDePantalla.Cancel
+                            Case enResultadoDePantalla.Cancel
                                 Return False
                         End Select
 
@@ -1349,16 +1349,16 @@ Public Class frmImportarGenerel
                     enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strVerifymsg, frmMsgBox.enMsgBoxTipo.Advertencia, frmMsgBox.enMsgBoxBotones.SiATodoSiNoNoATodoCancelar, "")
 
                     Select Case enrespuesta
-                        Case RalvoNia.enResultadoDePantalla.SiATodo
+                        Case enResultadoDePantalla.SiATodo
                             bActualizarSiATodo = True
-                        Case RalvoNia.enResultadoDePantalla.Si
+                        Case enResultadoDePantalla.Si
 
-                        Case RalvoNia.enResultadoDePantalla.No
+                        Case enResultadoDePantalla.No
                             bResultValidacionumicoValor = False
-                        Case RalvoNia.enResultadoDePantalla.NoATodo
+                        Case enResultadoDePantalla.NoATodo
                             bResultValidacionumicoValor = False
                             bActualizarNoATodo = True
-                        Case RalvoNia.enResultadoDePantalla.Cancel
+                        Case enResultadoDePantalla.Cancel
                             Return False
                     End Select
 
@@ -1389,11 +1389,11 @@ Public Class frmImportarGenerel
                 enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strVerifymsg, frmMsgBox.enMsgBoxTipo.Advertencia, frmMsgBox.enMsgBoxBotones.OKATodoOKCancelar, "")
 
                 Select Case enrespuesta
-                    Case RalvoNia.enResultadoDePantalla.OKATodo
+                    Case enResultadoDePantalla.OKATodo
                         bRechazadoOkATodo = True
-                    Case RalvoNia.enResultadoDePantalla.OK
+                    Case enResultadoDePantalla.OK
 
-                    Case RalvoNia.enResultadoDePantalla.Cancel
+                    Case enResultadoDePantalla.Cancel
                         Return False
                 End Select
 
@@ -1419,7 +1419,7 @@ Public Class frmImportarGenerel
         Dim bResultValidacionNombre As Boolean = False
         Dim bResult As Boolean = False
         Dim bResultValidacionNumericoValor As Boolean = False
-        Dim enrespuesta As RalvoNia.enResultadoDePantalla = RalvoNia.enResultadoDePantalla.Cancel
+        Dim enrespuesta As enResultadoDePantalla = enResultadoDePantalla.Cancel
         Dim strMsj As String = String.Empty
         Dim strVerifymsg As String = String.Empty
         enProveedorParaImportarActualizar = Nothing
@@ -1564,16 +1564,16 @@ Public Class frmImportarGenerel
                         enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strVerifymsg, frmMsgBox.enMsgBoxTipo.Advertencia, frmMsgBox.enMsgBoxBotones.SiATodoSiNoNoATodoCancelar, "")
 
                         Select Case enrespuesta
-                            Case RalvoNia.enResultadoDePantalla.SiATodo
+                            Case enResultadoDePantalla.SiATodo
                                 bImportarSiATodo = True
-                            Case RalvoNia.enResultadoDePantalla.Si
+                            Case enResultadoDePantalla.Si
 
-                            Case RalvoNia.enResultadoDePantalla.No
+                            Case enResultadoDePantalla.No
                                 bResultValidacionNumericoValor = False
-                            Case RalvoNia.enResultadoDePantalla.NoATodo
+                            Case enResultadoDePantalla.NoATodo
                                 bResultValidacionNumericoValor = False
                                 bImportarNoATodo = True
-                            Case RalvoNia.enResultadoDePantalla.Cancel
+                            Case enResultadoDePantalla.Cancel
                                 Return False
                         End Select
 
@@ -1589,16 +1589,16 @@ Public Class frmImportarGenerel
                     enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strVerifymsg, frmMsgBox.enMsgBoxTipo.Advertencia, frmMsgBox.enMsgBoxBotones.SiATodoSiNoNoATodoCancelar, "")
 
                     Select Case enrespuesta
-                        Case RalvoNia.enResultadoDePantalla.SiATodo
+                        Case enResultadoDePantalla.SiATodo
                             bActualizarSiATodo = True
-                        Case RalvoNia.enResultadoDePantalla.Si
+                        Case enResultadoDePantalla.Si
 
-                        Case RalvoNia.enResultadoDePantalla.No
+                        Case enResultadoDePantalla.No
                             bResultValidacionNumericoValor = False
-                        Case RalvoNia.enResultadoDePantalla.NoATodo
+                        Case enResultadoDePantalla.NoATodo
                             bResultValidacionNumericoValor = False
                             bActualizarNoATodo = True
-                        Case RalvoNia.enResultadoDePantalla.Cancel
+                        Case enResultadoDePantalla.Cancel
                             Return False
                     End Select
 
@@ -1626,11 +1626,11 @@ Public Class frmImportarGenerel
                 enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strVerifymsg, frmMsgBox.enMsgBoxTipo.Advertencia, frmMsgBox.enMsgBoxBotones.OKATodoOKCancelar, "")
 
                 Select Case enrespuesta
-                    Case RalvoNia.enResultadoDePantalla.OKATodo
+                    Case enResultadoDePantalla.OKATodo
                         bRechazadoOkATodo = True
-                    Case RalvoNia.enResultadoDePantalla.OK
+                    Case enResultadoDePantalla.OK
 
-                    Case RalvoNia.enResultadoDePantalla.Cancel
+                    Case enResultadoDePantalla.Cancel
                         Return False
                 End Select
 
@@ -1905,7 +1905,7 @@ Public Class frmImportarGenerel
         Dim iClienteIdUnico As Integer = -1
         Dim iIdEntidad As Integer = -1
         Dim enImportacionApunte As ImportacionApunte = Nothing
-        Dim enrespuesta As RalvoNia.enResultadoDePantalla = RalvoNia.enResultadoDePantalla.Cancel
+        Dim enrespuesta As enResultadoDePantalla = enResultadoDePantalla.Cancel
         Dim enEntidadFueAgregadaPorUnApunte As EntidadEntity = Nothing
         Dim strMsj As String = String.Empty
         Dim bImportesNegativo As Boolean = False
@@ -1969,11 +1969,11 @@ Public Class frmImportarGenerel
                         enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strMsj, frmMsgBox.enMsgBoxTipo.Advertencia,
                                                                         frmMsgBox.enMsgBoxBotones.OKATodoOKCancelar, "")
                         Select Case enrespuesta
-                            Case RalvoNia.enResultadoDePantalla.OKATodo
+                            Case enResultadoDePantalla.OKATodo
                                 bResultOkATodo = True
-                            Case RalvoNia.enResultadoDePantalla.OK
+                            Case enResultadoDePantalla.OK
 
-                            Case RalvoNia.enResultadoDePantalla.Cancel
+                            Case enResultadoDePantalla.Cancel
                                 bResult = False
                                 Return False
                         End Select
@@ -1991,18 +1991,18 @@ Public Class frmImportarGenerel
                                     enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strMsj, frmMsgBox.enMsgBoxTipo.Advertencia,
                                                                                     frmMsgBox.enMsgBoxBotones.OKATodoOKCancelar, "")
                                     Select Case enrespuesta
-                                        Case RalvoNia.enResultadoDePantalla.OKATodo
+                                        Case enResultadoDePantalla.OKATodo
                                             bResultOkATodo = True
-                                        Case RalvoNia.enResultadoDePantalla.OK
+                                        Case enResultadoDePantalla.OK
 
-                                        Case RalvoNia.enResultadoDePantalla.Cancel
+                                        Case enResultadoDePantalla.Cancel
 
                                             Return False
                                     End Select
                                 End If
                             End If
 
-                        Case enImportacionApunteTipo.Pago
+                        Case enImportacionApunteTipo.Cobro
                             iClienteIdUnico = SoporteClientes.ObtenerClienteIdPorCodigo(enImportacionApunte.Codigo)
                             If iClienteIdUnico <= 0 Then
                                 bResultValidacion = False
@@ -2012,11 +2012,11 @@ Public Class frmImportarGenerel
                                     enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strMsj, frmMsgBox.enMsgBoxTipo.Advertencia,
                                                                                     frmMsgBox.enMsgBoxBotones.OKATodoOKCancelar, "")
                                     Select Case enrespuesta
-                                        Case RalvoNia.enResultadoDePantalla.OKATodo
+                                        Case enResultadoDePantalla.OKATodo
                                             bResultOkATodo = True
-                                        Case RalvoNia.enResultadoDePantalla.OK
+                                        Case enResultadoDePantalla.OK
 
-                                        Case RalvoNia.enResultadoDePantalla.Cancel
+                                        Case enResultadoDePantalla.Cancel
                                             Return False
                                     End Select
                                 End If
@@ -2073,11 +2073,11 @@ Public Class frmImportarGenerel
                         strMsj = SoporteDeIdiomas.TomarTextoConArgs(37652, {enImportacionApunte.ApunteEstatusTexto, enImportacionApunte.NoFila.ToString}) + System.Environment.NewLine
                         enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strMsj, frmMsgBox.enMsgBoxTipo.Advertencia, frmMsgBox.enMsgBoxBotones.OKATodoOKCancelar, "")
                         Select Case enrespuesta
-                            Case RalvoNia.enResultadoDePantalla.OKATodo
+                            Case enResultadoDePantalla.OKATodo
                                 bResultOkATodo = True
-                            Case RalvoNia.enResultadoDePantalla.OK
+                            Case enResultadoDePantalla.OK
 
-                            Case RalvoNia.enResultadoDePantalla.Cancel
+                            Case enResultadoDePantalla.Cancel
                                 Return False
                         End Select
                     End If
@@ -2167,11 +2167,11 @@ Public Class frmImportarGenerel
                         enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strMsj, frmMsgBox.enMsgBoxTipo.Advertencia,
                                                                         frmMsgBox.enMsgBoxBotones.OKATodoOKCancelar, "")
                         Select Case enrespuesta
-                            Case RalvoNia.enResultadoDePantalla.OKATodo
+                            Case enResultadoDePantalla.OKATodo
                                 bResultOkATodo = True
-                            Case RalvoNia.enResultadoDePantalla.OK
+                            Case enResultadoDePantalla.OK
 
-                            Case RalvoNia.enResultadoDePantalla.Cancel
+                            Case enResultadoDePantalla.Cancel
                                 Return False
                         End Select
                     End If
@@ -2196,11 +2196,11 @@ Public Class frmImportarGenerel
                         enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strMsj, frmMsgBox.enMsgBoxTipo.Advertencia,
                                                                         frmMsgBox.enMsgBoxBotones.OKATodoOKCancelar, "")
                         Select Case enrespuesta
-                            Case RalvoNia.enResultadoDePantalla.OKATodo
+                            Case enResultadoDePantalla.OKATodo
                                 bResultOkATodo = True
-                            Case RalvoNia.enResultadoDePantalla.OK
+                            Case enResultadoDePantalla.OK
 
-                            Case RalvoNia.enResultadoDePantalla.Cancel
+                            Case enResultadoDePantalla.Cancel
                                 Return False
                         End Select
                     End If
@@ -2218,11 +2218,11 @@ Public Class frmImportarGenerel
                         strMsj = SoporteDeIdiomas.TomarTextoConArgs(37645, {ObtenerFechaCorto(enImportacionApunte.Fecha), enImportacionApunte.NoFila.ToString, ObtenerFechaCorto(FechaPrimerDiaActualPeriodo)}) 'La fecha del apunte '{0}' que aparece en el línea '{1}' del archivo es menor que la fecha primera del actual período '{2}'.
                         enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strMsj, frmMsgBox.enMsgBoxTipo.Advertencia, frmMsgBox.enMsgBoxBotones.OKATodoOKCancelar, "")
                         Select Case enrespuesta
-                            Case RalvoNia.enResultadoDePantalla.OKATodo
+                            Case enResultadoDePantalla.OKATodo
                                 bResultOkATodo = True
-                            Case RalvoNia.enResultadoDePantalla.OK
+                            Case enResultadoDePantalla.OK
 
-                            Case RalvoNia.enResultadoDePantalla.Cancel
+                            Case enResultadoDePantalla.Cancel
                                 Return False
                         End Select
                     End If
@@ -2237,11 +2237,11 @@ Public Class frmImportarGenerel
                         strMsj = SoporteDeIdiomas.TomarTextoConArgs(37646, {ObtenerFechaCorto(enImportacionApunte.Fecha), enImportacionApunte.NoFila.ToString, ObtenerFechaCorto(FechaUltimoDiaActualPeriodo)}) 'La fecha del apunte '{0}' que aparece en el línea '{1}' del archivo es mayor que la fecha última del actual período '{2}'.
                         enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strMsj, frmMsgBox.enMsgBoxTipo.Advertencia, frmMsgBox.enMsgBoxBotones.OKATodoOKCancelar, "")
                         Select Case enrespuesta
-                            Case RalvoNia.enResultadoDePantalla.OKATodo
+                            Case enResultadoDePantalla.OKATodo
                                 bResultOkATodo = True
-                            Case RalvoNia.enResultadoDePantalla.OK
+                            Case enResultadoDePantalla.OK
 
-                            Case RalvoNia.enResultadoDePantalla.Cancel
+                            Case enResultadoDePantalla.Cancel
                                 Return False
                         End Select
                     End If
@@ -2261,18 +2261,18 @@ Public Class frmImportarGenerel
 
                         enrespuesta = AyudaPantalla.MostrarMensajeModal(Me, Me.Header, strMsj, frmMsgBox.enMsgBoxTipo.Advertencia, frmMsgBox.enMsgBoxBotones.SiATodoSiNoNoATodoCancelar, "")
                         Select Case enrespuesta
-                            Case RalvoNia.enResultadoDePantalla.SiATodo
+                            Case enResultadoDePantalla.SiATodo
                                 bResultImportarActualizar = True
-                            Case RalvoNia.enResultadoDePantalla.Si
+                            Case enResultadoDePantalla.Si
 
-                            Case RalvoNia.enResultadoDePantalla.No
+                            Case enResultadoDePantalla.No
                                 bResultValidacion = False
-                            Case RalvoNia.enResultadoDePantalla.NoATodo
+                            Case enResultadoDePantalla.NoATodo
                                 bResultValidacion = False
                                 bResultMultiplesConceptos = True
-                            Case RalvoNia.enResultadoDePantalla.OKATodo
+                            Case enResultadoDePantalla.OKATodo
 
-                            Case RalvoNia.enResultadoDePantalla.Cancel
+                            Case enResultadoDePantalla.Cancel
                                 bResult = False
                                 Return False
                         End Select
@@ -2439,7 +2439,7 @@ Public Class frmImportarGenerel
                     Select Case enApunteParaImportar.IdapunteTipo
                         Case enImportacionApunteTipo.Factura
                             changeLogSB.Append("##**n**##".Replace("n", (12023).ToString) + " [" + "##**n**##".Replace("n", (10050).ToString) + "]")    '"Factura"
-                        Case enImportacionApunteTipo.Pago
+                        Case enImportacionApunteTipo.Cobro
                             changeLogSB.Append("##**n**##".Replace("n", (12023).ToString) + " [" + "##**n**##".Replace("n", (10049).ToString) + "]")    ' "Pago"
                     End Select
                     changeLogSB.Append(", " + "##**n**##".Replace("n", (12016).ToString) + " [" + RalvoNia.CalendarioInfo.ObtenerFechaCorto(enApunteParaImportar.FechaApunte) + "]")    '"Fecha"

@@ -4,7 +4,7 @@ Imports QuameDor
 Imports CysaTo
 Imports GTAccesoCapaDatosSoporte
 Imports DorraVik
-Imports DorraVik.IBackgroundSkinBase
+Imports enModoPantalla = DorraVik.IBackgroundSkinBase.enModoPantalla
 Imports AlroVio
 Imports MitaVo
 Imports TelsaTra
@@ -161,6 +161,24 @@ Public Class frmLCCL
                 Return _strCV
             End Get
         End Property
+
+        ''' <summary>
+        ''' Entrada del hilo: pide la activacion al servicio de licencias, deja el resultado en
+        ''' BaseThread y cierra la pantalla de espera.
+        ''' </summary>
+        Public Overrides Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Me.ManejarAL()
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
     End Class
 
 #Region " Creacion de la clase y Destruccion de la misma (New / Dispose) "

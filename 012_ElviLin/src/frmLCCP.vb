@@ -401,7 +401,7 @@ Public Class frmLCCP
             objLCCH = New GTL.GTL
 
             Try
-                objLCCH.ED()
+                objLCCH._B()
             Catch exp As Exception
                 Me.BaseThreadExitoso = False
                 Me.MsjError = SoporteDeIdiomas.TomarTextoConArgs(81605, TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(exp))
@@ -419,7 +419,7 @@ Public Class frmLCCP
                 Lccre.EcrCA(Lccre.enTA.LCCP, Me._strEM, Me._strCP, Me._strFX, strFX)
                 Lccre.EcrDE(strFX, strCP)
 
-                objLCCH.NL(strTA, strDT, strCP, strCV, strCL, strCT, strRN)
+                objLCCH._A(strTA, strDT, strCP, strCV, strCL, strCT, strRN)
 
                 ' Arguments bind by position. The value NL wrote to strCL arrives as strResultado,
                 ' and strRN arrives as strCL.
@@ -510,6 +510,24 @@ Public Class frmLCCP
                 Return Me._strCL
             End Get
         End Property
+
+        ''' <summary>
+        ''' Entrada del hilo: registra el producto en el servicio de licencias, deja el resultado en
+        ''' BaseThread y cierra la pantalla de espera.
+        ''' </summary>
+        Public Overrides Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Me.ManejarAL()
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
     End Class
 
 #End Region

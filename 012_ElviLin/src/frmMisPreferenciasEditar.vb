@@ -3,7 +3,7 @@ Imports RalvoNia
 Imports MimeNix
 Imports QuameDor
 Imports DorraVik
-Imports DorraVik.IBackgroundSkinBase
+Imports enModoPantalla = DorraVik.IBackgroundSkinBase.enModoPantalla
 Imports CysaTo
 Imports CysaTo.EntityClasses
 Imports CysaTo.HelperClasses
@@ -337,7 +337,7 @@ Public Class frmMisPreferenciasEditar
 
         ''actualiza el texto de ejemplo de cada mascara
         For Each oitem In cboMascara.ListItems
-            oitem.LlevarIdiomaIDyNombre(-1, SistemaPreferencias.PresentacionNumeros.GetDoubleAsMoneyString(1234567.123456789, s_simbolo_decimal, i_nro_decimales, s_simbolo_millares, oitem.ItemID, s_simbolo_moneda, b_usar_moneda))
+            oitem.LlevarIdiomaIDyNombre(-1, PresentacionNumeros.GetDoubleAsMoneyString(1234567.123456789, s_simbolo_decimal, i_nro_decimales, s_simbolo_millares, oitem.ItemID, s_simbolo_moneda, b_usar_moneda))
         Next
     End Sub
 
@@ -991,54 +991,54 @@ Public Class frmMisPreferenciasEditar
 
             SoporteUsuarios.EditarUsuario(_usuario, Nothing, Nothing, tr_grabar_pantalla)
 
-            If Me.CampoValidacionCambio(cboIdiomas) Then
+            If Me.CampoValidacionEsCambiar(cboIdiomas) Then
                 _bActualIdiomaCambiar = True
 
             End If
 
-            If Me.CampoValidacionCambio(cboAlturaFilas) Then
+            If Me.CampoValidacionEsCambiar(cboAlturaFilas) Then
                 SoporteConfigUsuario.EditarConfigUsuario(enDBConfigUsuarioMaster.PresentacionVisual_AlturaDeLasFilas, _usuario.Idusuario, Convert.ToString(Me.cboAlturaFilas.SelectedItem.ItemID), tr_grabar_pantalla)
 
                 _bActualPresentacionCambiar = True
             End If
 
-            If Me.CampoValidacionCambio(cboTamanoDeLaFuente) Then
+            If Me.CampoValidacionEsCambiar(cboTamanoDeLaFuente) Then
                 SoporteConfigUsuario.EditarConfigUsuario(enDBConfigUsuarioMaster.PresentacionVisual_TamanoDeLaFuente, _usuario.Idusuario, Convert.ToString(Me.cboTamanoDeLaFuente.SelectedItem.ItemID), tr_grabar_pantalla)
 
                 _bActualPresentacionCambiar = True
             End If
 
-            If Me.CampoValidacionCambio(cboColorRemanenteNegativo) Then
+            If Me.CampoValidacionEsCambiar(cboColorRemanenteNegativo) Then
                 SoporteConfigUsuario.EditarConfigUsuario(enDBConfigUsuarioMaster.AspectoGrafico_ColorParaLosRemanentesNegativos, _usuario.Idusuario, Convert.ToString(Me.cboColorRemanenteNegativo.SelectedItem.ItemID), tr_grabar_pantalla)
                 _bColorParaRemanentesNegativosCambiar = True
             End If
 
-            If Me.CampoValidacionCambio(cboColorDiasNoLaborables) Then
+            If Me.CampoValidacionEsCambiar(cboColorDiasNoLaborables) Then
                 SoporteConfigUsuario.EditarConfigUsuario(enDBConfigUsuarioMaster.AspectoGrafico_ColorParaLosDiasNoLaborables, _usuario.Idusuario, Convert.ToString(Me.cboColorDiasNoLaborables.SelectedItem.ItemID), tr_grabar_pantalla)
                 _bColorParaLosDiasNoLaborablesCambiar = True
             End If
 
-            If Me.CampoValidacionCambio(cboSimboloDecimal) Then
+            If Me.CampoValidacionEsCambiar(cboSimboloDecimal) Then
                 SoporteConfigUsuario.EditarConfigUsuario(enDBConfigUsuarioMaster.AspectoGrafico_SimboloDecimal, _usuario.Idusuario, CStr(cboSimboloDecimal.SelectedItem.ItemTag), tr_grabar_pantalla)
                 _bPresentacionMonedaCambiar = True
             End If
 
-            If Me.CampoValidacionCambio(cboNroDecimales) Then
+            If Me.CampoValidacionEsCambiar(cboNroDecimales) Then
                 SoporteConfigUsuario.EditarConfigUsuario(enDBConfigUsuarioMaster.AspectoGrafico_NumeroDeDecimales, _usuario.Idusuario, Me.cboNroDecimales.SelectedItem.ItemID.ToString, tr_grabar_pantalla)
                 _bPresentacionMonedaCambiar = True
             End If
 
-            If Me.CampoValidacionCambio(cboSimboloMillares) Then
+            If Me.CampoValidacionEsCambiar(cboSimboloMillares) Then
                 SoporteConfigUsuario.EditarConfigUsuario(enDBConfigUsuarioMaster.AspectoGrafico_SimboloSeparadorDeMillares, _usuario.Idusuario, CStr(cboSimboloMillares.SelectedItem.ItemTag), tr_grabar_pantalla)
                 _bPresentacionMonedaCambiar = True
             End If
 
-            If Me.CampoValidacionCambio(cboMascara) Then
+            If Me.CampoValidacionEsCambiar(cboMascara) Then
                 SoporteConfigUsuario.EditarConfigUsuario(enDBConfigUsuarioMaster.AspectoGrafico_Mascara, _usuario.Idusuario, Me.cboMascara.SelectedItem.ItemID.ToString, tr_grabar_pantalla)
                 _bPresentacionMonedaCambiar = True
             End If
 
-            If Me.CampoValidacionCambio(cboUsarSimboloMoneda) Then
+            If Me.CampoValidacionEsCambiar(cboUsarSimboloMoneda) Then
                 SoporteConfigUsuario.EditarConfigUsuario(enDBConfigUsuarioMaster.AspectoGrafico_PresentarMoneda, _usuario.Idusuario, Me.cboUsarSimboloMoneda.SelectedItem.ItemID.ToString, tr_grabar_pantalla)
                 _bPresentacionMonedaCambiar = True
             End If

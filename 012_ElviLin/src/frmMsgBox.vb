@@ -20,6 +20,24 @@ Public Class frmMsgBox
         Pregunta = 2
         Advertencia = 3
         [Error] = 4
+        ' Otros nombres con los que se pide el mismo icono.
+        Informacion = Information
+        IconoInformacion = Information
+        OK = Information
+        Question = Pregunta
+        Confirmar = Pregunta
+        PreguntaEliminar = Pregunta
+        PreguntaYesNo = Pregunta
+        Warning = Advertencia
+        Alerta = Advertencia
+        Aviso = Advertencia
+        Exclamation = Advertencia
+        msgExclamacionOk_CancelOK = Advertencia
+        msgObligatorioOK = Advertencia
+        ErrorFatal = [Error]
+        Critico = [Error]
+        mbError = [Error]
+        msgErrorOK = [Error]
     End Enum
 
     Public Enum enMsgBoxBotones As Integer
@@ -29,6 +47,20 @@ Public Class frmMsgBox
         SiATodoSiNo = 4
         SiNoCancelar = 5
         SiATodoSiNoNoATodoCancelar = 6
+        ' Otros nombres con los que se piden los mismos botones.
+        Aceptar = OK
+        BotonAceptar = OK
+        btnOK = OK
+        msgbotOK = OK
+        mbAceptar = OK
+        Cerrar = OK
+        Nada = OK
+        YesNo = SiNo
+        BotonesSiNo = SiNo
+        btnNo = SiNo
+        msgbotNoYes = SiNo
+        YesNoCancel = SiNoCancelar
+        YesNoCancelar = SiNoCancelar
     End Enum
 
 #End Region
@@ -664,7 +696,7 @@ Public Class frmMsgBox
     ''' <summary>
     ''' Read it after the form closes. Before a choice it returns Cancel.
     ''' </summary>
-    Public ReadOnly Property ResultadoDePantalla() As DorraVik.enResultadoDePantalla Implements DorraVik.IPantallaStandard.ResultadoDePantalla
+    Public ReadOnly Property ResultadoDePantalla() As enResultadoDePantalla Implements IPantallaStandard.ResultadoDePantalla
         Get
             Return _resultadoDePantalla
         End Get

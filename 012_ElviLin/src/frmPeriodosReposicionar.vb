@@ -366,6 +366,31 @@ Public Class frmPeriodosReposicionar
         End Sub
 
 
+        ''' <summary>
+        ''' Entrada del hilo: repone el periodo inicial de la empresa con los datos tomados en el
+        ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Try
+                GTAccesoCapaDatosSoporte.SoporteEmpresas.ReposicionarEmpresaPeriodInicial(_iIDEmpresa, _iIDUsuario, _dtFechaPeriodoInicialEmpressa, _dtFechaPrimerPeriodoPrimerDia, _dtFechaUltimoPeriodoUltimoDia, _bMantenerLogsParaEliminados, _bMantenerLogsParaApuntes, _bMantenerLogsParaPlans, _bMantenerLogsDiaNoLaborables)
+                MyBase.BaseThreadExitoso = True
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
+
     End Class
 
 End Class

@@ -10,7 +10,7 @@ Imports CysaTo.EntityClasses
 Imports AlroVio
 Imports GTAccesoCapaDatosSoporte
 Imports DorraVik
-Imports DorraVik.IBackgroundSkinBase
+Imports enModoPantalla = DorraVik.IBackgroundSkinBase.enModoPantalla
 Imports MitaVo
 
 Partial Public Class frmPlanificacionAgregarEditarVisualizar

@@ -1,5 +1,5 @@
 Imports MitaVo.SoporteDeIdiomas
-Imports DorraVik.IBackgroundSkinBase
+Imports enModoPantalla = DorraVik.IBackgroundSkinBase.enModoPantalla
 Imports MimeNix
 Imports CysaTo
 Imports CysaTo.EntityClasses
@@ -429,11 +429,11 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
             txtApuntesEnPlan.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
 
             CampoValidacionMaxLengthLlevar(txtApuntesEnPlan, -1)
-            CampoValidacionValidacionTipoLlevar(txtApuntesEnPlan, enValidacionTipo.StringToUpper)
+            CampoValidacionValidacionTipoLlevar(txtApuntesEnPlan, CampoValidacionBase.enValidacionTipo.StringToUpper)
         Else
             txtApuntesEnPlan.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
             CampoValidacionMaxLengthLlevar(txtApuntesEnPlan, 15)
-            CampoValidacionValidacionTipoLlevar(txtApuntesEnPlan, enValidacionTipo.Numerico)
+            CampoValidacionValidacionTipoLlevar(txtApuntesEnPlan, CampoValidacionBase.enValidacionTipo.Numerico)
 
 
         End If

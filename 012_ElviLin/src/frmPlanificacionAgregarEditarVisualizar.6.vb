@@ -3,7 +3,7 @@ Imports AlroVio
 Imports RalvoNia.AyudaDeSistema
 Imports AlroVio.SistemaPreferencias
 Imports MimeNix.AparienciaGrafica
-Imports DorraVik.IBackgroundSkinBase
+Imports enModoPantalla = DorraVik.IBackgroundSkinBase.enModoPantalla
 Imports MitaVo.SoporteDeIdiomas
 Imports GTAyudaDeIconos
 

@@ -95,7 +95,6 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
 
         LlevarPlan()
 
-        DescomentarIdDesdeIdViejasPorNuevasNoGuardadas()
 
         If Not _bApuntesColectar Then
             ColectarApuntesParaPlanNuevo()

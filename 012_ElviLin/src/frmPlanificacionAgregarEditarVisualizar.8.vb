@@ -614,6 +614,24 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
             End Try
         End Sub 'ManejarAgregarPlan
 
+        ''' <summary>
+        ''' Entrada del hilo: agrega el plan con ManejarAgregarPlan, que deja el resultado (o el
+        ''' mensaje de error) en BaseThread, y cierra la pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            ManejarAgregarPlan()
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
+
     End Class 'ThreadAgregarPlan
     ''' <summary>
     ''' Thread que se encarga de editar un plan de forma independiente
@@ -752,6 +770,24 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
                 If trans IsNot Nothing Then trans.Dispose()
             End Try
         End Sub 'ManejarEditarPlan
+        ''' <summary>
+        ''' Entrada del hilo: edita el plan con ManejarEditarPlan, que deja el resultado (o el
+        ''' mensaje de error) en BaseThread, y cierra la pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            ManejarEditarPlan()
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
+
     End Class 'ThreadEditarPlan
 #End Region 'Threads Delegados
 

@@ -636,7 +636,7 @@ Public Class frmPlanificacionApuntesVisualizar
         Dim nEstatusNMinima As Integer = -1
         importe = -1
         ugrRow = Nothing
-        Me.ttBase.Hide()
+        Me.ttBase.Hide(Me)
 
         ' Enter, F2 and double-click reach here even though the button is hidden in read-only
         ' mode, so the mode is checked again.

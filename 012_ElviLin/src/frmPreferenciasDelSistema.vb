@@ -408,19 +408,19 @@ Public Class frmPreferenciasDelSistema
         ' Proteccion
         Try
             ' SMTP Server
-            If Me.CampoValidacionGetEsAprobado(Me.txtSMTPServer) Then
+            If Me.CampoValidacionPassedValidacion(Me.txtSMTPServer) Then
                 ' An item is written only when its field passed validation. A field that fails
                 ' keeps its previous stored value while the others are still saved.
                 SoporteConfigSistema.EditarConfigSistemaItem(enDBConfigSistema.SMTPServer, Me.txtSMTPServer.Text.Trim(), trans)
             End If
 
             ' SMTP Puerto
-            If Me.CampoValidacionGetEsAprobado(Me.txtSMTPPuerto) Then
+            If Me.CampoValidacionPassedValidacion(Me.txtSMTPPuerto) Then
                 SoporteConfigSistema.EditarConfigSistemaItem(enDBConfigSistema.SMTPPuerto, Me.txtSMTPPuerto.Text.Trim(), trans)
             End If
 
             ' SMTP Autentificacion
-            If Me.CampoValidacionGetEsAprobado(Me.cboAutentificacion) Then
+            If Me.CampoValidacionPassedValidacion(Me.cboAutentificacion) Then
                 ' This stores the enAutentificacion ItemID as text, which
                 ' InicializarAutentificacion reads back as an SMTPAuthMode. The selection only
                 ' survives a reload if each enAutentificacion value equals the numeric value of
@@ -429,12 +429,12 @@ Public Class frmPreferenciasDelSistema
             End If
 
             ' SMTP Cuenta
-            If Me.CampoValidacionGetEsAprobado(Me.txtSMTPCuenta) Then
+            If Me.CampoValidacionPassedValidacion(Me.txtSMTPCuenta) Then
                 SoporteConfigSistema.EditarConfigSistemaItem(enDBConfigSistema.SMTPCuenta, Me.txtSMTPCuenta.Text.Trim(), trans)
             End If
 
             ' SMTP Contrasena
-            If Me.CampoValidacionGetEsAprobado(Me.txtSMTPContrasena) Then
+            If Me.CampoValidacionPassedValidacion(Me.txtSMTPContrasena) Then
                 ' Trim also removes leading and trailing spaces from the password before it is
                 ' stored.
                 SoporteConfigSistema.EditarConfigSistemaItem(enDBConfigSistema.SMTPContrasena, Me.txtSMTPContrasena.Text.Trim(), trans)

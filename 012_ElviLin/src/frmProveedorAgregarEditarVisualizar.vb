@@ -1,6 +1,6 @@
 Imports MimeNix.MimeNixCampos
 Imports DorraVik.SchemaFuente
-Imports DorraVik.IBackgroundSkinBase
+Imports enModoPantalla = DorraVik.IBackgroundSkinBase.enModoPantalla
 Imports CysaTo.EntityClasses
 Imports CysaTo.HelperClasses
 Imports GTAccesoCapaDatosSoporte.SoporteLogsDeAuditoria

@@ -1,6 +1,6 @@
 #Region " Imports "
 
-Imports DorraVik.IBackgroundSkinBase
+Imports enModoPantalla = DorraVik.IBackgroundSkinBase.enModoPantalla
 Imports MimeNix
 
 Imports RalvoNia.AyudaGeneral.CapturaDeMensajes
@@ -500,6 +500,30 @@ Public Class frmReporteConsolidacionDeTesorerias
 #End Region
 
 #Region "Metodos"
+        ''' <summary>
+        ''' Entrada del hilo: crea el reporte de consolidacion de tesorerias con los datos tomados
+        ''' en el constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Try
+                _reportSlot = GTReportes.ReporteConsolidacionDeEmpresa.CrearReporteConsolidacion(_lsEmpresa, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
+                MyBase.BaseThreadExitoso = True
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
 #End Region
 
 #Region "Propiedades"

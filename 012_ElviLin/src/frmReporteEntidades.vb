@@ -103,6 +103,31 @@ Public Class frmReporteEntidades
                 Return _reportSlot
             End Get
         End Property
+        ''' <summary>
+        ''' Entrada del hilo: crea el reporte sumarial de entidades con los datos tomados en el
+        ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Try
+                _reportSlot = GTReportes.ReporteEntidadesSumarial.CrearReporteEntidadesSumarial(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
+                MyBase.BaseThreadExitoso = True
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
+
     End Class
 
     ''' <summary>
@@ -177,6 +202,31 @@ Public Class frmReporteEntidades
                 Return _reportSlot
             End Get
         End Property
+        ''' <summary>
+        ''' Entrada del hilo: crea el reporte detallado de entidades con los datos tomados en el
+        ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Try
+                _reportSlot = GTReportes.ReporteEntidadesDetallado.CrearReporteEntidadesDetallado(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _vista, _bIncluyeGrafico, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
+                MyBase.BaseThreadExitoso = True
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
+
     End Class
 
     ''' <summary>
@@ -198,6 +248,11 @@ Public Class frmReporteEntidades
         Diarios = 3
         TesoreriaDiaria = 4
         TodoLaTesoreria = 100
+        ''' <summary>
+        ''' Opened from the accounts list rather than the desktop: no desktop view to follow, so the
+        ''' general item (the whole treasury) is selected.
+        ''' </summary>
+        Reporte = TodoLaTesoreria
     End Enum
 
     ''' <summary>

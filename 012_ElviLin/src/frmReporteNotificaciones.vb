@@ -47,8 +47,8 @@ Partial Public Class frmReporteNotificaciones
         InitializeComponent()
 
         ' The mode must be set before InicializarControlesPosicion runs. That method enables the
-        ' combos only in Consulta mode.
-        MyBase.ModoPantalla = IBackgroundSkinBase.enModoPantalla.Consulta
+        ' combos only in General mode.
+        MyBase.ModoPantalla = IBackgroundSkinBase.enModoPantalla.General
         ' Must be stored before InicializarControles, because InicializarPeriodos reads it.
         _lsCheckedItem = lsCheckedItem
 
@@ -126,8 +126,8 @@ Partial Public Class frmReporteNotificaciones
         iDistControles = PantallaControlesIncrHorz
         iCampoIncrementoVert = SchemaFuente.CampoIncrementoVerticalConCabecera
         iBotonoHeight = SchemaFuente.BotoneHeight
-        ' True only in Consulta mode. Any other mode leaves all three combos disabled.
-        bHabilitado = (ModoPantalla = IBackgroundSkinBase.enModoPantalla.Consulta)
+        ' True only in General mode. Any other mode leaves all three combos disabled.
+        bHabilitado = (ModoPantalla = IBackgroundSkinBase.enModoPantalla.General)
 
         Me.cbcPeriodo.Top = iAltoOffset
         Me.cbcPeriodo.Left = iBordeFormulario * 2
@@ -434,6 +434,31 @@ Partial Public Class frmReporteNotificaciones
                 Return _reportSlot
             End Get
         End Property
+
+        ''' <summary>
+        ''' Entrada del hilo: crea el reporte de notificaciones con los datos tomados en el
+        ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Try
+                _reportSlot = GTReportes.ReporteNotificaciones.CrearReporteNotificaciones(_lsPeriodo, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
+                MyBase.BaseThreadExitoso = True
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
 
     End Class
 

@@ -99,6 +99,31 @@ Partial Public Class frmReporteTesoreria
         End Sub
 
 
+        ''' <summary>
+        ''' Entrada del hilo: crea el reporte de prevision de pagos con los datos tomados en el
+        ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Try
+                _reportSlot = GTReportes.ReportePrevisionPagos.CrearReportePrevisionPagos(_dtFechaInicial, _dtFechaUltimo, _lsProveedor, _lsEntidadTipo, _lsEntidad, _lsEstatus, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
+                MyBase.BaseThreadExitoso = True
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
+
 #End Region
 
     End Class
@@ -185,6 +210,31 @@ Partial Public Class frmReporteTesoreria
 
         End Sub
 
+
+        ''' <summary>
+        ''' Entrada del hilo: crea el reporte de prevision de cobros con los datos tomados en el
+        ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Try
+                _reportSlot = GTReportes.ReportePrevisionCobros.CrearReportePrevisionCobros(_dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsEntidadTipo, _lsEntidad, _lsEstatus, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
+                MyBase.BaseThreadExitoso = True
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
 
 #End Region
 
@@ -279,6 +329,31 @@ Partial Public Class frmReporteTesoreria
         End Sub
 
 
+        ''' <summary>
+        ''' Entrada del hilo: crea el reporte de movimientos de tesoreria con los datos tomados en
+        ''' el constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Try
+                _reportSlot = GTReportes.ReporteMovimientoTesoreria.CrearReporteMovimientoTesoreria(_dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _lsEstatus, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
+                MyBase.BaseThreadExitoso = True
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
+
 #End Region
 
     End Class
@@ -358,6 +433,31 @@ Partial Public Class frmReporteTesoreria
             _bEsVertical = bEsVertical
             _bColoresNegativos = bColoresNegativos
         End Sub
+        ''' <summary>
+        ''' Entrada del hilo: crea el reporte de previsiones de tesoreria con los datos tomados en
+        ''' el constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Try
+                _reportSlot = GTReportes.ReportePrevisionTesoreria.CrearReportePrevisionTesoreria(_periodo, _lsEstatus, _vista, _bIncluyeGrafico, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
+                MyBase.BaseThreadExitoso = True
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
+
 #End Region
 
     End Class
@@ -438,6 +538,31 @@ Partial Public Class frmReporteTesoreria
 
         End Sub
 
+
+        ''' <summary>
+        ''' Entrada del hilo: crea el reporte de transferencias, incrementos y decrementos con los
+        ''' datos tomados en el constructor, deja el resultado (o el mensaje de error) en BaseThread
+        ''' y cierra la pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Try
+                _reportSlot = GTReportes.ReporteTransferenciaIncrementoDecremento.CrearReporteTransferenciaIncrementoDecremento(_dtFechaInicial, _dtFechaUltimo, _lsEntidadTipo, _lsEntidad, _lsApunteTipo, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
+                MyBase.BaseThreadExitoso = True
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
 
 #End Region
 
@@ -530,6 +655,31 @@ Partial Public Class frmReporteTesoreria
         End Sub
 
 
+        ''' <summary>
+        ''' Entrada del hilo: crea el reporte de apuntes rechazados con los datos tomados en el
+        ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Try
+                _reportSlot = GTReportes.ReporteApuntesRechazados.CrearReporteApunteRechazado(_dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _lsApunteTipo, _bIncluyeSumarioEntidades, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
+                MyBase.BaseThreadExitoso = True
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
+
 #End Region
 
     End Class
@@ -616,6 +766,31 @@ Partial Public Class frmReporteTesoreria
 
         End Sub
 
+
+        ''' <summary>
+        ''' Entrada del hilo: crea el reporte sumarial de entidades con los datos tomados en el
+        ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Try
+                _reportSlot = GTReportes.ReporteEntidadesSumarial.CrearReporteEntidadesSumarial(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
+                MyBase.BaseThreadExitoso = True
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
 
 #End Region
 
@@ -713,6 +888,31 @@ Partial Public Class frmReporteTesoreria
 
         End Sub
 
+        ''' <summary>
+        ''' Entrada del hilo: crea el reporte detallado de entidades con los datos tomados en el
+        ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
+        ''' pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Try
+                _reportSlot = GTReportes.ReporteEntidadesDetallado.CrearReporteEntidadesDetallado(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _vista, _bIncluyeGrafico, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
+                MyBase.BaseThreadExitoso = True
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
+
 #End Region
 
     End Class
@@ -753,6 +953,10 @@ Partial Public Class frmReporteTesoreria
         ''' numbered from 5 upwards without colliding with it.
         ''' </summary>
         TodoLaTesoreria = 100
+        ''' <summary>
+        ''' The "general" item (text 10037) of the detailed accounts view list: the whole treasury.
+        ''' </summary>
+        General = TodoLaTesoreria
     End Enum
 #End Region
 

@@ -39,6 +39,10 @@ Public Class frmReporteVistaPrevia
         ReporteNotificaciones = 3
         ReporteTesoreria = 4
         ReporteEntidades = 5
+        ''' <summary>
+        ''' Name the alarms plug-in uses when it previews its expired-alarms report.
+        ''' </summary>
+        VistaPrevia = ReporteAlarmas
     End Enum
 
 #End Region ' Enumeradores
@@ -993,6 +997,25 @@ Public Class frmReporteVistaPrevia
                 Return _dicReporteStream
             End Get
         End Property
+
+        ''' <summary>
+        ''' Entrada del hilo: colecta el reporte en los cuatro formatos con
+        ''' ManejarColectartReportesParaEmail, que deja el resultado (o el mensaje de error) en
+        ''' BaseThread, y cierra la pantalla de espera.
+        ''' </summary>
+        Public Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            ManejarColectartReportesParaEmail()
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
+            ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
 
     End Class
 
