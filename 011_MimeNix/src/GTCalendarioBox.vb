@@ -885,11 +885,13 @@ Public Class GTCalendarioBox
     ''' Pins the font size for the layout, so an outside font change keeps only the family name.
     ''' </summary>
     Private Sub _FontChanged(ByVal sender As Object, ByVal e As EventArgs)
+        ' The font is set only when its size or style differs: Mono raises FontChanged again for an
+        ' equal new font, which would never end.
         Select Case _tipoDeCalendario
             Case enTipoDeCalendario.Grande
-                Me.Font = New Font(Me.Font.Name, 9.75, FontStyle.Regular, GraphicsUnit.Point)
+                If Me.Font.Size <> 9.75F Or Me.Font.Style <> FontStyle.Regular Then Me.Font = New Font(Me.Font.Name, 9.75, FontStyle.Regular, GraphicsUnit.Point)
             Case enTipoDeCalendario.Medio, enTipoDeCalendario.MesYDia
-                Me.Font = New Font(Me.Font.Name, 9.0, FontStyle.Regular, GraphicsUnit.Point)
+                If Me.Font.Size <> 9.0F Or Me.Font.Style <> FontStyle.Regular Then Me.Font = New Font(Me.Font.Name, 9.0, FontStyle.Regular, GraphicsUnit.Point)
         End Select
     End Sub
 #End Region

@@ -457,7 +457,8 @@ Namespace Infragistics.Win.UltraWinGrid
         End Function
     End Class
 
-    Public Class ColumnHeader
+    ''' <summary>What every header holds: its column, caption, tooltip, position and appearance.</summary>
+    Public MustInherit Class HeaderBase
         Inherits Infragistics.Shared.SubObjectBase
 
         Friend Sub New(col As UltraGridColumn)
@@ -468,8 +469,17 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property Caption As String
         Public Property ToolTipText As String
         Public Property VisiblePosition As Integer
-        Public Property Height As Integer
         Public Property Appearance As New Appearance()
+    End Class
+
+    Public Class ColumnHeader
+        Inherits HeaderBase
+
+        Friend Sub New(col As UltraGridColumn)
+            MyBase.New(col)
+        End Sub
+
+        Public Property Height As Integer
 
         Public Property VisiblePositionWithinBand As Integer
             Get
@@ -504,7 +514,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property CellAppearance As New Appearance()
         Public Property Format As String
         Public Property Style As ColumnStyle
-        Public Property ValueList As Object
+        Public Property ValueList As IValueList
         Public Property CellActivation As Activation
         Public Property CellClickAction As CellClickAction
         Public Property ButtonDisplayStyle As ButtonDisplayStyle
@@ -544,8 +554,15 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
     End Class
 
+    ''' <summary>A list of choices as a cell reads it.</summary>
+    Public Interface IValueList
+        Function GetValue(index As Integer) As Object
+        Property SelectedItemIndex As Integer
+    End Interface
+
     ''' <summary>The choices a cell can take, shown in a drop-down when the cell is edited.</summary>
     Public Class ValueList
+        Implements IValueList
         Public Sub New()
         End Sub
 
@@ -556,12 +573,12 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property Key As String
         Public ReadOnly Property ValueListItems As New ValueListItemsCollection()
         Public Property Appearance As New Appearance()
-        Public Property SelectedItemIndex As Integer = -1
+        Public Property SelectedItemIndex As Integer = -1 Implements IValueList.SelectedItemIndex
         Public Property DisplayStyle As ValueListDisplayStyle
         Public Property SortStyle As Integer
         Public Property ItemHeight As Integer
 
-        Public Function GetValue(index As Integer) As Object
+        Public Function GetValue(index As Integer) As Object Implements IValueList.GetValue
             If index < 0 OrElse index >= ValueListItems.Count Then Return Nothing
             Return ValueListItems(index).DataValue
         End Function

@@ -188,14 +188,14 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
-        Private _valueList As Object
+        Private _valueList As IValueList
 
         ''' <summary>The cell's own value list, else the column's.</summary>
-        Public Property ValueList As Object
+        Public Property ValueList As IValueList
             Get
                 Return If(_valueList, Column.ValueList)
             End Get
-            Set(value As Object)
+            Set(value As IValueList)
                 _valueList = value
             End Set
         End Property

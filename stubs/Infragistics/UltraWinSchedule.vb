@@ -191,6 +191,13 @@ Namespace Infragistics.Win.UltraWinSchedule
             End Get
         End Property
 
+        ''' <summary>True when the day lies in one of the calendar's selected ranges.</summary>
+        Public ReadOnly Property Selected As Boolean
+            Get
+                Return _info.SelectedDateRanges.Any(Function(r) r.Days.Any(Function(d) d.Date = [Date]))
+            End Get
+        End Property
+
         Public ReadOnly Property Month As Month
             Get
                 Return _info.GetMonth([Date])
@@ -499,6 +506,7 @@ Namespace Infragistics.Win.UltraWinSchedule
         Private _diaBajoRaton As Day
 
         Protected Sub New()
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             UIElement = New UIElement(Nothing, Rectangle.Empty)
             MaxSelectionCount = 1
         End Sub
