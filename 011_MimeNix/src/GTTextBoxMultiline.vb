@@ -155,25 +155,29 @@ Public Class GTTextBoxMultiline
     End Sub
     ''' <summary>
     ''' Both values are 1-based line numbers, so they compare directly. Each pass sends one line
-    ''' step, and the loop stops once they match or SendMessage returns nonzero. When
+    ''' step, and the loop stops once they match, SendMessage returns nonzero, or the step left the
+    ''' first visible line where it was (a message nobody answers, as under Mono). When
     ''' LlevarScrollBar sets Value from FirstVisibleLine they already match, so no message is sent
     ''' and the two handlers do not feed each other.
     ''' </summary>
     Private Sub _usbScrollValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim iRetVal As Integer
+        Dim iLinea As Integer
         Dim bMustScroll As Boolean = False
         Try
             If Me.usbScroll.Value > Me.txtContents.FirstVisibleLine Then
                 bMustScroll = True
                 While (bMustScroll And (Me.usbScroll.Value > Me.txtContents.FirstVisibleLine))
+                    iLinea = Me.txtContents.FirstVisibleLine
                     iRetVal = SendMessage(Me.txtContents.Handle, EM_SCROLL, 1, 0)
-                    bMustScroll = (iRetVal = 0)
+                    bMustScroll = (iRetVal = 0) And (iLinea <> Me.txtContents.FirstVisibleLine)
                 End While
             ElseIf Me.usbScroll.Value < Me.txtContents.FirstVisibleLine Then
                 bMustScroll = True
                 While (bMustScroll And (Me.usbScroll.Value < Me.txtContents.FirstVisibleLine))
+                    iLinea = Me.txtContents.FirstVisibleLine
                     iRetVal = SendMessage(Me.txtContents.Handle, EM_SCROLL, 0, 0)
-                    bMustScroll = (iRetVal = 0)
+                    bMustScroll = (iRetVal = 0) And (iLinea <> Me.txtContents.FirstVisibleLine)
                 End While
             End If
         Catch ex As Exception

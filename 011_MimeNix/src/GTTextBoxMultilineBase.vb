@@ -102,6 +102,8 @@ Public Class GTTextBoxMultilineBase : Inherits TextBox
 
         Try
             Me._bUseAPI = True
+            ' Lines are laid out (and wrapped) only once the box has its window.
+            Dim hWnd As IntPtr = Me.Handle
             ' Line of the last character plus one, so empty text counts as 1 line.
             iLastLine = Me.GetLineFromCharIndex(Me.Text.Length) + 1
         Catch
@@ -159,6 +161,9 @@ Public Class GTTextBoxMultilineBase : Inherits TextBox
             _txtTest.Multiline = True
             _txtTest.Name = "txtTest"
             Me.Controls.Add(_txtTest)
+            ' The hidden copy gets its window now: a TextBox lays out its lines (and answers
+            ' GetCharIndexFromPosition) only once its window exists.
+            Dim hWndTest As IntPtr = _txtTest.Handle
         End If
         _txtTest.Size = Me.Size
         _txtTest.Height = _txtTest.Height + 1

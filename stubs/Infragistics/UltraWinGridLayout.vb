@@ -144,7 +144,17 @@ Namespace Infragistics.Win.UltraWinGrid
 
     ''' <summary>Settings shared by a layout or a band; the grid paints with the appearances.</summary>
     Public Class UltraGridOverride
-        Public Property ActiveRowAppearance As New Appearance()
+        ''' <summary>Set to Nothing it is dropped; the next read gives a new, empty appearance.</summary>
+        Public Property ActiveRowAppearance As Appearance
+            Get
+                If _activeRowAppearance Is Nothing Then _activeRowAppearance = New Appearance()
+                Return _activeRowAppearance
+            End Get
+            Set(value As Appearance)
+                _activeRowAppearance = value
+            End Set
+        End Property
+        Private _activeRowAppearance As Appearance
         Public Property ActiveCellAppearance As New Appearance()
         Public Property RowAppearance As New Appearance()
         Public Property RowAlternateAppearance As New Appearance()

@@ -1,0 +1,318 @@
+Imports System.Linq
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports CysaTo.EntityClasses
+Imports GTAccesoCapaDatosSoporte
+Imports MitaVo
+Imports Xunit
+Imports enModoPantalla = DorraVik.IBackgroundSkinBase.enModoPantalla
+
+''' <summary>
+''' Los formularios de ElviLin como los usa un usuario: campos rellenados y botones pulsados, sobre un
+''' catalogo nuevo creado como lo crea el programa. Los mensajes que abren (frmMsgBox, modales) los
+''' cierra un temporizador que guarda su texto. Necesita pantalla (xvfb-run).
+''' </summary>
+<Collection("DALNENIA")>
+Public Class ElviLinFormulariosPruebas
+    Implements IDisposable
+
+    <Runtime.InteropServices.DllImport("libX11.so.6")>
+    Private Shared Function XOpenDisplay(ByVal strNombre As IntPtr) As IntPtr
+    End Function
+    <Runtime.InteropServices.DllImport("libX11.so.6")>
+    Private Shared Function XFlush(ByVal display As IntPtr) As Integer
+    End Function
+    <Runtime.InteropServices.DllImport("libX11.so.6")>
+    Private Shared Function XCloseDisplay(ByVal display As IntPtr) As Integer
+    End Function
+    <Runtime.InteropServices.DllImport("libXtst.so.6")>
+    Private Shared Function XTestFakeMotionEvent(ByVal display As IntPtr, ByVal intPantalla As Integer, ByVal intX As Integer, ByVal intY As Integer, ByVal lngRetraso As UIntPtr) As Integer
+    End Function
+    <Runtime.InteropServices.DllImport("libXtst.so.6")>
+    Private Shared Function XTestFakeButtonEvent(ByVal display As IntPtr, ByVal intBoton As UInteger, ByVal intPulsado As Integer, ByVal lngRetraso As UIntPtr) As Integer
+    End Function
+
+    Private ReadOnly _lsMensajes As New List(Of String)
+    Private WithEvents _tmrMensajes As New Timer With {.Interval = 200}
+
+    Public Sub New()
+        CatalogoNuevo()
+        SoporteDeIdiomas.CulturaNombreBase = "GestionTesoreria"
+        _tmrMensajes.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _tmrMensajes.Stop()
+        _tmrMensajes.Dispose()
+    End Sub
+
+#Region " Ayudas: el usuario en la pantalla "
+
+    ''' <summary>El usuario lee el mensaje abierto y lo cierra.</summary>
+    Private Sub _tmrMensajesTick(ByVal sender As Object, ByVal e As EventArgs) Handles _tmrMensajes.Tick
+        For Each frm As ElviLin.frmMsgBox In Application.OpenForms.OfType(Of ElviLin.frmMsgBox)().ToList()
+            _lsMensajes.Add(frm.Controls.Find("lblMessage", True).Single().Text)
+            frm.Close()
+        Next
+    End Sub
+
+    Private Shared Function Campo(Of T As Control)(ByVal frm As Form, ByVal strNombre As String) As T
+        Return CType(frm.Controls.Find(strNombre, True).First(), T)
+    End Function
+
+    ''' <summary>Un clic izquierdo del raton sobre el boton.</summary>
+    Private Shared Sub Pulsar(ByVal frm As Form, ByVal strBoton As String)
+        GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Campo(Of Control)(frm, strBoton), New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Un clic izquierdo real (XTest) en el centro del control.</summary>
+    Private Shared Sub ClicReal(ByVal ctrl As Control)
+        Dim pt As Drawing.Point = ctrl.PointToScreen(New Drawing.Point(ctrl.Width \ 2, ctrl.Height \ 2))
+        Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
+        Dim dtFin As Date
+
+        XTestFakeMotionEvent(display, -1, pt.X, pt.Y, UIntPtr.Zero)
+        XTestFakeButtonEvent(display, 1, 1, UIntPtr.Zero)
+        XTestFakeButtonEvent(display, 1, 0, UIntPtr.Zero)
+        XFlush(display)
+        XCloseDisplay(display)
+        dtFin = Date.Now.AddMilliseconds(300)
+        While Date.Now < dtFin
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    ''' <summary>Elige en el desplegable el elemento cuyo ItemID es el dado, como lo elige el usuario.</summary>
+    Private Shared Sub Elegir(ByVal cbo As MimeNix.GTComboBoxDropDownList, ByVal iID As Integer)
+        Dim i As Integer = cbo.ListItems.FindIndex(Function(it) it.ItemID = iID)
+        Assert.True(i >= 0, "no item " & iID)
+        cbo.SelectedIndex = i
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>El error que el formulario muestra junto al campo.</summary>
+    Private Shared Function ErrorDelCampo(ByVal frm As Form, ByVal strCampo As String) As String
+        Dim err As ErrorProvider = CType(frm.GetType().GetProperty("errProveedor", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(frm), ErrorProvider)
+        Return err.GetError(Campo(Of Control)(frm, strCampo))
+    End Function
+
+    ''' <summary>
+    ''' El periodo de prueba que el programa empieza al crear el catalogo (ManejarBBDD de 007 escribe
+    ''' la fecha de creacion y la de ultimo uso).
+    ''' </summary>
+    Private Shared Sub PruebaEmpezada()
+        SoporteInfoSistema.EditarInfoSistema(enDBInfoSistema.DBCreada, RalvoNia.Lccre.CrearTI(Now))
+        SoporteInfoSistema.EditarInfoSistema(enDBInfoSistema.DBCreada_UVU, RalvoNia.Lccre.CrearTUVU(Now))
+    End Sub
+
+    Private Shared Sub Mostrar(ByVal frm As Form)
+        frm.Show()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' La sesion tras el login: el primer usuario y una empresa con un banco y un concepto de cobro.
+    ''' </summary>
+    Private Shared Function Sesion() As EmpresaEntity
+        Dim objEmpresa As New EmpresaEntity()
+        Dim objEntidad As EntidadEntity
+        Dim objGrupo As New ConceptoGrupoEntity()
+        Dim objConcepto As New ConceptoEntity()
+
+        AlroVio.SistemaPreferencias.UsuarioConectado.LlevarUsuario(SoporteLogin.ObtenerUsuariosParaNombreOInicial("ADM", False)(0))
+        objEmpresa.NombreEmpresa = "Empresa Formularios"
+        objEmpresa.Nifempresa = "B00000001"
+        objEmpresa.EsActivoEmpresa = True
+        objEmpresa.MonedaEmpresa = "EUR"
+        objEmpresa.ParametrizacionEmpresa = 0
+        objEmpresa.FechaPeriodoInicialEmpresa = New Date(2026, 1, 1)
+        objEmpresa.PeriodosHistoricosEmpresa = 1
+        objEmpresa.PeriodosEnEstudioEmpresa = 1
+        objEmpresa.NotasEmpresa = String.Empty
+        objEmpresa.TiempoUltimoControlPeriodoEmpresa = New Date(2026, 1, 1)
+        With objEmpresa.GetMultiEmpresaUsuario(False).AddNew
+            .Idusuario = AlroVio.SistemaPreferencias.UsuarioConectado.Usuario.Idusuario
+            .EsEmpresaAdministrador = True
+        End With
+        SoporteEmpresas.AgregarEmpresa(objEmpresa, Nothing)
+
+        objEntidad = New EntidadEntity()
+        objEntidad.SecuenciaEntidad = 1
+        objEntidad.NombreEntidad = "Banco"
+        objEntidad.IdentidadTipo = enDBEntidadTipo.Banco
+        objEntidad.FechaInicialEntidad = New Date(2026, 1, 1)
+        objEntidad.SaldoInicialEntidad = 1000
+        objEntidad.EsActivoEntidad = True
+        objEntidad.EsPrimariaEntidad = True
+        objEntidad.NotasEntidad = String.Empty
+        SoporteEntidades.AgregarEntidad(objEmpresa.Idempresa, objEntidad, Nothing)
+
+        objGrupo.Idempresa = objEmpresa.Idempresa
+        objGrupo.NombreConceptoGrupo = "Ventas"
+        objGrupo.NotasConceptoGrupo = String.Empty
+        SoporteConceptos.AgregarConceptoGrupo(objGrupo)
+        objConcepto.IdconceptoGrupo = objGrupo.IdconceptoGrupo
+        objConcepto.NombreConcepto = "Cuota"
+        objConcepto.NotasConcepto = String.Empty
+        objConcepto.EsActivoConcepto = True
+        objConcepto.GetMultiConceptoApunteTipo(False).AddNew.IdapunteTipo = enDBApunteTipo.Cobro
+        SoporteConceptos.AgregarConcepto(objConcepto)
+
+        objEmpresa = SoporteEmpresas.ObtenerEmpresa(objEmpresa.Idempresa)
+        AlroVio.SistemaPreferencias.EmpresaSeleccionada.LlevarEmpresa(objEmpresa)
+        AlroVio.SistemaPreferencias.ActualPeriodo = New TesoreriaPeriodo(New Date(2026, 1, 1), objEmpresa)
+        Return objEmpresa
+    End Function
+
+#End Region
+
+    ''' <summary>El login acepta al primer usuario (ADM / admin) y lo deja conectado.</summary>
+    <Fact>
+    Public Sub Login_PrimerUsuario_Entra()
+        PruebaEmpezada()
+        Using frm As New ElviLin.frmLogin()
+            Mostrar(frm)
+            Campo(Of Control)(frm, "txtNombreDeUsuarios").Text = "ADM"
+            Campo(Of Control)(frm, "txtContrasena").Text = "admin"
+            Pulsar(frm, "btnAceptar")
+
+            Assert.Equal(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+        End Using
+        Assert.Equal("ADM", AlroVio.SistemaPreferencias.UsuarioConectado.Usuario.InicialesUsuario)
+    End Sub
+
+    ''' <summary>Con una contraseña equivocada el login no entra y lo dice junto a la contraseña.</summary>
+    <Fact>
+    Public Sub Login_ContrasenaEquivocada_SeRechazaConSuMensaje()
+        PruebaEmpezada()
+        Using frm As New ElviLin.frmLogin()
+            Mostrar(frm)
+            Campo(Of Control)(frm, "txtNombreDeUsuarios").Text = "ADM"
+            Campo(Of Control)(frm, "txtContrasena").Text = "otra"
+            Pulsar(frm, "btnAceptar")
+
+            Assert.NotEqual(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+            Assert.True(frm.Visible)
+            Assert.Equal(SoporteDeIdiomas.TomarTexto(41601), ErrorDelCampo(frm, "txtContrasena"))
+        End Using
+    End Sub
+
+    ''' <summary>El usuario agrega una empresa con su nombre; queda guardada con su banco y su caja.</summary>
+    <Fact>
+    Public Sub EmpresaAgregar_ConNombre_QuedaGuardada()
+        AlroVio.SistemaPreferencias.UsuarioConectado.LlevarUsuario(SoporteLogin.ObtenerUsuariosParaNombreOInicial("ADM", False)(0))
+        Using frm As New ElviLin.frmEmpresaAgregarEditarVisualizar()
+            Mostrar(frm)
+            Campo(Of Control)(frm, "txtNombre").Text = "Empresa Nueva"
+            Campo(Of Control)(frm, "txtNIF").Text = "B12345678"
+            ' El usuario abre la lista de administradores, marca el primero (ADM) y la cierra.
+            Dim cbcAdministradores As MimeNix.GTComboBoxCheck = Campo(Of MimeNix.GTComboBoxCheck)(frm, "cbcEmpresaAdministradores")
+            Dim btnLista As MimeNix.GTBoton = cbcAdministradores.Controls.OfType(Of MimeNix.GTBoton)().First()
+            Dim lstAdministradores As MimeNix.GTListBoxCheck = cbcAdministradores.Controls.OfType(Of MimeNix.GTListBoxCheck)().First()
+            ClicReal(btnLista)
+            ClicReal(lstAdministradores.Controls.OfType(Of CheckBox)().Where(Function(c) c.Visible).OrderBy(Function(c) c.Top).First())
+            ClicReal(btnLista)
+            Pulsar(frm, "btnAceptar")
+
+            Assert.Equal(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+        End Using
+
+        Dim objEmpresa As EmpresaEntity = Assert.Single(SoporteEmpresas.ObtenerEmpresas(True).Cast(Of EmpresaEntity))
+        Assert.Equal("Empresa Nueva", objEmpresa.NombreEmpresa)
+        Assert.Equal("B12345678", objEmpresa.Nifempresa)
+        Assert.Equal(objEmpresa.Idempresa, Assert.Single(SoporteEmpresas.ObtenerEmpresasDelUsuario(1).Cast(Of EmpresaEntity)).Idempresa)
+        Assert.Equal(1, SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Banco, True).Count)
+        Assert.Equal(1, SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Caja, True).Count)
+        Assert.Empty(_lsMensajes)
+    End Sub
+
+    ''' <summary>Sin nombre la empresa no se agrega: el formulario sigue abierto con el error en el nombre.</summary>
+    <Fact>
+    Public Sub EmpresaAgregar_SinNombre_SeRechaza()
+        AlroVio.SistemaPreferencias.UsuarioConectado.LlevarUsuario(SoporteLogin.ObtenerUsuariosParaNombreOInicial("ADM", False)(0))
+        Using frm As New ElviLin.frmEmpresaAgregarEditarVisualizar()
+            Mostrar(frm)
+            Campo(Of Control)(frm, "txtNIF").Text = "B12345678"
+            Pulsar(frm, "btnAceptar")
+
+            Assert.NotEqual(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+            Assert.True(frm.Visible)
+            Assert.NotEqual(String.Empty, ErrorDelCampo(frm, "txtNombre"))
+        End Using
+        Assert.Equal(0, SoporteEmpresas.ObtenerEmpresas(True).Count)
+    End Sub
+
+    ''' <summary>El usuario agrega un cobro al banco con su concepto e importe.</summary>
+    <Fact>
+    Public Sub ApunteAgregar_RellenaYAcepta_QuedaGuardado()
+        Dim objEmpresa As EmpresaEntity = Sesion()
+
+        Using frm As New ElviLin.frmApunteAgregarEditarVisualizar(enModoPantalla.Agregar, New Date(2026, 1, 20))
+            Mostrar(frm)
+            Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboApunteTipo"), enDBApunteTipo.Cobro)
+            Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboEstatus"), enDBApunteEstatus.Pendiente)
+            Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboEntidadTipo"), enDBEntidadTipo.Banco)
+            Dim cboEntidad As MimeNix.GTComboBoxDropDownList = Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboEntidadDestino")
+            Elegir(cboEntidad, cboEntidad.ListItems.First(Function(it) it.NombreItem = "Banco").ItemID)
+            Dim cboConcepto As MimeNix.GTComboBoxDropDownList = Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboConcepto")
+            Elegir(cboConcepto, cboConcepto.ListItems.First(Function(it) it.NombreItem.EndsWith("Cuota")).ItemID)
+            Campo(Of Control)(frm, "txtSaldo").Text = "250"
+            Pulsar(frm, "btnAceptar")
+
+            Assert.Equal(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+        End Using
+
+        Dim objApunte As ApunteEntity = Assert.Single(SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, New Date(2026, 1, 1), New Date(2026, 12, 31)).Cast(Of ApunteEntity))
+        Assert.Equal(250.0, objApunte.SaldoApunte)
+        Assert.Equal(CInt(enDBApunteTipo.Cobro), CInt(objApunte.IdapunteTipo))
+        Assert.Equal(New Date(2026, 1, 20), objApunte.FechaApunte.Date)
+    End Sub
+
+    ''' <summary>El usuario agrega un cliente con su codigo, nombre y NIF.</summary>
+    <Fact>
+    Public Sub ClienteAgregar_RellenaYAcepta_QuedaGuardado()
+        Dim objEmpresa As EmpresaEntity = Sesion()
+
+        Using frm As New ElviLin.frmClienteAgregarEditarVisualizar(enModoPantalla.Agregar)
+            Mostrar(frm)
+            Campo(Of Control)(frm, "txtCodigo").Text = "CP1"
+            Campo(Of Control)(frm, "txtNombre").Text = "Cliente Prueba"
+            Campo(Of Control)(frm, "txtNIF").Text = "12345678Z"
+            Pulsar(frm, "btnAceptar")
+
+            Assert.Equal(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+        End Using
+
+        Dim objCliente As ClienteEntity = Assert.Single(SoporteClientes.ObtenerClientes(objEmpresa.Idempresa).Cast(Of ClienteEntity))
+        Assert.Equal("Cliente Prueba", objCliente.NombreCliente)
+        Assert.Equal("12345678Z", objCliente.Nifcliente)
+        Assert.Equal("CP1", objCliente.CodigoCliente)
+    End Sub
+
+    ''' <summary>El usuario pide un respaldo en una carpeta: el archivo .bak queda escrito.</summary>
+    <Fact>
+    Public Sub BBDDRespaldo_EscribeElArchivo()
+        Dim strCarpeta As String = IO.Path.Combine(IO.Path.GetTempPath(), "respaldo_" & Guid.NewGuid().ToString("N")) & IO.Path.DirectorySeparatorChar
+        IO.Directory.CreateDirectory(strCarpeta)
+        Sesion()
+
+        Try
+            Using frm As New ElviLin.frmBBDDRespaldo(False)
+                Mostrar(frm)
+                Campo(Of Control)(frm, "txtDirectorio").Text = strCarpeta
+                Campo(Of Control)(frm, "txtNombre").Text = "Respaldo"
+                Pulsar(frm, "btnAceptar")
+
+                Assert.Equal(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+            End Using
+
+            Assert.True(IO.File.Exists(strCarpeta & "Respaldo.bak"), String.Join(" | ", _lsMensajes))
+            Assert.True(New IO.FileInfo(strCarpeta & "Respaldo.bak").Length > 0)
+        Finally
+            IO.Directory.Delete(strCarpeta, True)
+        End Try
+    End Sub
+
+End Class
