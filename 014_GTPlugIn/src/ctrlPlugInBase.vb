@@ -118,7 +118,7 @@ Public Class ctrlPlugInBase
         End Set
     End Property
 
-    Public Property ControlImplemented() As Boolean Implements QuameDor.ICampoValidacion.ControlImplemented
+    Public Property ControlImplemented() As Boolean
         Get
             Return _bControlImplemented
         End Get
@@ -569,6 +569,24 @@ Public Class ctrlPlugInBase
             tamaño = graphics.MeasureString(str, fuente)
 
             graphics.DrawString(str, fuente, System.Drawing.Brushes.Black, CInt(Me.ClientRectangle.Width / 2 - tamaño.Width / 2), CInt((Me.ClientRectangle.Height / 2 - tamaño.Height / 2)))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' In search mode, writes the search-mode notice (text 10009) in the band above the grids, at
+    ''' the right, and keeps its rectangle: a click inside it cancels search mode (see MouseDown).
+    ''' Out of search mode the rectangle is emptied, so no click can hit it.
+    ''' </summary>
+    Private Sub ManejarModoBuscar(ByVal graphics As System.Drawing.Graphics)
+        If _bEsEnModoBuscar Then
+            Dim str As String = MitaVo.SoporteDeIdiomas.TomarTexto(10009)
+            Dim fuente As New Font(DorraVik.ColorYFuenteSchemaAntes.FuenteNombre, 10, FontStyle.Bold Or FontStyle.Underline, System.Drawing.GraphicsUnit.Point)
+            Dim tamaño As System.Drawing.SizeF = graphics.MeasureString(str, fuente)
+
+            _rectModoBuscarTexto = New RectangleF(Me.ClientRectangle.Width - tamaño.Width - 10, 10, tamaño.Width, tamaño.Height)
+            graphics.DrawString(str, fuente, System.Drawing.Brushes.DarkRed, _rectModoBuscarTexto.Location)
+        Else
+            _rectModoBuscarTexto = RectangleF.Empty
         End If
     End Sub
 

@@ -1610,6 +1610,59 @@ Public Class ctrlPlugInConfiguracionCamposDeUsuarios
         Eliminar = 3
         VisualizarLogs = 4
     End Enum
+
+    ''' <summary>
+    ''' Ids de los textos (SoporteDeIdiomas.TomarTexto) de este plug-in: 4214 es el del menu,
+    ''' 140xx y 120xx los generales que usan los demas plug-ins, 220xx los del registro de cambios,
+    ''' 222xx herramientas, 224xx titulos, 234xx tooltips y 236xx mensajes de los campos de usuarios.
+    ''' </summary>
+    Private Enum enIdioma As Integer
+        GT_CAMPOS_USUARIOS_HEADER = 4214
+        GT_GENERAL_ESTA_ELIMINADO_CAPTION = 12000
+        CAMPOS_COMENTARIOS = 12014
+        CAMPOS_NOMBRE = 12015
+        HER_PLUGIN_PANTALLA_YA_ABIERTA_MSG = 14000
+        HER_NO_HAY_ELEMENTOS_EN_LA_GRILLA_MSG = 14001
+        HER_NO_HAY_ELTO_SELEC_MSG = 14002
+        HER_ELEMENTO_ELIMINADO_NO_PUEDE_EDITAR_ELIMINAR_MSG = 14003
+        HELPER_CHANGE_LOG_CAMPO_DE_USUARIO_CLIENTE_ELIMINADO_es = 22000
+        HELPER_CHANGE_LOG_CAMPO_DE_USUARIO_EMPRESA_ELIMINADO_es = 22001
+        HELPER_CHANGE_LOG_CAMPO_DE_USUARIO_ENTIDAD_BANCO_ELIMINADO_es = 22002
+        HELPER_CHANGE_LOG_CAMPO_DE_USUARIO_ENTIDAD_CAJA_ELIMINADO_es = 22003
+        HELPER_CHANGE_LOG_CAMPO_DE_USUARIO_PROVEEDOR_ELIMINADO_es = 22004
+        GT_CAMPOS_USUARIOS_AGREGAR_TT_GEN = 22200
+        HER_CAMPOS_USUARIOS_EDITAR = 22201
+        HER_CAMPOS_USUARIOS_ELIMINAR = 22202
+        HER_CAMPOS_USUARIOS_VISUALIZAR_LOG = 22204
+        HER_CAMPOS_USUARIOS_MOSTRAR_ELTOS_ELIMINADOS_CHECKED = 22205
+        HER_CAMPOS_USUARIOS_MOSTRAR_ELTOS_ELIMINADOS_UNCHECKED = 22206
+        GT_ELEMENTO_ESTA_ELIMINADO_MSG = 22207
+        GT_CAMPOS_USUARIOS_ES_REQUERIDO_CAPTION = 22400
+        GT_CAMPOS_USUARIOS_NROSEQ_CAPTION = 22401
+        CONFIGURACION_CAMPOS_DE_USUARIOS_SELECCIONAR_AREA = 22402
+        GT_CAMPOS_USUARIOS_NROSEQ_TOOLTIP = 23400
+        GT_CAMPOS_USUARIOS_NOMBRE_TOOLTIP = 23401
+        GT_CAMPOS_USUARIOS_NOTA_TOOLTIP = 23402
+        GT_CAMPOS_USUARIOS_ES_REQUERIDO_TOOLTIP = 23403
+        GT_CAMPOS_USUARIOS_ESTA_ELIMINADO_TOOLTIP = 23404
+        GT_CAMPOS_USUARIOS_AGREGAR_TT_DETERMINAR = 23405
+        MSG_CONFIRMAR_ELIMINAR_CAMPOS_USUARIOS_1 = 23601
+        MSG_ERROR_ELIMINAR_CAMPOS_USUARIOS_1 = 23602
+    End Enum
+
+    ''' <summary>
+    ''' Ids de los textos con los nombres de las areas del combo: los de los menus de clientes (4205),
+    ''' proveedores (4206) y empresas (4209); bancos y cajas tienen los suyos en el rango 224xx.
+    ''' </summary>
+    Private NotInheritable Class enHelp
+        Public Enum enPlugIn As Integer
+            Cliente = 4205
+            Proveedores = 4206
+            Empresa = 4209
+            EntidadesYCuentas_Bancos = 22403
+            EntidadesYCuentas_Caja = 22404
+        End Enum
+    End Class
 #End Region
 
 End Class

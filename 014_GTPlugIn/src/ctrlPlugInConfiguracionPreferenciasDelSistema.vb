@@ -103,6 +103,29 @@ Public Class ctrlPlugInConfiguracionPreferenciasDelSistema
 
         End Sub
 
+        ''' <summary>
+        ''' Entrada del hilo: envia el correo de prueba por el servidor SMTP de las preferencias del
+        ''' sistema, deja el resultado (o el mensaje de error) en BaseThread y cierra la pantalla de espera.
+        ''' </summary>
+        Public Overrides Sub IniciarThread()
+            Dim strMsjError As String = String.Empty
+            Try
+                BaseThreadExitoso = SoporteEmail.EnviarEmails(_from, _lsRecipient, _strAsunto, _strCuerpoEmail, _lsArchivosAdjuntos, strMsjError)
+                MsjError = strMsjError
+            Catch ex As Exception
+                BaseThreadExitoso = False
+                MsjError = DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            BaseThreadCorriendo = False
+
+            ' Si la pantalla de espera aun no se ha mostrado, MataMe solo deja la marca de cierre.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
+
     End Class
 
 #End Region 'Declaraciones de threading

@@ -10,7 +10,7 @@ Imports CysaTo.HelperClasses
 Imports GTAccesoCapaDatosSoporte
 Imports RalvoNia
 Imports DorraVik
-Imports DorraVik.IBackgroundSkinBase
+Imports enModoPantalla = DorraVik.IBackgroundSkinBase.enModoPantalla
 Imports ElviLin
 Imports AlroVio
 

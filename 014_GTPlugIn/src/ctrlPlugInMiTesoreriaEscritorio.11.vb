@@ -242,13 +242,13 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
             objValores(1) = GTAyudaDeIconos.IconoParaGrid.ObtenerIconoParaEntidad(oApunte.EntidadDestino, AlroVio.SistemaPreferencias.UsuarioConectado.AlturaDeLaFila, 2)
 
             Select Case oApunte.EntidadDestino.IdentidadTipo
-                Case EntidadTipo.Cuenta
+                Case GTAccesoCapaDatosSoporte.enDBEntidadTipo.Banco
                     ' Accounts are tagged 1000 plus their sequence and cards 2000 plus theirs, so
                     ' sorting this column puts all accounts before all cards. For example, account
                     ' 3 becomes 1003 and card 3 becomes 2003. The two groups stay apart only while
                     ' the sequence is below 1000.
                     EntidadIDTipo = 1000 + oApunte.EntidadDestino.SecuenciaEntidad
-                Case EntidadTipo.Tarjeta
+                Case GTAccesoCapaDatosSoporte.enDBEntidadTipo.Caja
                     EntidadIDTipo = 2000 + oApunte.EntidadDestino.SecuenciaEntidad
                 Case Else
                     ' EntidadIDTipo is not reset for each entry, so an entry of any other type
@@ -272,7 +272,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
             objValores(4) = "-"
             nClienteProveedorID = -1
             Select Case oApunte.IdapunteTipo
-                Case ApunteTipo.Ingreso
+                Case GTAccesoCapaDatosSoporte.enDBApunteTipo.Cobro
                     ' A null client or provider field shows a bracketed placeholder text instead
                     ' of a name.
                     If Not oApunte.TestCurrentFieldValueForNull(CysaTo.ApunteFieldIndex.IdclienteDEPRECATED) Then
@@ -282,7 +282,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
                         objValores(4) = "<< " & MitaVo.SoporteDeIdiomas.TomarTexto(10044) & " >>"
                     End If
 
-                Case ApunteTipo.Egreso
+                Case GTAccesoCapaDatosSoporte.enDBApunteTipo.Pago
                     If Not oApunte.TestCurrentFieldValueForNull(CysaTo.ApunteFieldIndex.IdproveedorDEPRECATED) Then
                         objValores(4) = oApunte.Proveedor.NombreProveedor
                         nClienteProveedorID = CInt(oApunte.Idproveedor)
@@ -290,13 +290,13 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
                         objValores(4) = "<< " & MitaVo.SoporteDeIdiomas.TomarTexto(10045) & " >>"
                     End If
 
-                Case ApunteTipo.TraspasoIngreso
+                Case GTAccesoCapaDatosSoporte.enDBApunteTipo.IncrementoCajaOBanco
                     objValores(4) = "<< " & MitaVo.SoporteDeIdiomas.TomarTexto(10046) & " >>"
 
-                Case ApunteTipo.TraspasoEgreso
+                Case GTAccesoCapaDatosSoporte.enDBApunteTipo.DecrementoCajaOBanco
                     objValores(4) = "<< " & MitaVo.SoporteDeIdiomas.TomarTexto(10047) & " >>"
 
-                Case ApunteTipo.TarjetaConsumo
+                Case GTAccesoCapaDatosSoporte.enDBApunteTipo.Transferencia
                     objValores(4) = "<< " & MitaVo.SoporteDeIdiomas.TomarTexto(10048) & " >>"
             End Select
 
@@ -304,10 +304,10 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
             ' 50 shows as -50. objValores is reused for every row, so a type not listed here keeps
             ' the previous row's amount text.
             Select Case oApunte.IdapunteTipo
-                Case ApunteTipo.Ingreso, ApunteTipo.TarjetaConsumo, ApunteTipo.TraspasoIngreso
+                Case GTAccesoCapaDatosSoporte.enDBApunteTipo.Cobro, GTAccesoCapaDatosSoporte.enDBApunteTipo.Transferencia, GTAccesoCapaDatosSoporte.enDBApunteTipo.IncrementoCajaOBanco
                     objValores(5) = AlroVio.PresentacionNumeros.GetDoubleAsMoneyString(oApunte.SaldoApunte)
 
-                Case ApunteTipo.Egreso, ApunteTipo.TraspasoEgreso
+                Case GTAccesoCapaDatosSoporte.enDBApunteTipo.Pago, GTAccesoCapaDatosSoporte.enDBApunteTipo.DecrementoCajaOBanco
                     objValores(5) = AlroVio.PresentacionNumeros.GetDoubleAsMoneyString(-oApunte.SaldoApunte)
 
             End Select
@@ -349,14 +349,14 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
             oFilaSeleccionada.Cells(COLTD_Notificacion).Tag = CObj(nValorAMostrar)
 
             Select Case oApunte.IdapunteTipo
-                Case ApunteTipo.Ingreso, ApunteTipo.TarjetaConsumo, ApunteTipo.TraspasoIngreso
+                Case GTAccesoCapaDatosSoporte.enDBApunteTipo.Cobro, GTAccesoCapaDatosSoporte.enDBApunteTipo.Transferencia, GTAccesoCapaDatosSoporte.enDBApunteTipo.IncrementoCajaOBanco
                     ' The Tag holds the same signed value that is shown, so the amount sorts
                     ' numerically rather than as text. Zero or above is drawn black, and below
                     ' zero uses the user's colour.
                     oFilaSeleccionada.Cells(COLTD_Saldo).Tag = CObj(oApunte.SaldoApunte)
                     oFilaSeleccionada.Cells(COLTD_Saldo).Appearance.ForeColor = CType(IIf(oApunte.SaldoApunte >= 0, System.Drawing.Color.Black, oUsuarioConectado.ColorParaRemanentesNegativos), System.Drawing.Color)
 
-                Case ApunteTipo.Egreso, ApunteTipo.TraspasoEgreso
+                Case GTAccesoCapaDatosSoporte.enDBApunteTipo.Pago, GTAccesoCapaDatosSoporte.enDBApunteTipo.DecrementoCajaOBanco
                     oFilaSeleccionada.Cells(COLTD_Saldo).Tag = CObj(-oApunte.SaldoApunte)
                     oFilaSeleccionada.Cells(COLTD_Saldo).Appearance.ForeColor = CType(IIf(-oApunte.SaldoApunte >= 0, System.Drawing.Color.Black, oUsuarioConectado.ColorParaRemanentesNegativos), System.Drawing.Color)
             End Select

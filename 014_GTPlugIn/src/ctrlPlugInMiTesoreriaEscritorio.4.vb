@@ -62,7 +62,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
 
             ' The month's last day is compared, not its first. A month from the 1st to the 31st
             ' with an opening balance on the 15th counts as after it and shows normal texts.
-            If (oFechasSeleccionadas.FechaUltimo >= SistemaPreferencias.EmpresaSeleccionada.FechaSaldoInicial) Then
+            If (oFechasSeleccionadas.FechaUltimo >= AlroVio.SistemaPreferencias.EmpresaSeleccionada.FechaSaldoInicial) Then
                 oRow.Cells(COLME_Banco).ToolTipText = SoporteDeIdiomas.TomarTexto(15025)
                 oRow.Cells(COLME_Caja).ToolTipText = SoporteDeIdiomas.TomarTexto(15025)
                 oRow.Cells(COLME_Remanente).ToolTipText = SoporteDeIdiomas.TomarTexto(15025)
@@ -124,7 +124,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
 
             ' A week that straddles the opening balance date counts as after it, because its end
             ' date is what is compared.
-            If (oFechasSeleccionadas.FechaUltimo >= SistemaPreferencias.EmpresaSeleccionada.FechaSaldoInicial) Then
+            If (oFechasSeleccionadas.FechaUltimo >= AlroVio.SistemaPreferencias.EmpresaSeleccionada.FechaSaldoInicial) Then
 
                 oRow.Cells(COLSE_Banco).ToolTipText = SoporteDeIdiomas.TomarTexto(15025)
                 oRow.Cells(COLSE_Caja).ToolTipText = SoporteDeIdiomas.TomarTexto(15025)
@@ -178,7 +178,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
             oRow.Cells(COLDI_NombreDia).ToolTipText = CalendarioInfo.ObtenerDiaDeLaSemanaLargo(oFecha.Fecha.DayOfWeek) & " - " & CalendarioInfo.ObtenerFechaLargo(oFecha.Fecha)
 
             ' A day equal to the opening balance date already counts as covered.
-            If (oFecha.Fecha >= SistemaPreferencias.EmpresaSeleccionada.FechaSaldoInicial) Then
+            If (oFecha.Fecha >= AlroVio.SistemaPreferencias.EmpresaSeleccionada.FechaSaldoInicial) Then
 
                 oRow.Cells(COLDI_Banco).ToolTipText = SoporteDeIdiomas.TomarTexto(15025)
                 oRow.Cells(COLDI_Caja).ToolTipText = SoporteDeIdiomas.TomarTexto(15025)
@@ -223,60 +223,60 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
         For Each oRow In Me._grdTesoreriaDiaria.Rows
             ' The cell Tag holds the ApunteTipo. A type not listed here leaves the tooltip
             ' unchanged.
-            Select Case CType(oRow.Cells(COLTD_TipoApunte).Tag, ApunteTipo)
-                Case ApunteTipo.Factura
+            Select Case CType(oRow.Cells(COLTD_TipoApunte).Tag, AlroVio.enIconIDTipo)
+                Case AlroVio.enIconIDTipo.Cobro
                     oRow.Cells(COLTD_TipoApunte).ToolTipText = SoporteDeIdiomas.TomarTexto(15021)
-                Case ApunteTipo.RegistroProteccion
+                Case AlroVio.enIconIDTipo.IncrementoBanco
                     oRow.Cells(COLTD_TipoApunte).ToolTipText = SoporteDeIdiomas.TomarTexto(15013)
-                Case ApunteTipo.RegistroEfecto
+                Case AlroVio.enIconIDTipo.IncrementoCaja
                     oRow.Cells(COLTD_TipoApunte).ToolTipText = SoporteDeIdiomas.TomarTexto(15012)
-                Case ApunteTipo.RegistroCobro1
+                Case AlroVio.enIconIDTipo.TransferenciaBancoABanco
                     oRow.Cells(COLTD_TipoApunte).ToolTipText = SoporteDeIdiomas.TomarTexto(15023)
-                Case ApunteTipo.RegistroPago1
+                Case AlroVio.enIconIDTipo.TransferenciaBancoACaja
                     oRow.Cells(COLTD_TipoApunte).ToolTipText = SoporteDeIdiomas.TomarTexto(15011)
-                Case ApunteTipo.RegistroCobro2
+                Case AlroVio.enIconIDTipo.TransferenciaCajaABanco
                     oRow.Cells(COLTD_TipoApunte).ToolTipText = SoporteDeIdiomas.TomarTexto(15010)
-                Case ApunteTipo.RegistroPago2
+                Case AlroVio.enIconIDTipo.TransferenciaCajaACaja
                     oRow.Cells(COLTD_TipoApunte).ToolTipText = SoporteDeIdiomas.TomarTexto(15024)
-                Case ApunteTipo.Vacto1Pago
+                Case AlroVio.enIconIDTipo.Pago
                     oRow.Cells(COLTD_TipoApunte).ToolTipText = SoporteDeIdiomas.TomarTexto(15020)
-                Case ApunteTipo.RegistroDemo
+                Case AlroVio.enIconIDTipo.DecrementoBanco
                     oRow.Cells(COLTD_TipoApunte).ToolTipText = SoporteDeIdiomas.TomarTexto(15009)
-                Case ApunteTipo.RegistroDemo2
+                Case AlroVio.enIconIDTipo.DecrementoCaja
                     oRow.Cells(COLTD_TipoApunte).ToolTipText = SoporteDeIdiomas.TomarTexto(15008)
             End Select
 
             ' Only these four statuses get a tooltip. Any other status keeps what the cell had.
-            Select Case CType(oRow.Cells(COLTD_Estatus).Tag, QuedaEstatusFactura)
-                Case QuedaEstatusFactura.Pagado
+            Select Case CType(oRow.Cells(COLTD_Estatus).Tag, GTAccesoCapaDatosSoporte.enDBApunteEstatus)
+                Case GTAccesoCapaDatosSoporte.enDBApunteEstatus.Aplicado
                     oRow.Cells(COLTD_Estatus).ToolTipText = SoporteDeIdiomas.TomarTexto(15016)
-                Case QuedaEstatusFactura.Presupuesto_Pendiente
+                Case GTAccesoCapaDatosSoporte.enDBApunteEstatus.Pendiente
                     oRow.Cells(COLTD_Estatus).ToolTipText = SoporteDeIdiomas.TomarTexto(15014)
-                Case QuedaEstatusFactura.Vencido
+                Case GTAccesoCapaDatosSoporte.enDBApunteEstatus.Rechazado
                     oRow.Cells(COLTD_Estatus).ToolTipText = SoporteDeIdiomas.TomarTexto(15015)
-                Case QuedaEstatusFactura.Abonado
+                Case GTAccesoCapaDatosSoporte.enDBApunteEstatus.Retrasado
                     oRow.Cells(COLTD_Estatus).ToolTipText = SoporteDeIdiomas.TomarTexto(15017)
             End Select
 
             ' The displayed value is replaced, not just the tooltip. Invoices and Vacto1Pago are
             ' replaced only when the Tag is -1, and otherwise keep the value they were loaded
             ' with. All other listed types are always replaced.
-            Select Case CType(oRow.Cells(COLTD_TipoApunte).Tag, ApunteTipo)
-                Case ApunteTipo.Factura
+            Select Case CType(oRow.Cells(COLTD_TipoApunte).Tag, AlroVio.enIconIDTipo)
+                Case AlroVio.enIconIDTipo.Cobro
                     If (CType(oRow.Cells(COLTD_ClienteProveedor).Tag, Integer) = -1) Then
                         ' The "<< text >>" form sets these placeholders apart from real names in
                         ' the same column.
                         oRow.Cells(COLTD_ClienteProveedor).Value = "<< " & SoporteDeIdiomas.TomarTexto(10044) & " >>"
                     End If
-                Case ApunteTipo.RegistroProteccion, ApunteTipo.RegistroEfecto
+                Case AlroVio.enIconIDTipo.IncrementoBanco, AlroVio.enIconIDTipo.IncrementoCaja
                     oRow.Cells(COLTD_ClienteProveedor).Value = "<< " & SoporteDeIdiomas.TomarTexto(10046) & " >>"
-                Case ApunteTipo.RegistroCobro1, ApunteTipo.RegistroPago1, ApunteTipo.RegistroCobro2, ApunteTipo.RegistroPago2
+                Case AlroVio.enIconIDTipo.TransferenciaBancoABanco To AlroVio.enIconIDTipo.TransferenciaCajaACaja
                     oRow.Cells(COLTD_ClienteProveedor).Value = "<< " & SoporteDeIdiomas.TomarTexto(10048) & " >>"
-                Case ApunteTipo.Vacto1Pago
+                Case AlroVio.enIconIDTipo.Pago
                     If (CType(oRow.Cells(COLTD_ClienteProveedor).Tag, Integer) = -1) Then
                         oRow.Cells(COLTD_ClienteProveedor).Value = "<< " & SoporteDeIdiomas.TomarTexto(10045) & " >>"
                     End If
-                Case ApunteTipo.RegistroDemo, ApunteTipo.RegistroDemo2
+                Case AlroVio.enIconIDTipo.DecrementoBanco, AlroVio.enIconIDTipo.DecrementoCaja
                     oRow.Cells(COLTD_ClienteProveedor).Value = "<< " & SoporteDeIdiomas.TomarTexto(10047) & " >>"
             End Select
 

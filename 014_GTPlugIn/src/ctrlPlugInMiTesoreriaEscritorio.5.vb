@@ -426,7 +426,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
 #Region " Metodos privados - CommandDispatcher - Actualizar Aviso de Licencia "
 
     Private Sub _CDS_ActAL(ByVal data As Object)
-        Me._bfeTuwL = Me.safsASD()
+        Me._bfeTuwL = Me.EsActivacionValida()
     End Sub
 
 #End Region
@@ -434,7 +434,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
 #Region " Metodos privados - CommandDispatcher - Actualizar dia nuevo "
 
     Private Sub _CDS_ActDiaNuevo(ByVal data As Object)
-        Me._bfeTuwL = Me.safsASD()
+        Me._bfeTuwL = Me.EsActivacionValida()
 
         ' A new day moves the calendar's notion of today.
         Me.ctrlCalendario.LlevarHoy()
@@ -448,7 +448,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
 
         Dim empresaActual As EmpresaSeleccionada = Nothing
 
-        Me._bfeTuwL = Me.safsASD()
+        Me._bfeTuwL = Me.EsActivacionValida()
 
         empresaActual = SistemaPreferencias.EmpresaSeleccionada
 

@@ -424,7 +424,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
             ' nothing.
             If SelecApunte.TestCurrentFieldValueForNull(ApunteFieldIndex.Idplan) = False Then
 
-                If SelecApunte.IdapunteEstatus = enApunteEstatus.Prevision Then
+                If SelecApunte.IdapunteEstatus = enDBApunteEstatus.Pendiente Then
                     strMensaje = SoporteDeIdiomas.TomarTexto(37607) 'El apunte no puede ser eliminado debido a que es una previsión.
                     _frmActualPantalla = New frmMsgBox(SoporteDeIdiomas.TomarTexto(36202), strMensaje, _
                               frmMsgBox.enMsgBoxTipo.Advertencia, frmMsgBox.enMsgBoxBotones.Aceptar)
@@ -516,7 +516,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
             _actualPantallaAccion = enActualPantallaAccion.Nada
         Else
 
-            _frmActualPantalla = New frmReporteTesoreria(_actualVista, AlroVio.SistemaPreferencias.ActualPeriodo)
+            _frmActualPantalla = New frmReporteTesoreria(CType(_actualVista, frmReporteTesoreria.enVistaTipo), AlroVio.SistemaPreferencias.ActualPeriodo)
             _frmActualPantalla.Show(Me)
 
             _actualPantallaAccion = enActualPantallaAccion.Reporte

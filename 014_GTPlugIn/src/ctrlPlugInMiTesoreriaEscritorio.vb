@@ -161,4 +161,13 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
     Private _dicCriterioBusqueda As System.Collections.Generic.Dictionary(Of GTAccesoCapaDatosSoporte.enDBCriterioBusquedaApunte, Object)
     Private _actualPantallaAccion As enActualPantallaAccion
 
+    ''' <summary>
+    ''' Last action done on the desktop: PeriodoCambiado holds a period change still pending
+    ''' (Nothing when none is) until the daily grid shows the selected day.
+    ''' </summary>
+    Private Structure AccionRealizada
+        Public PeriodoCambiado As Integer?
+    End Structure
+    Private _LastPerformedAction As AccionRealizada
+
 End Class

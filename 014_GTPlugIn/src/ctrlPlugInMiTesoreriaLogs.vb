@@ -1118,6 +1118,59 @@ Partial Public Class ctrlPlugInMiTesoreriaLogs
       End Get
     End Property
 
+    Private _changeLogs As CysaTo.CollectionClasses.ChangeLogCollection = Nothing
+
+    ''' <summary>
+    ''' Entrada del hilo: lee los logs de la empresa con los filtros, los agrega al grid (en el hilo
+    ''' del grid), deja la fila del log activo y cierra la pantalla de espera.
+    ''' </summary>
+    Public Overrides Sub IniciarThread()
+      MyBase.BaseThreadCorriendo = True
+      Try
+        _changeLogs = SoporteChangeLog.ObtenerChangeLogs(_iIDEmpresa, _dtFechaInicio, _dtFechaUltimo, _iIDArea, _lsChangeLogAccionTipo, _lsUsuario)
+        If _grdLogs.InvokeRequired Then
+          _grdLogs.Invoke(New MethodInvoker(AddressOf LlevarLogsAlGrid))
+        Else
+          LlevarLogsAlGrid()
+        End If
+        MyBase.BaseThreadExitoso = True
+      Catch ex As Exception
+        MyBase.BaseThreadExitoso = False
+        MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+      End Try
+      MyBase.BaseThreadCorriendo = False
+
+      ' La pantalla de espera vive en el hilo de la interfaz.
+      If _frmEspera.InvokeRequired Then
+        _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+      Else
+        _frmEspera.MataMe(Me, EventArgs.Empty)
+      End If
+    End Sub
+
+    ''' <summary>
+    ''' Una fila por log, con el log en el Tag de la fila y su fecha en el Tag de la celda Fecha
+    ''' (SortParaFechaTag ordena por ella).
+    ''' </summary>
+    Private Sub LlevarLogsAlGrid()
+      Dim data(4) As Object
+      Dim row As UltraGridRow = Nothing
+
+      For Each changeLog As CysaTo.EntityClasses.ChangeLogEntity In _changeLogs
+        data(0) = ObtenerFechaCortoYTiempo(changeLog.FechaCambioChangeLog)
+        data(1) = TomarTexto(changeLog.GetSingleChangeLogArea().IdidiomaChangeLogArea)
+        data(2) = changeLog.GetSingleUsuario().NombreUsuario
+        data(3) = TomarTexto(changeLog.GetSingleChangeLogAccionTipo().IdidiomaChangeLogAccionTipo)
+        data(4) = TomarTextoParaChangeLog(changeLog.DetalleChangeLog)
+        CType(_grdLogs.DataSource, UltraDataSource).Rows.Add(data)
+
+        row = _grdLogs.Rows(_grdLogs.Rows.Count - 1)
+        row.Tag = changeLog
+        row.Cells(COL_Fecha).Tag = changeLog.FechaCambioChangeLog
+        If changeLog.IdchangeLog = _iActivoItemID Then _currentActiveRowAfterUpdate = row
+      Next
+    End Sub
+
   End Class
 
 #End Region

@@ -1087,15 +1087,15 @@ Public Class ctrlPlugInMiTesoreriaNotificaciones
                         dPagosTotales += apunte.SaldoApunte
 
                         Select Case apunte.EntidadDestino.IdentidadTipo
-                            Case enIdentidadTipo.Banco : dBancoTotal -= apunte.SaldoApunte
-                            Case enIdentidadTipo.Caja : dCajaTotal -= apunte.SaldoApunte
+                            Case enDBEntidadTipo.Banco : dBancoTotal -= apunte.SaldoApunte
+                            Case enDBEntidadTipo.Caja : dCajaTotal -= apunte.SaldoApunte
                         End Select
                     Case enDBApunteTipo.Cobros
                         dCobrosTotales += apunte.SaldoApunte
 
                         Select Case apunte.EntidadDestino.IdentidadTipo
-                            Case enIdentidadTipo.Banco : dBancoTotal += apunte.SaldoApunte
-                            Case enIdentidadTipo.Caja : dCajaTotal += apunte.SaldoApunte
+                            Case enDBEntidadTipo.Banco : dBancoTotal += apunte.SaldoApunte
+                            Case enDBEntidadTipo.Caja : dCajaTotal += apunte.SaldoApunte
                         End Select
                 End Select
 
@@ -1105,12 +1105,12 @@ Public Class ctrlPlugInMiTesoreriaNotificaciones
                 aobjRow(1) = IconoParaGrid.ObtenerIconoParaEntidad(apunte.EntidadDestino, SistemaPreferencias.UsuarioConectado.AlturaDeLaFila, 2)
 
                 Select Case apunte.EntidadDestino.IdentidadTipo
-                    Case enIdentidadTipo.Banco
+                    Case enDBEntidadTipo.Banco
                         ' Bank and cash entities get separate tag ranges. For example, bank
                         ' sequence 3 gives 1003 and cash sequence 3 gives 2003. The two kinds
                         ' never share a value as long as sequences stay below 1000.
                         iApunteEntidadDestinoUniqueID = 1000 + apunte.EntidadDestino.SecuenciaEntidad
-                    Case enIdentidadTipo.Caja
+                    Case enDBEntidadTipo.Caja
                         iApunteEntidadDestinoUniqueID = 2000 + apunte.EntidadDestino.SecuenciaEntidad
                 End Select
 

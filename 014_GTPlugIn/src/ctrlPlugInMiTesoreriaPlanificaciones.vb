@@ -38,6 +38,76 @@ Public Class ctrlPlugInMiTesoreriaPlanificaciones
 
 #End Region
 
+#Region " Textos "
+
+    ''' <summary>
+    ''' Ids de los textos de esta pantalla para TomarTexto / TomarTextoConArgs. Los textos que otras
+    ''' pantallas ya muestran llevan su mismo numero (encabezado del menu 4202, herramientas 14000-14003,
+    ''' columnas 12xxx, "indefinido" 17005, las frecuencias del catalogo 9016x); los propios de las
+    ''' planificaciones van en el rango 57xxx, como los de clientes en 24xxx/25xxx.
+    ''' </summary>
+    Private Enum enIdiomaConstantesTextosEnum As Integer
+        txtPlanificaciones = 4202
+        txtMsgBoxBtn1SinPantallaAbierta = 14000
+        txtMsgBoxBtn1SinItemsEnLaGrilla = 14001
+        txtMsgBoxBtn1SinItemActivoEnGrilla = 14002
+        txtMsgBoxBtn1MarcadoParaEliminar = 14003
+        txtItems = 12000
+        txtFechaInicial = 12010
+        txtFechaUltimo = 12011
+        txtNotas = 12014
+        txtCliente = 12021
+        txtTipo = 12023
+        txtTipoDeApunte = 12023
+        txtConcepto = 12024
+        txtSaldo = 12026
+        txtNumeroDeFactura = 12027
+        mensIndefinido = 17005
+        txtPlanificarCadaSemana = 90162
+        txtPlanificarCadaQuincena = 90163
+        txtPlanificarCadaMes = 90164
+        txtPlanificarCadaBimestre = 90165
+        txtPlanificarCadaTrimestre = 90166
+        txtPlanificarCadaAño = 90168
+        txtMensLogEliminadaPlanificacion = 57000
+        txtMensLogEliminadoItemApunte = 57001
+        txtMensLogEliminadoItemApunteSinConf = 57002
+        txtMsgEsperaEliminando = 57003
+        lngItem = 57004
+        txtSinPlanificar = 57005
+        txtPlanificarCadaCatorcena = 57006
+        txtPlanificarLosPrimerosXDiasDelMes = 57007
+        txtPlanificarPrimerDiaDelMes = 57008
+        txtPlanificacionTieneIngreso = 57009
+        txtAgregarNuevaPlanificacion = 57200
+        txtBuscarPlanificaciones = 57201
+        txtEditarPlanificacion = 57202
+        txtEliminarPlanificacion = 57203
+        txtVisualizarPlanificacion = 57204
+        txtVisualizarLogs = 57205
+        txtOcultarItemsEliminados = 57206
+        txtMostrarItemsEliminados = 57207
+        txtEntidad = 57400
+        txtEntidadCliProv = 57401
+        txtConceptoApunte = 57402
+        txtTipoDePlanificacion = 57403
+        toolTipTipoDePlan = 57404
+        toolTipCliProv = 57405
+        toolTipSaldo = 57406
+        toolTipFactura = 57407
+        txtNumeroDeApuntes = 57408
+        txtApuntesNroAbrev = 57409
+        txtPorcentajeAplicaPlanificado = 57410
+        toolTipPorcAplicaPlanificado = 57411
+        toolTipNotasPlanificacion = 57412
+        toolTipItemsPlanificaciones = 57413
+        txtMsgBoxMsg0SeProdujoUnErrorEliminandoElPlan = 57600
+        txtMsgBoxMsg1RealmenteDeseaEliminarElPlan = 57601
+        txtMsgBoxMsg2SeIntentaEliminarElPlan = 57602
+    End Enum
+
+#End Region
+
 #Region " Declaraciones "
 
     Private _grdPlanificaciones As UltraGrid = Nothing
@@ -256,17 +326,17 @@ Public Class ctrlPlugInMiTesoreriaPlanificaciones
             row.Cells(COL_Entidad).ToolTipText = CType(row.Tag, PlanEntity).EntidadDestino.NombreEntidad
 
             Select Case Plan.IdplanFrecuenciaTipo
-                Case enumPlanFrecuenciaTipo.SinDefinir
+                Case enDBPlanFrecuenciaTipo.Ninguno
                     row.Cells(Col_TipoDePlan).Value = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtSinPlanificar)
-                Case enumPlanFrecuenciaTipo.Anual
+                Case enDBPlanFrecuenciaTipo.Anual
                     row.Cells(Col_TipoDePlan).Value = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtPlanificarCadaAño)
-                Case enumPlanFrecuenciaTipo.Mensual
+                Case enDBPlanFrecuenciaTipo.Mensual
                     row.Cells(Col_TipoDePlan).Value = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtPlanificarCadaMes)
-                Case enumPlanFrecuenciaTipo.CadaXMeses
+                Case enDBPlanFrecuenciaTipo.Trimestral
                     row.Cells(Col_TipoDePlan).Value = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtPlanificarCadaTrimestre)
-                Case enumPlanFrecuenciaTipo.Bimestral
+                Case enDBPlanFrecuenciaTipo.Bimestral
                     row.Cells(Col_TipoDePlan).Value = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtPlanificarCadaBimestre)
-                Case enumPlanFrecuenciaTipo.DiasDelMes
+                Case enDBPlanFrecuenciaTipo.RangoDeDias
                     ' For day-of-month plans InformacionAdicionalPlan holds the number of days;
                     ' more than 1 uses the "first X days" text. A value of 5 gives the five-day
                     ' form; 1 or less gives the single-day text.
@@ -276,11 +346,11 @@ Public Class ctrlPlugInMiTesoreriaPlanificaciones
                     Else
                         row.Cells(Col_TipoDePlan).Value = SoporteDeIdiomas.TomarTextoConArgs(enIdiomaConstantesTextosEnum.txtPlanificarPrimerDiaDelMes, iTipoDePlan.ToString)
                     End If
-                Case enumPlanFrecuenciaTipo.Semanal
+                Case enDBPlanFrecuenciaTipo.Semanal
                     row.Cells(Col_TipoDePlan).Value = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtPlanificarCadaSemana)
-                Case enumPlanFrecuenciaTipo.Quincenal
+                Case enDBPlanFrecuenciaTipo.Quincenal
                     row.Cells(Col_TipoDePlan).Value = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtPlanificarCadaQuincena)
-                Case enumPlanFrecuenciaTipo.Catorcenal
+                Case enDBPlanFrecuenciaTipo.Quincenal
                     row.Cells(Col_TipoDePlan).Value = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtPlanificarCadaCatorcena)
             End Select
 
@@ -987,6 +1057,23 @@ Public Class ctrlPlugInMiTesoreriaPlanificaciones
             Me._bLogParaItemEliminados = bLogParaItemEliminados
         End Sub
 
+        ''' <summary>
+        ''' Entrada del hilo: elimina la planificacion (EliminarPlanificacion deja el resultado en
+        ''' BaseThread) y cierra la pantalla de espera.
+        ''' </summary>
+        Public Overrides Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Me.EliminarPlanificacion()
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera vive en el hilo de la interfaz.
+            If Me._frmEspera.InvokeRequired Then
+                Me._frmEspera.Invoke(New EventHandler(AddressOf Me._frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                Me._frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
+
         Private Sub EliminarPlanificacion()
             Dim apunte As ApunteEntity = Nothing
 
@@ -1414,12 +1501,12 @@ Public Class ctrlPlugInMiTesoreriaPlanificaciones
             data(1) = IconoParaGrid.ObtenerIconoParaEntidad(plan.EntidadDestino, SistemaPreferencias.UsuarioConectado.AlturaDeLaFila, 2)
 
             Select Case plan.EntidadDestino.IdentidadTipo
-                Case EntidadTipo.ClienteParteSociadaMilagro
-                    ' Clients are offset by 1000 and suppliers by 2000, so the Entidad column
-                    ' sorts all clients before all suppliers. A client with sequence 5 gets 1005;
-                    ' a supplier with sequence 5 gets 2005.
+                Case enDBEntidadTipo.Banco
+                    ' Banks are offset by 1000 and cash boxes by 2000, so the Entidad column
+                    ' sorts all banks before all cash boxes. A bank with sequence 5 gets 1005;
+                    ' a cash box with sequence 5 gets 2005.
                     iEntidadSecuencia = 1000 + plan.EntidadDestino.SecuenciaEntidad
-                Case EntidadTipo.ProveedorParteSociadaMilagro
+                Case enDBEntidadTipo.Caja
                     iEntidadSecuencia = 2000 + plan.EntidadDestino.SecuenciaEntidad
             End Select
 
@@ -1445,28 +1532,28 @@ Public Class ctrlPlugInMiTesoreriaPlanificaciones
             '------------------------------------------------------------
             iPlanTipoFrecuencia = plan.IdplanFrecuenciaTipo
             Select Case iPlanTipoFrecuencia
-                Case enumPlanFrecuenciaTipo.SinDefinir
+                Case enDBPlanFrecuenciaTipo.Ninguno
                     data(4) = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtSinPlanificar)
-                Case enumPlanFrecuenciaTipo.Anual
+                Case enDBPlanFrecuenciaTipo.Anual
                     data(4) = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtPlanificarCadaAño)
-                Case enumPlanFrecuenciaTipo.Mensual
+                Case enDBPlanFrecuenciaTipo.Mensual
                     data(4) = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtPlanificarCadaMes)
-                Case enumPlanFrecuenciaTipo.CadaXMeses
+                Case enDBPlanFrecuenciaTipo.Trimestral
                     data(4) = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtPlanificarCadaTrimestre)
-                Case enumPlanFrecuenciaTipo.Bimestral
+                Case enDBPlanFrecuenciaTipo.Bimestral
                     data(4) = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtPlanificarCadaBimestre)
-                Case enumPlanFrecuenciaTipo.DiasDelMes
+                Case enDBPlanFrecuenciaTipo.RangoDeDias
                     iPlanInformacionAdicional = CType(plan.InformacionAdicionalPlan, Integer)
                     If iPlanInformacionAdicional > 1 Then
                         data(4) = SoporteDeIdiomas.TomarTextoConArgs(enIdiomaConstantesTextosEnum.txtPlanificarLosPrimerosXDiasDelMes, iPlanInformacionAdicional.ToString)
                     Else
                         data(4) = SoporteDeIdiomas.TomarTextoConArgs(enIdiomaConstantesTextosEnum.txtPlanificarPrimerDiaDelMes, iPlanInformacionAdicional.ToString)
                     End If
-                Case enumPlanFrecuenciaTipo.Semanal
+                Case enDBPlanFrecuenciaTipo.Semanal
                     data(4) = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtPlanificarCadaSemana)
-                Case enumPlanFrecuenciaTipo.Quincenal
+                Case enDBPlanFrecuenciaTipo.Quincenal
                     data(4) = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtPlanificarCadaQuincena)
-                Case enumPlanFrecuenciaTipo.Catorcenal
+                Case enDBPlanFrecuenciaTipo.Quincenal
                     data(4) = SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtPlanificarCadaCatorcena)
             End Select
 

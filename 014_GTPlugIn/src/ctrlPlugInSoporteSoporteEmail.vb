@@ -52,6 +52,30 @@ Public Class ctrlPlugInSoporteSoporteEmail
             _strCuerpoEmail = strCuerpoEmail
             _lsArchivosAdjuntos = lsArchivosAdjuntos
         End Sub
+
+        ''' <summary>
+        ''' Entrada del hilo: envia el correo por el servidor SMTP de las preferencias del sistema,
+        ''' deja el resultado (o el mensaje de error) en BaseThread y cierra la pantalla de espera.
+        ''' </summary>
+        Public Overrides Sub IniciarThread()
+            MyBase.BaseThreadCorriendo = True
+            Dim strMsjError As String = String.Empty
+            Try
+                MyBase.BaseThreadExitoso = SoporteEmail.EnviarEmails(_from, _lsRecipient, _strAsunto, _strCuerpoEmail, _lsArchivosAdjuntos, strMsjError)
+                MyBase.MsjError = strMsjError
+            Catch ex As Exception
+                MyBase.BaseThreadExitoso = False
+                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+            End Try
+            MyBase.BaseThreadCorriendo = False
+
+            ' La pantalla de espera vive en el hilo de la interfaz.
+            If _frmEspera.InvokeRequired Then
+                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+            Else
+                _frmEspera.MataMe(Me, EventArgs.Empty)
+            End If
+        End Sub
     End Class
 #End Region
 
@@ -80,7 +104,7 @@ Public Class ctrlPlugInSoporteSoporteEmail
 
     Private Sub InicializarFondoDeControl()
         _fondoDeControl = New DorraVik.BackgroundSkinPlugIn
-        _fondoDeControl.BackgroundDefineBox(False, Me.Size)
+        _fondoDeControl.BackgroundDefineBox(False, Me.Size, 0)
         Me.ControlBackgroundPaint = _fondoDeControl
     End Sub
 
