@@ -382,6 +382,37 @@ Partial Public Class RibbonAdministrador
         _utmRibbon.Ribbon.QuickAccessToolbar.Tools.InsertTool(0, ctlNotificacioneContainer.Key)
     End Sub
 
+    ''' <summary>
+    ''' Starts loading the selected company's expired alarms on a worker thread; the result comes
+    ''' back on the UI thread through _OnDetenerParaEntrarMainThread. While an earlier load is
+    ''' still running, the 500 ms timer is started and the load is tried again on its tick.
+    ''' </summary>
+    Private Sub LlevarAlarmas()
+        Dim thrLlevarAlarma As System.Threading.Thread = Nothing
+
+        If (Not Me._threadLlevarAlarma Is Nothing) AndAlso (Me._threadLlevarAlarma.BaseThreadCorriendo = True) Then
+            Call Me._tmrThreadLllevarAlarmaReiniciar.Stop()
+            Call Me._tmrThreadLllevarAlarmaReiniciar.Start()
+            Exit Sub
+        End If
+
+        ' One worker object and one callback form serve every load; the form is built here, on
+        ' the UI thread, so its handle belongs to that thread.
+        If Me._threadLlevarAlarma Is Nothing Then
+            Me._threadLlevarAlarma = New ThreadLlevarAlarma(New frmDetenerParaEntrarMainThread(Me), _
+                                                            SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa)
+        Else
+            Me._threadLlevarAlarma.IDEmpresa = SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa
+        End If
+
+        ' Marked as running before the start, so a second call before the worker begins waits
+        ' for the timer instead of starting another load.
+        Me._threadLlevarAlarma.BaseThreadCorriendo = True
+        thrLlevarAlarma = New System.Threading.Thread(AddressOf Me._threadLlevarAlarma.IniciarThread)
+        thrLlevarAlarma.IsBackground = True
+        thrLlevarAlarma.Start()
+    End Sub
+
     Private Sub ClearAlarmas()
         Dim i As Integer = -1
         Dim ctlAlarmasContainer As ControlContainerTool = Nothing
@@ -704,7 +735,7 @@ Partial Public Class RibbonAdministrador
             Me._iIDEmpresa = iIDEmpresa
         End Sub
 
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             Dim dicAlarmas As Dictionary(Of Integer, List(Of AlarmaExpiradaPorFecha)) = Nothing
 
             Try

@@ -67,6 +67,31 @@ Public Class TiempoAdministrador
       _bMantenerLogsDiaNoLaborables = bMantenerLogsDiaNoLaborables
     End Sub
 
+    ''' <summary>
+    ''' Thread entry: moves the company's periods on with the values taken in the constructor,
+    ''' leaves the result (or the error text) in BaseThread and then closes the waiting dialog,
+    ''' which ends the ShowDialog in LlevarEmpresaPeriodos.
+    ''' </summary>
+    Public Overrides Sub IniciarThread()
+      MyBase.BaseThreadCorriendo = True
+      Try
+        SoporteEmpresas.ReposicionarEmpresaPeriodInicial(_iIDEmpresa, _iIDUsuario, _dtFechaPeriodoInicialEmpressa, _dtFechaPrimerPeriodoPrimerDia, _dtFechaUltimoPeriodoUltimoDia, _bMantenerLogsParaEliminados, _bMantenerLogsParaApuntes, _bMantenerLogsParaPlans, _bMantenerLogsDiaNoLaborables)
+        MyBase.BaseThreadExitoso = True
+      Catch excExpt As Exception
+        MyBase.BaseThreadExitoso = False
+        MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(excExpt)
+      End Try
+      MyBase.BaseThreadCorriendo = False
+
+      ' While the dialog is not shown yet, MataMe only marks it, and it closes as soon as it
+      ' appears.
+      If _frmEspera.InvokeRequired Then
+        _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
+      Else
+        _frmEspera.MataMe(Me, EventArgs.Empty)
+      End If
+    End Sub
+
   End Class
 
 #End Region
@@ -324,7 +349,7 @@ Public Class TiempoAdministrador
       ' succeeded. Any exception while saving is ignored.
       If bSeguir Then
         oEmpresaSelecionada.Empresa.TiempoUltimoControlPeriodoEmpresa = dtNow
-        EditarEmpresa(oEmpresaSelecionada.Empresa, Nothing)
+        EditarEmpresa(oEmpresaSelecionada.Empresa)
       End If
     Catch
     End Try

@@ -168,7 +168,7 @@ Public Enum enCDS
     ModUsuarioActPresentacionVisual = 402
     ModUsuarioActColorRemanentesNegativos = 403
     ModUsuarioActColorDiasNoLaborables = 404
-    cdsModUsuarioGrupoNuevo = 405
+    cdsModUsuarioGrupoNuevo = ModUsuarioActPermisos
 
     ModEmpresaAct = 500
     ModEmpresaActSabadoDiaLaborable = 501
@@ -206,7 +206,6 @@ Public Enum enCDS
     cdsActEmpresa = ActEmpresaCambiar
     ModEmpresaSeleccionada = ActEmpresaCambiar
     Desconnectar = ActDesconnectar
-    ComunicarUsuarioLogOff = ActDesconnectar
     Salir = ActSalir
     cdsActPlugInPantallaAbierta = ActPlugInPantallaAbierta
     PlugInPantallaAbiertaActualizar = ActPlugInPantallaAbierta
@@ -231,7 +230,8 @@ Public Enum enCDS
     ModUsuarioNuevoConectado = ActUsuarioConectado
     ActUsuarioLogeo = ActUsuarioConectado
     CDS104_PrimerVezPorIniciarSistema = ActUsuarioConectado
-    ComunicarUsuarioLogOn = ActUsuarioConectado
+    ComunicarUsuarioLogOn = ComunicarUsuarioOtroLoggedOn
+    ComunicarUsuarioLogOff = ActUsuarioConectado
     ArranqueFCParaLogin_Completo = ActUsuarioConectado
     ArrancandoAplicativo = ActUsuarioConectado
     Idioma = ActIdioma

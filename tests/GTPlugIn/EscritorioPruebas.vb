@@ -1,0 +1,119 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports AlroVio
+Imports CysaTo.EntityClasses
+Imports GTAccesoCapaDatosSoporte
+Imports Infragistics.Win.UltraWinGrid
+Imports Xunit
+
+''' <summary>
+''' El escritorio (Mi Tesorería) como lo carga el programa: PlugInAdministrador.CargarPlugIns sobre la
+''' barra de menus, la barra de herramientas y el panel de una ventana, sobre un catalogo nuevo con una
+''' empresa, su banco y su caja y sus apuntes de hoy. Necesita pantalla (xvfb-run).
+''' </summary>
+<Collection("DALNENIA")>
+Public Class EscritorioPruebas
+
+    Public Sub New()
+        CatalogoNuevo()
+        ' Los textos que el programa lleva junto a su .exe (Resources\GestionTesoreria.resources, de los
+        ' Textos de 007, hoy sin textos) y su nombre base, como Aplicacion.Main: cada texto se lee
+        ' "N Falta Texto", como en el programa.
+        Dim strCarpeta As String = Path.Combine(Application.StartupPath, "Resources")
+        Directory.CreateDirectory(strCarpeta)
+        If Not File.Exists(Path.Combine(strCarpeta, "GestionTesoreria.resources")) Then
+            Using escritor As New Resources.ResourceWriter(Path.Combine(strCarpeta, "GestionTesoreria.resources"))
+            End Using
+        End If
+        MitaVo.SoporteDeIdiomas.CulturaNombreBase = "GestionTesoreria"
+    End Sub
+
+#Region " Ayudas "
+
+    ''' <summary>
+    ''' Una empresa con banco 1000 y caja 200 y cuatro apuntes de hoy;
+    ''' queda seleccionada para el primer usuario, como tras el login, con su periodo actual.
+    ''' </summary>
+    Private Shared Function EmpresaConApuntes() As EmpresaEntity
+        Dim objEmpresa As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Empresa Escritorio", 1)
+
+        Dim objBanco As EntidadEntity = EntidadAgregar(objEmpresa, enDBEntidadTipo.Banco, "Banco 1", 1000)
+        Dim objCaja As EntidadEntity = EntidadAgregar(objEmpresa, enDBEntidadTipo.Caja, "Caja 1", 200)
+        ApunteAgregar(objEmpresa.Idempresa, enDBApunteTipo.Cobro, objBanco.Identidad, 500)
+        ApunteAgregar(objEmpresa.Idempresa, enDBApunteTipo.Pago, objBanco.Identidad, 120.5)
+        ApunteAgregar(objEmpresa.Idempresa, enDBApunteTipo.Pago, objCaja.Identidad, 40)
+        ApunteAgregar(objEmpresa.Idempresa, enDBApunteTipo.IncrementoCajaOBanco, objCaja.Identidad, 30)
+
+        PlugInsVentana.Sesion(SoporteUsuarios.ObtenerUsuario(1), objEmpresa)
+        MitaVo.SoporteDeIdiomas.LlevarActualInfoCultura(SistemaPreferencias.UsuarioConectado.Usuario.IdiomaUsuario)
+        ' El periodo actual, como frmAplicacion.ActualizarPeriod lo pone para la empresa.
+        SistemaPreferencias.ActualPeriodo = New TesoreriaPeriodo(objEmpresa.FechaPeriodoInicialEmpresa, SistemaPreferencias.EmpresaSeleccionada.Empresa)
+        Return objEmpresa
+    End Function
+
+    Private Shared Function EntidadAgregar(ByVal objEmpresa As EmpresaEntity, ByVal intTipo As enDBEntidadTipo, ByVal strNombre As String, ByVal dblSaldoInicial As Double) As EntidadEntity
+        Dim objEntidad As EntidadEntity = objEmpresa.Entidad.AddNew()
+
+        objEntidad.SecuenciaEntidad = 1
+        objEntidad.NombreEntidad = strNombre
+        objEntidad.IdentidadTipo = intTipo
+        objEntidad.FechaInicialEntidad = objEmpresa.FechaPeriodoInicialEmpresa
+        objEntidad.SaldoInicialEntidad = dblSaldoInicial
+        objEntidad.EsActivoEntidad = True
+        objEntidad.EsPrimariaEntidad = True
+        objEntidad.NotasEntidad = String.Empty
+        SoporteEntidades.AgregarEntidad(objEmpresa.Idempresa, objEntidad, Nothing)
+        Return objEntidad
+    End Function
+
+    Private Shared Sub ApunteAgregar(ByVal intIDEmpresa As Integer, ByVal intTipo As enDBApunteTipo, ByVal intIDDestino As Integer, ByVal dblSaldo As Double)
+        Dim objApunte As New ApunteEntity()
+
+        objApunte.IdapunteTipo = intTipo
+        objApunte.IdapunteEstatus = enDBApunteEstatus.Pendiente
+        objApunte.IdentidadDestino = intIDDestino
+        objApunte.IdentidadOrigen = Nothing
+        objApunte.ConceptoApunte = "Varios: " & intTipo.ToString
+        objApunte.SaldoApunte = dblSaldo
+        objApunte.FacturaApunte = String.Empty
+        objApunte.FechaApunte = Today
+        objApunte.NotasApunte = String.Empty
+        SoporteApunte.AgregarApunte(objApunte, intIDEmpresa, Nothing)
+    End Sub
+
+#End Region
+
+    ''' <summary>
+    ''' Tras el login (el mensaje que manda frmAplicacion.ManejarLogin) y un clic en el menu del
+    ''' escritorio, la fila de totales del dia muestra los cobros, los pagos, su total y el saldo de
+    ''' banco, caja y remanente de hoy, calculados de los apuntes; la lista del dia tiene los cuatro.
+    ''' </summary>
+    <Fact>
+    Public Sub Escritorio_MuestraElSaldoDelDiaDeLosApuntes()
+        EmpresaConApuntes()
+
+        Using frm As New PlugInsVentana()
+            frm.Show()
+            frm.Administrador._CDS(Nothing, enCDS.CDS104_PrimerVezPorIniciarSistema, Nothing, False)
+            frm.Pulsar("mnuMiTesoreriaEscritorio")
+
+            Dim escritorio As GTPlugIn.ctrlPlugInMiTesoreriaEscritorio = frm.Panel.Controls.OfType(Of GTPlugIn.ctrlPlugInMiTesoreriaEscritorio)().Single()
+            Dim grdTotal As UltraGrid = CType(Campo(escritorio, "_grdTesoreriaDiariaTotal"), UltraGrid)
+            Dim grdDiaria As UltraGrid = CType(Campo(escritorio, "_grdTesoreriaDiaria"), UltraGrid)
+            Dim fila As UltraGridRow = grdTotal.Rows(0)
+
+            ' Cobros 500; pagos 120,5 + 40; banco 1000 + 500 - 120,5; caja 200 - 40 + 30.
+            Dim dblEsperado() As Double = {500, -160.5, 500 - 160.5, 1379.5, 190, 1379.5 + 190}
+            Dim strColumnas() As String = {"colTDTCobrosDiarios", "colTDTPagosDiarios", "colTDTTotalDiario", "colTDTBanco", "colTDTCaja", "colTDTRemanente"}
+            Assert.Equal(dblEsperado.Select(Function(d) PresentacionNumeros.GetDoubleAsMoneyString(d)).ToArray(),
+                         strColumnas.Select(Function(c) CStr(fila.Cells(c).Value)).ToArray())
+            Assert.Equal(4, grdDiaria.Rows.Count)
+        End Using
+    End Sub
+
+    Private Shared Function Campo(ByVal objeto As Object, ByVal strNombre As String) As Object
+        Return objeto.GetType().GetField(strNombre, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(objeto)
+    End Function
+
+End Class
