@@ -53,9 +53,17 @@ Public Class frmLCMensajeAL
 
         InicializarPantalla()
         InicializarControlesPresentacionVisual()
-        InicializarControlesPosicion()
 
         Me.EsInitializado = True
+    End Sub
+
+    ''' <summary>
+    ''' The message box is measured once the form loads: at start-up the notice is built while the
+    ''' splash still runs its own window thread, and measuring then would scroll a window of this
+    ''' thread while that one reads the display's events.
+    ''' </summary>
+    Private Sub frmLCMensajeAL_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        InicializarControlesPosicion()
     End Sub
 #End Region
 
