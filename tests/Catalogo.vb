@@ -1,4 +1,6 @@
+Imports System.Reflection
 Imports DalvoLio
+Imports MitaVo
 Imports Xunit
 
 ''' <summary>
@@ -14,9 +16,23 @@ End Class
 ''' </summary>
 Public Module Catalogo
 
+    ''' <summary>
+    ''' SoporteDeIdiomas builds its text reader once per process: forget it, so that the next text is
+    ''' read with the current base name.
+    ''' </summary>
+    Public Sub OlvidarTextos()
+        For Each strCampo As String In {"_resManager", "_culInfo"}
+            GetType(SoporteDeIdiomas).GetField(strCampo, BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
+        Next
+    End Sub
+
     Public Sub CatalogoNuevo()
         Dim blnYaExiste As Boolean
         Dim strMsjErr As String = String.Empty
+
+        ' The program names its texts first of all (Aplicacion.Main).
+        SoporteDeIdiomas.CulturaNombreBase = "GestionTesoreria"
+        OlvidarTextos()
 
         SQLExpressAyuda.Producto = SQLExpressAyuda.enProducto.GestionTesoreria
         SQLExpressAyuda.ExecuteSqlNonQuery("DROP DATABASE IF EXISTS `GestiónTesoreria`", "master")

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Resources
 Imports MitaVo
 Imports Xunit
@@ -20,16 +19,6 @@ Public Class SoporteDeIdiomasPruebas
         End Using
     End Sub
 
-    ''' <summary>
-    ''' SoporteDeIdiomas keeps one resource manager for the process: forget it so that the next
-    ''' lookup reads the current base name.
-    ''' </summary>
-    Private Shared Sub OlvidarRecursos()
-        For Each strCampo As String In {"_resManager", "_culInfo"}
-            GetType(SoporteDeIdiomas).GetField(strCampo, BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, Nothing)
-        Next
-    End Sub
-
     <Fact>
     Public Sub TomarTexto_LeeRellenaYAvisaDeLosQueFaltan()
         Dim strBaseAnterior As String = SoporteDeIdiomas.CulturaNombreBase
@@ -37,7 +26,7 @@ Public Class SoporteDeIdiomasPruebas
         EscribirRecursos("PruebaIdiomas.resources", "00042", "Neutro")
         EscribirRecursos("PruebaIdiomas.es-ES.resources", "00042", "Hola", "00043", "De #*# a #*#")
         Try
-            OlvidarRecursos()
+            OlvidarTextos()
             SoporteDeIdiomas.CulturaNombreBase = "PruebaIdiomas"
             SoporteDeIdiomas.LlevarActualInfoCultura("es-ES")
 
@@ -53,7 +42,7 @@ Public Class SoporteDeIdiomasPruebas
             Assert.Equal("es-ES", lstIdiomas(0).KeyIdioma)
         Finally
             SoporteDeIdiomas.CulturaNombreBase = strBaseAnterior
-            OlvidarRecursos()
+            OlvidarTextos()
         End Try
     End Sub
 
