@@ -371,7 +371,7 @@ Public Class frmPeriodosReposicionar
         ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
         ''' pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             Try
                 GTAccesoCapaDatosSoporte.SoporteEmpresas.ReposicionarEmpresaPeriodInicial(_iIDEmpresa, _iIDUsuario, _dtFechaPeriodoInicialEmpressa, _dtFechaPrimerPeriodoPrimerDia, _dtFechaUltimoPeriodoUltimoDia, _bMantenerLogsParaEliminados, _bMantenerLogsParaApuntes, _bMantenerLogsParaPlans, _bMantenerLogsDiaNoLaborables)

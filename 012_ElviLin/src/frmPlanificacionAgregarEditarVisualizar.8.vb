@@ -618,7 +618,7 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
         ''' Entrada del hilo: agrega el plan con ManejarAgregarPlan, que deja el resultado (o el
         ''' mensaje de error) en BaseThread, y cierra la pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             ManejarAgregarPlan()
             MyBase.BaseThreadCorriendo = False
@@ -774,7 +774,7 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
         ''' Entrada del hilo: edita el plan con ManejarEditarPlan, que deja el resultado (o el
         ''' mensaje de error) en BaseThread, y cierra la pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             ManejarEditarPlan()
             MyBase.BaseThreadCorriendo = False

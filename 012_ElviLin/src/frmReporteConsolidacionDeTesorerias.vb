@@ -505,7 +505,7 @@ Public Class frmReporteConsolidacionDeTesorerias
         ''' en el constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
         ''' pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             Try
                 _reportSlot = GTReportes.ReporteConsolidacionDeEmpresa.CrearReporteConsolidacion(_lsEmpresa, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)

@@ -108,7 +108,7 @@ Public Class frmReporteEntidades
         ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
         ''' pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             Try
                 _reportSlot = GTReportes.ReporteEntidadesSumarial.CrearReporteEntidadesSumarial(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
@@ -207,7 +207,7 @@ Public Class frmReporteEntidades
         ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
         ''' pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             Try
                 _reportSlot = GTReportes.ReporteEntidadesDetallado.CrearReporteEntidadesDetallado(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _vista, _bIncluyeGrafico, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)

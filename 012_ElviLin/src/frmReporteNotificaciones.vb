@@ -440,7 +440,7 @@ Partial Public Class frmReporteNotificaciones
         ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
         ''' pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             Try
                 _reportSlot = GTReportes.ReporteNotificaciones.CrearReporteNotificaciones(_lsPeriodo, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)

@@ -104,7 +104,7 @@ Partial Public Class frmReporteTesoreria
         ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
         ''' pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             Try
                 _reportSlot = GTReportes.ReportePrevisionPagos.CrearReportePrevisionPagos(_dtFechaInicial, _dtFechaUltimo, _lsProveedor, _lsEntidadTipo, _lsEntidad, _lsEstatus, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
@@ -216,7 +216,7 @@ Partial Public Class frmReporteTesoreria
         ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
         ''' pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             Try
                 _reportSlot = GTReportes.ReportePrevisionCobros.CrearReportePrevisionCobros(_dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsEntidadTipo, _lsEntidad, _lsEstatus, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
@@ -334,7 +334,7 @@ Partial Public Class frmReporteTesoreria
         ''' el constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
         ''' pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             Try
                 _reportSlot = GTReportes.ReporteMovimientoTesoreria.CrearReporteMovimientoTesoreria(_dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _lsEstatus, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
@@ -438,7 +438,7 @@ Partial Public Class frmReporteTesoreria
         ''' el constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
         ''' pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             Try
                 _reportSlot = GTReportes.ReportePrevisionTesoreria.CrearReportePrevisionTesoreria(_periodo, _lsEstatus, _vista, _bIncluyeGrafico, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
@@ -544,7 +544,7 @@ Partial Public Class frmReporteTesoreria
         ''' datos tomados en el constructor, deja el resultado (o el mensaje de error) en BaseThread
         ''' y cierra la pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             Try
                 _reportSlot = GTReportes.ReporteTransferenciaIncrementoDecremento.CrearReporteTransferenciaIncrementoDecremento(_dtFechaInicial, _dtFechaUltimo, _lsEntidadTipo, _lsEntidad, _lsApunteTipo, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
@@ -660,7 +660,7 @@ Partial Public Class frmReporteTesoreria
         ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
         ''' pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             Try
                 _reportSlot = GTReportes.ReporteApuntesRechazados.CrearReporteApunteRechazado(_dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _lsApunteTipo, _bIncluyeSumarioEntidades, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
@@ -772,7 +772,7 @@ Partial Public Class frmReporteTesoreria
         ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
         ''' pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             Try
                 _reportSlot = GTReportes.ReporteEntidadesSumarial.CrearReporteEntidadesSumarial(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
@@ -893,7 +893,7 @@ Partial Public Class frmReporteTesoreria
         ''' constructor, deja el resultado (o el mensaje de error) en BaseThread y cierra la
         ''' pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             Try
                 _reportSlot = GTReportes.ReporteEntidadesDetallado.CrearReporteEntidadesDetallado(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _vista, _bIncluyeGrafico, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)

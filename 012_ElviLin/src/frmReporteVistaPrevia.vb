@@ -1003,7 +1003,7 @@ Public Class frmReporteVistaPrevia
         ''' ManejarColectartReportesParaEmail, que deja el resultado (o el mensaje de error) en
         ''' BaseThread, y cierra la pantalla de espera.
         ''' </summary>
-        Public Sub IniciarThread()
+        Public Overrides Sub IniciarThread()
             MyBase.BaseThreadCorriendo = True
             ManejarColectartReportesParaEmail()
             MyBase.BaseThreadCorriendo = False
