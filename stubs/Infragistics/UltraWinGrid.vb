@@ -394,6 +394,8 @@ Namespace Infragistics.Win.UltraWinGrid
             If _actualizando > 0 Then Return
             Dim g As Graphics = e.Graphics
             Dim fondo As Color = If(Ap(DisplayLayout.Appearance).BackColor.IsEmpty, BackColor, Ap(DisplayLayout.Appearance).BackColor)
+            ' A see-through background (the skins' Transparent) is painted as a window's, not black.
+            If fondo.A < 255 Then fondo = SystemColors.Window
             g.Clear(fondo)
             Dim ov As UltraGridOverride = DisplayLayout.Bands(0).Override
             Dim geo As List(Of Tuple(Of UltraGridColumn, Integer, Integer)) = Geometria()
