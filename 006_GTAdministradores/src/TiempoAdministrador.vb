@@ -85,11 +85,7 @@ Public Class TiempoAdministrador
 
       ' While the dialog is not shown yet, MataMe only marks it, and it closes as soon as it
       ' appears.
-      If _frmEspera.InvokeRequired Then
-        _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
-      Else
-        _frmEspera.MataMe(Me, EventArgs.Empty)
-      End If
+      _frmEspera.MataMe(Me, EventArgs.Empty)
     End Sub
 
   End Class

@@ -205,6 +205,12 @@ Partial Public Class frmEspera
         'Requerido aqui por ser la parte recursiva 
         Dim lMilliSegundos As Long = -1
         Dim dtAhora As DateTime = Nothing
+
+        ' Los hilos de trabajo lo llaman desde el suyo: la pantalla se cierra en su propio hilo.
+        If Me.InvokeRequired Then
+            Me.Invoke(New EventHandler(AddressOf MataMe), sender, e)
+            Exit Sub
+        End If
         _bCerrar = True
 
         Try

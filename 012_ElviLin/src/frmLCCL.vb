@@ -173,11 +173,7 @@ Public Class frmLCCL
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
-            If _frmEspera.InvokeRequired Then
-                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
-            Else
-                _frmEspera.MataMe(Me, EventArgs.Empty)
-            End If
+            _frmEspera.MataMe(Me, EventArgs.Empty)
         End Sub
     End Class
 

@@ -117,11 +117,7 @@ Partial Public Class frmReporteTesoreria
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
-            If _frmEspera.InvokeRequired Then
-                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
-            Else
-                _frmEspera.MataMe(Me, EventArgs.Empty)
-            End If
+            _frmEspera.MataMe(Me, EventArgs.Empty)
         End Sub
 
 #End Region
@@ -229,11 +225,7 @@ Partial Public Class frmReporteTesoreria
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
-            If _frmEspera.InvokeRequired Then
-                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
-            Else
-                _frmEspera.MataMe(Me, EventArgs.Empty)
-            End If
+            _frmEspera.MataMe(Me, EventArgs.Empty)
         End Sub
 
 #End Region
@@ -347,11 +339,7 @@ Partial Public Class frmReporteTesoreria
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
-            If _frmEspera.InvokeRequired Then
-                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
-            Else
-                _frmEspera.MataMe(Me, EventArgs.Empty)
-            End If
+            _frmEspera.MataMe(Me, EventArgs.Empty)
         End Sub
 
 #End Region
@@ -451,11 +439,7 @@ Partial Public Class frmReporteTesoreria
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
-            If _frmEspera.InvokeRequired Then
-                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
-            Else
-                _frmEspera.MataMe(Me, EventArgs.Empty)
-            End If
+            _frmEspera.MataMe(Me, EventArgs.Empty)
         End Sub
 
 #End Region
@@ -557,11 +541,7 @@ Partial Public Class frmReporteTesoreria
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
-            If _frmEspera.InvokeRequired Then
-                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
-            Else
-                _frmEspera.MataMe(Me, EventArgs.Empty)
-            End If
+            _frmEspera.MataMe(Me, EventArgs.Empty)
         End Sub
 
 #End Region
@@ -673,11 +653,7 @@ Partial Public Class frmReporteTesoreria
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
-            If _frmEspera.InvokeRequired Then
-                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
-            Else
-                _frmEspera.MataMe(Me, EventArgs.Empty)
-            End If
+            _frmEspera.MataMe(Me, EventArgs.Empty)
         End Sub
 
 #End Region
@@ -785,11 +761,7 @@ Partial Public Class frmReporteTesoreria
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
-            If _frmEspera.InvokeRequired Then
-                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
-            Else
-                _frmEspera.MataMe(Me, EventArgs.Empty)
-            End If
+            _frmEspera.MataMe(Me, EventArgs.Empty)
         End Sub
 
 #End Region
@@ -906,11 +878,7 @@ Partial Public Class frmReporteTesoreria
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
-            If _frmEspera.InvokeRequired Then
-                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
-            Else
-                _frmEspera.MataMe(Me, EventArgs.Empty)
-            End If
+            _frmEspera.MataMe(Me, EventArgs.Empty)
         End Sub
 
 #End Region

@@ -119,11 +119,7 @@ Public Class ctrlPlugInConfiguracionPreferenciasDelSistema
             BaseThreadCorriendo = False
 
             ' Si la pantalla de espera aun no se ha mostrado, MataMe solo deja la marca de cierre.
-            If _frmEspera.InvokeRequired Then
-                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
-            Else
-                _frmEspera.MataMe(Me, EventArgs.Empty)
-            End If
+            _frmEspera.MataMe(Me, EventArgs.Empty)
         End Sub
 
     End Class

@@ -1067,11 +1067,7 @@ Public Class ctrlPlugInMiTesoreriaPlanificaciones
             MyBase.BaseThreadCorriendo = False
 
             ' La pantalla de espera vive en el hilo de la interfaz.
-            If Me._frmEspera.InvokeRequired Then
-                Me._frmEspera.Invoke(New EventHandler(AddressOf Me._frmEspera.MataMe), Me, EventArgs.Empty)
-            Else
-                Me._frmEspera.MataMe(Me, EventArgs.Empty)
-            End If
+            Me._frmEspera.MataMe(Me, EventArgs.Empty)
         End Sub
 
         Private Sub EliminarPlanificacion()

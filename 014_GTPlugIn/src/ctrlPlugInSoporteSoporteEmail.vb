@@ -70,11 +70,7 @@ Public Class ctrlPlugInSoporteSoporteEmail
             MyBase.BaseThreadCorriendo = False
 
             ' La pantalla de espera vive en el hilo de la interfaz.
-            If _frmEspera.InvokeRequired Then
-                _frmEspera.Invoke(New EventHandler(AddressOf _frmEspera.MataMe), Me, EventArgs.Empty)
-            Else
-                _frmEspera.MataMe(Me, EventArgs.Empty)
-            End If
+            _frmEspera.MataMe(Me, EventArgs.Empty)
         End Sub
     End Class
 #End Region
