@@ -1,4 +1,6 @@
 Imports System.Reflection
+Imports CysaTo.EntityClasses
+Imports GTAccesoCapaDatosSoporte
 Imports DalvoLio
 Imports MitaVo
 Imports Xunit
@@ -38,6 +40,42 @@ Public Module Catalogo
         SQLExpressAyuda.ExecuteSqlNonQuery("DROP DATABASE IF EXISTS `GestiónTesoreria`", "master")
         Assert.True(SQLExpressAyuda.BBDDCrear(blnYaExiste, strMsjErr), strMsjErr)
         Assert.True(GTAccesoCapaDatosSoporte.SoporteBBDDCrearYActualizar.BBDDCrear(strMsjErr), strMsjErr)
+    End Sub
+
+    ''' <summary>
+    ''' A bank or cash box of the company, added as the entity form adds it, from the company's first day.
+    ''' </summary>
+    Public Function EntidadAgregar(ByVal objEmpresa As EmpresaEntity, ByVal intTipo As enDBEntidadTipo, ByVal strNombre As String, ByVal dblSaldoInicial As Double) As EntidadEntity
+        Dim objEntidad As EntidadEntity = objEmpresa.Entidad.AddNew()
+
+        objEntidad.SecuenciaEntidad = 1
+        objEntidad.NombreEntidad = strNombre
+        objEntidad.IdentidadTipo = intTipo
+        objEntidad.FechaInicialEntidad = objEmpresa.FechaPeriodoInicialEmpresa
+        objEntidad.SaldoInicialEntidad = dblSaldoInicial
+        objEntidad.EsActivoEntidad = True
+        objEntidad.EsPrimariaEntidad = True
+        objEntidad.NotasEntidad = String.Empty
+        SoporteEntidades.AgregarEntidad(objEmpresa.Idempresa, objEntidad, Nothing)
+        Return objEntidad
+    End Function
+
+    ''' <summary>
+    ''' A pending entry dated today on the account, added as the entry form adds it.
+    ''' </summary>
+    Public Sub ApunteAgregar(ByVal intIDEmpresa As Integer, ByVal intTipo As enDBApunteTipo, ByVal intIDDestino As Integer, ByVal dblSaldo As Double)
+        Dim objApunte As New ApunteEntity()
+
+        objApunte.IdapunteTipo = intTipo
+        objApunte.IdapunteEstatus = enDBApunteEstatus.Pendiente
+        objApunte.IdentidadDestino = intIDDestino
+        objApunte.IdentidadOrigen = Nothing
+        objApunte.ConceptoApunte = "Varios: " & intTipo.ToString
+        objApunte.SaldoApunte = dblSaldo
+        objApunte.FacturaApunte = String.Empty
+        objApunte.FechaApunte = Today
+        objApunte.NotasApunte = String.Empty
+        SoporteApunte.AgregarApunte(objApunte, intIDEmpresa, Nothing)
     End Sub
 
 End Module

@@ -61,35 +61,6 @@ Public Class GTReportesPruebas
         Return objEmpresa
     End Function
 
-    Private Shared Function EntidadAgregar(ByVal objEmpresa As EmpresaEntity, ByVal intTipo As enDBEntidadTipo, ByVal strNombre As String, ByVal dblSaldoInicial As Double) As EntidadEntity
-        Dim objEntidad As EntidadEntity = objEmpresa.Entidad.AddNew()
-
-        objEntidad.SecuenciaEntidad = 1
-        objEntidad.NombreEntidad = strNombre
-        objEntidad.IdentidadTipo = intTipo
-        objEntidad.FechaInicialEntidad = New Date(Today.Year, 1, 1)
-        objEntidad.SaldoInicialEntidad = dblSaldoInicial
-        objEntidad.EsActivoEntidad = True
-        objEntidad.EsPrimariaEntidad = True
-        objEntidad.NotasEntidad = String.Empty
-        SoporteEntidades.AgregarEntidad(objEmpresa.Idempresa, objEntidad, Nothing)
-        Return objEntidad
-    End Function
-
-    Private Shared Sub ApunteAgregar(ByVal intIDEmpresa As Integer, ByVal intTipo As enDBApunteTipo, ByVal intIDDestino As Integer, ByVal dblSaldo As Double)
-        Dim objApunte As New ApunteEntity()
-
-        objApunte.IdapunteTipo = intTipo
-        objApunte.IdapunteEstatus = enDBApunteEstatus.Pendiente
-        objApunte.IdentidadDestino = intIDDestino
-        objApunte.IdentidadOrigen = Nothing
-        objApunte.ConceptoApunte = "Varios: " & intTipo.ToString
-        objApunte.SaldoApunte = dblSaldo
-        objApunte.FacturaApunte = String.Empty
-        objApunte.FechaApunte = Today
-        objApunte.NotasApunte = String.Empty
-        SoporteApunte.AgregarApunte(objApunte, intIDEmpresa, Nothing)
-    End Sub
 #End Region
 
     <Fact>
