@@ -512,9 +512,9 @@ Public Class ReporteApuntesRechazados
             rowApunte(RARI_ApunteTipo) = TomarTexto(apunte.ApunteTipo.IdidiomaApunteTipo)
         End If
 
-        ' When IdentidadDestino is null, the client name is used. Otherwise the supplier name is
+        ' When Idcliente has a value, the client name is used. Otherwise the supplier name is
         ' used.
-        If apunte.TestCurrentFieldValueForNull(ApunteFieldIndex.IdentidadDestino) Then
+        If Not apunte.TestCurrentFieldValueForNull(ApunteFieldIndex.Idcliente) Then
             rowApunte(RARI_ClienteProveedor) = apunte.Cliente.NombreCliente
         Else
             rowApunte(RARI_ClienteProveedor) = apunte.Proveedor.NombreProveedor

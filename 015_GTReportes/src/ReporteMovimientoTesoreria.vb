@@ -564,7 +564,7 @@ Public Class ReporteMovimientoTesoreria
         End If
 
         '' Cliente - Proveedor
-        If apunte.TestCurrentFieldValueForNull(ApunteFieldIndex.IdclienteVenta) Then
+        If Not apunte.TestCurrentFieldValueForNull(ApunteFieldIndex.IdclienteVenta) Then
             row.Item(RMTI_ClienteProveedor) = apunte.Cliente.NombreCliente
         Else
             row.Item(RMTI_ClienteProveedor) = apunte.Proveedor.NombreProveedor
