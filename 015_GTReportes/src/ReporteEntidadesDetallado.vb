@@ -936,7 +936,12 @@ Public Class ReporteEntidadesDetallado
                 End If
 
                 ' Calculo del saldo inicial 
+                dicEntidadesDetallado(entidad.Identidad).SaldoActual = ObtenerEntidadSaldoPorFecha(entidad.Identidad, dtFechaInicial.AddDays(-1))
+                dicEntidadesDetallado(entidad.Identidad).FechaInicial = entidad.FechaInicialEntidad
+                dicEntidadesDetallado(entidad.Identidad).SaldoInicial = entidad.SaldoInicialEntidad
+                dicEntidadesDetallado(entidad.Identidad).NroRows = 0
                 If entidad.FechaInicialEntidad >= dtFechaInicial And entidad.FechaInicialEntidad <= dtFechaUltimo Then
+                    dicEntidadesDetallado(entidad.Identidad).SaldoInicialEsInPerido = True
                     If entidad.SaldoInicialEntidad >= 0 Then
                         entidadesSumarioParaReporte = dicEntidadesDetallado(entidad.Identidad)
                         entidadesSumarioParaReporte.Cobros += entidad.SaldoInicialEntidad
