@@ -223,10 +223,10 @@ Public Class ReporteTransferenciaIncrementoDecremento
             If bIncluyeSumarioEntidades AndAlso dicEntidadesSumario.ContainsKey(apunte.IdentidadDestino) Then
                 Select Case apunte.IdapunteTipo
                     Case enDBApunteTipo.TRANSFERENCIA
-                        dicEntidadesSumario(apunte.IdentidadOrigen.Value).Transferencia = (-apunte.SaldoApunte)
-                        dicEntidadesSumario(apunte.IdentidadDestino).Transferencia = (apunte.SaldoApunte)
+                        dicEntidadesSumario(apunte.IdentidadOrigen.Value).Transferencia -= apunte.SaldoApunte
+                        dicEntidadesSumario(apunte.IdentidadDestino).Transferencia += apunte.SaldoApunte
                     Case enDBApunteTipo.AJUSTE_INGRESO
-                        dicEntidadesSumario(apunte.IdentidadDestino).Ajuste = (apunte.SaldoApunte)
+                        dicEntidadesSumario(apunte.IdentidadDestino).Ajuste += apunte.SaldoApunte
                     Case enDBApunteTipo.AJUSTE_GASTO
                         dicEntidadesSumario(apunte.IdentidadDestino).Ajuste -= apunte.SaldoApunte
                 End Select
@@ -586,12 +586,12 @@ Public Class ReporteTransferenciaIncrementoDecremento
             dataRowEntidadSumario(RARI_Ajustes) = New ValorConColor(entidadSumario.Ajuste, PresentacionNumeros.GetDoubleAsMoneyString(entidadSumario.Ajuste), Color.Black)
         End If
 
-        ' The Total column is Cobros + Pagos of the summary entry, coloured by the same rule
+        ' The Total column is Transferencia + Ajuste of the summary entry, coloured by the same rule
         ' as the other amounts.
-        If (entidadSumario.Cobros + entidadSumario.Pagos) < 0 And bColoresNegativos Then
-            dataRowEntidadSumario(RARI_Total) = New ValorConColor((entidadSumario.Cobros + entidadSumario.Pagos), PresentacionNumeros.GetDoubleAsMoneyString(entidadSumario.Cobros + entidadSumario.Pagos), objUsuarioConectado.ColorParaRemanentesNegativos)
+        If (entidadSumario.Transferencia + entidadSumario.Ajuste) < 0 And bColoresNegativos Then
+            dataRowEntidadSumario(RARI_Total) = New ValorConColor((entidadSumario.Transferencia + entidadSumario.Ajuste), PresentacionNumeros.GetDoubleAsMoneyString(entidadSumario.Transferencia + entidadSumario.Ajuste), objUsuarioConectado.ColorParaRemanentesNegativos)
         Else
-            dataRowEntidadSumario(RARI_Total) = New ValorConColor((entidadSumario.Cobros + entidadSumario.Pagos), PresentacionNumeros.GetDoubleAsMoneyString(entidadSumario.Cobros + entidadSumario.Pagos), Color.Black)
+            dataRowEntidadSumario(RARI_Total) = New ValorConColor((entidadSumario.Transferencia + entidadSumario.Ajuste), PresentacionNumeros.GetDoubleAsMoneyString(entidadSumario.Transferencia + entidadSumario.Ajuste), Color.Black)
         End If
 
         ds.Tables(RART_EntidadSumario).Rows.Add(dataRowEntidadSumario)
