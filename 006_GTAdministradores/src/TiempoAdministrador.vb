@@ -73,15 +73,7 @@ Public Class TiempoAdministrador
     ''' which ends the ShowDialog in LlevarEmpresaPeriodos.
     ''' </summary>
     Public Overrides Sub IniciarThread()
-      MyBase.BaseThreadCorriendo = True
-      Try
-        SoporteEmpresas.ReposicionarEmpresaPeriodInicial(_iIDEmpresa, _iIDUsuario, _dtFechaPeriodoInicialEmpressa, _dtFechaPrimerPeriodoPrimerDia, _dtFechaUltimoPeriodoUltimoDia, _bMantenerLogsParaEliminados, _bMantenerLogsParaApuntes, _bMantenerLogsParaPlans, _bMantenerLogsDiaNoLaborables)
-        MyBase.BaseThreadExitoso = True
-      Catch excExpt As Exception
-        MyBase.BaseThreadExitoso = False
-        MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(excExpt)
-      End Try
-      MyBase.BaseThreadCorriendo = False
+      MyBase.EjecutarTarea(Sub() SoporteEmpresas.ReposicionarEmpresaPeriodInicial(_iIDEmpresa, _iIDUsuario, _dtFechaPeriodoInicialEmpressa, _dtFechaPrimerPeriodoPrimerDia, _dtFechaUltimoPeriodoUltimoDia, _bMantenerLogsParaEliminados, _bMantenerLogsParaApuntes, _bMantenerLogsParaPlans, _bMantenerLogsDiaNoLaborables))
 
       ' While the dialog is not shown yet, MataMe only marks it, and it closes as soon as it
       ' appears.

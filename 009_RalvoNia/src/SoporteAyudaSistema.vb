@@ -642,6 +642,22 @@ Public MustInherit Class BaseThread
     BaseThreadCorriendo = False
   End Sub
 
+  ''' <summary>
+  ''' Runs a derived class's task: running while it works, then successful, or unsuccessful with
+  ''' the innermost exception's message in MsjError.
+  ''' </summary>
+  Protected Sub EjecutarTarea(ByVal tarea As Action)
+    BaseThreadCorriendo = True
+    Try
+      tarea()
+      BaseThreadExitoso = True
+    Catch ex As Exception
+      BaseThreadExitoso = False
+      MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
+    End Try
+    BaseThreadCorriendo = False
+  End Sub
+
 End Class
 
 ' -----------------------------------------------------------------------

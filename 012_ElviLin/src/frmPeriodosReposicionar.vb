@@ -372,15 +372,7 @@ Public Class frmPeriodosReposicionar
         ''' pantalla de espera.
         ''' </summary>
         Public Overrides Sub IniciarThread()
-            MyBase.BaseThreadCorriendo = True
-            Try
-                GTAccesoCapaDatosSoporte.SoporteEmpresas.ReposicionarEmpresaPeriodInicial(_iIDEmpresa, _iIDUsuario, _dtFechaPeriodoInicialEmpressa, _dtFechaPrimerPeriodoPrimerDia, _dtFechaUltimoPeriodoUltimoDia, _bMantenerLogsParaEliminados, _bMantenerLogsParaApuntes, _bMantenerLogsParaPlans, _bMantenerLogsDiaNoLaborables)
-                MyBase.BaseThreadExitoso = True
-            Catch ex As Exception
-                MyBase.BaseThreadExitoso = False
-                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-            End Try
-            MyBase.BaseThreadCorriendo = False
+            MyBase.EjecutarTarea(Sub() GTAccesoCapaDatosSoporte.SoporteEmpresas.ReposicionarEmpresaPeriodInicial(_iIDEmpresa, _iIDUsuario, _dtFechaPeriodoInicialEmpressa, _dtFechaPrimerPeriodoPrimerDia, _dtFechaUltimoPeriodoUltimoDia, _bMantenerLogsParaEliminados, _bMantenerLogsParaApuntes, _bMantenerLogsParaPlans, _bMantenerLogsDiaNoLaborables))
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.

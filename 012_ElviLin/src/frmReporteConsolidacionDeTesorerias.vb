@@ -506,15 +506,7 @@ Public Class frmReporteConsolidacionDeTesorerias
         ''' pantalla de espera.
         ''' </summary>
         Public Overrides Sub IniciarThread()
-            MyBase.BaseThreadCorriendo = True
-            Try
-                _reportSlot = GTReportes.ReporteConsolidacionDeEmpresa.CrearReporteConsolidacion(_lsEmpresa, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
-                MyBase.BaseThreadExitoso = True
-            Catch ex As Exception
-                MyBase.BaseThreadExitoso = False
-                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-            End Try
-            MyBase.BaseThreadCorriendo = False
+            MyBase.EjecutarTarea(Sub() _reportSlot = GTReportes.ReporteConsolidacionDeEmpresa.CrearReporteConsolidacion(_lsEmpresa, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos))
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.

@@ -109,15 +109,7 @@ Public Class frmReporteEntidades
         ''' pantalla de espera.
         ''' </summary>
         Public Overrides Sub IniciarThread()
-            MyBase.BaseThreadCorriendo = True
-            Try
-                _reportSlot = GTReportes.ReporteEntidadesSumarial.CrearReporteEntidadesSumarial(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
-                MyBase.BaseThreadExitoso = True
-            Catch ex As Exception
-                MyBase.BaseThreadExitoso = False
-                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-            End Try
-            MyBase.BaseThreadCorriendo = False
+            MyBase.EjecutarTarea(Sub() _reportSlot = GTReportes.ReporteEntidadesSumarial.CrearReporteEntidadesSumarial(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos))
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
@@ -204,15 +196,7 @@ Public Class frmReporteEntidades
         ''' pantalla de espera.
         ''' </summary>
         Public Overrides Sub IniciarThread()
-            MyBase.BaseThreadCorriendo = True
-            Try
-                _reportSlot = GTReportes.ReporteEntidadesDetallado.CrearReporteEntidadesDetallado(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _vista, _bIncluyeGrafico, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
-                MyBase.BaseThreadExitoso = True
-            Catch ex As Exception
-                MyBase.BaseThreadExitoso = False
-                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-            End Try
-            MyBase.BaseThreadCorriendo = False
+            MyBase.EjecutarTarea(Sub() _reportSlot = GTReportes.ReporteEntidadesDetallado.CrearReporteEntidadesDetallado(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _vista, _bIncluyeGrafico, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos))
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.

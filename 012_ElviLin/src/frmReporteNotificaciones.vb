@@ -441,15 +441,7 @@ Partial Public Class frmReporteNotificaciones
         ''' pantalla de espera.
         ''' </summary>
         Public Overrides Sub IniciarThread()
-            MyBase.BaseThreadCorriendo = True
-            Try
-                _reportSlot = GTReportes.ReporteNotificaciones.CrearReporteNotificaciones(_lsPeriodo, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
-                MyBase.BaseThreadExitoso = True
-            Catch ex As Exception
-                MyBase.BaseThreadExitoso = False
-                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-            End Try
-            MyBase.BaseThreadCorriendo = False
+            MyBase.EjecutarTarea(Sub() _reportSlot = GTReportes.ReporteNotificaciones.CrearReporteNotificaciones(_lsPeriodo, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos))
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.

@@ -105,15 +105,7 @@ Partial Public Class frmReporteTesoreria
         ''' pantalla de espera.
         ''' </summary>
         Public Overrides Sub IniciarThread()
-            MyBase.BaseThreadCorriendo = True
-            Try
-                _reportSlot = GTReportes.ReportePrevisionPagos.CrearReportePrevisionPagos(_dtFechaInicial, _dtFechaUltimo, _lsProveedor, _lsEntidadTipo, _lsEntidad, _lsEstatus, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
-                MyBase.BaseThreadExitoso = True
-            Catch ex As Exception
-                MyBase.BaseThreadExitoso = False
-                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-            End Try
-            MyBase.BaseThreadCorriendo = False
+            MyBase.EjecutarTarea(Sub() _reportSlot = GTReportes.ReportePrevisionPagos.CrearReportePrevisionPagos(_dtFechaInicial, _dtFechaUltimo, _lsProveedor, _lsEntidadTipo, _lsEntidad, _lsEstatus, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos))
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
@@ -213,15 +205,7 @@ Partial Public Class frmReporteTesoreria
         ''' pantalla de espera.
         ''' </summary>
         Public Overrides Sub IniciarThread()
-            MyBase.BaseThreadCorriendo = True
-            Try
-                _reportSlot = GTReportes.ReportePrevisionCobros.CrearReportePrevisionCobros(_dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsEntidadTipo, _lsEntidad, _lsEstatus, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
-                MyBase.BaseThreadExitoso = True
-            Catch ex As Exception
-                MyBase.BaseThreadExitoso = False
-                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-            End Try
-            MyBase.BaseThreadCorriendo = False
+            MyBase.EjecutarTarea(Sub() _reportSlot = GTReportes.ReportePrevisionCobros.CrearReportePrevisionCobros(_dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsEntidadTipo, _lsEntidad, _lsEstatus, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos))
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
@@ -327,15 +311,7 @@ Partial Public Class frmReporteTesoreria
         ''' pantalla de espera.
         ''' </summary>
         Public Overrides Sub IniciarThread()
-            MyBase.BaseThreadCorriendo = True
-            Try
-                _reportSlot = GTReportes.ReporteMovimientoTesoreria.CrearReporteMovimientoTesoreria(_dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _lsEstatus, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
-                MyBase.BaseThreadExitoso = True
-            Catch ex As Exception
-                MyBase.BaseThreadExitoso = False
-                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-            End Try
-            MyBase.BaseThreadCorriendo = False
+            MyBase.EjecutarTarea(Sub() _reportSlot = GTReportes.ReporteMovimientoTesoreria.CrearReporteMovimientoTesoreria(_dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _lsEstatus, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos))
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
@@ -427,15 +403,7 @@ Partial Public Class frmReporteTesoreria
         ''' pantalla de espera.
         ''' </summary>
         Public Overrides Sub IniciarThread()
-            MyBase.BaseThreadCorriendo = True
-            Try
-                _reportSlot = GTReportes.ReportePrevisionTesoreria.CrearReportePrevisionTesoreria(_periodo, _lsEstatus, _vista, _bIncluyeGrafico, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
-                MyBase.BaseThreadExitoso = True
-            Catch ex As Exception
-                MyBase.BaseThreadExitoso = False
-                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-            End Try
-            MyBase.BaseThreadCorriendo = False
+            MyBase.EjecutarTarea(Sub() _reportSlot = GTReportes.ReportePrevisionTesoreria.CrearReportePrevisionTesoreria(_periodo, _lsEstatus, _vista, _bIncluyeGrafico, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos))
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
@@ -529,15 +497,7 @@ Partial Public Class frmReporteTesoreria
         ''' y cierra la pantalla de espera.
         ''' </summary>
         Public Overrides Sub IniciarThread()
-            MyBase.BaseThreadCorriendo = True
-            Try
-                _reportSlot = GTReportes.ReporteTransferenciaIncrementoDecremento.CrearReporteTransferenciaIncrementoDecremento(_dtFechaInicial, _dtFechaUltimo, _lsEntidadTipo, _lsEntidad, _lsApunteTipo, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos)
-                MyBase.BaseThreadExitoso = True
-            Catch ex As Exception
-                MyBase.BaseThreadExitoso = False
-                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-            End Try
-            MyBase.BaseThreadCorriendo = False
+            MyBase.EjecutarTarea(Sub() _reportSlot = GTReportes.ReporteTransferenciaIncrementoDecremento.CrearReporteTransferenciaIncrementoDecremento(_dtFechaInicial, _dtFechaUltimo, _lsEntidadTipo, _lsEntidad, _lsApunteTipo, _strNombreDeReporte, _dtFechaDeReporte, _bIncluyeSumarioEntidades, _bEsVertical, _bColoresNegativos))
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
@@ -641,15 +601,7 @@ Partial Public Class frmReporteTesoreria
         ''' pantalla de espera.
         ''' </summary>
         Public Overrides Sub IniciarThread()
-            MyBase.BaseThreadCorriendo = True
-            Try
-                _reportSlot = GTReportes.ReporteApuntesRechazados.CrearReporteApunteRechazado(_dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _lsApunteTipo, _bIncluyeSumarioEntidades, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
-                MyBase.BaseThreadExitoso = True
-            Catch ex As Exception
-                MyBase.BaseThreadExitoso = False
-                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-            End Try
-            MyBase.BaseThreadCorriendo = False
+            MyBase.EjecutarTarea(Sub() _reportSlot = GTReportes.ReporteApuntesRechazados.CrearReporteApunteRechazado(_dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _lsApunteTipo, _bIncluyeSumarioEntidades, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos))
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
@@ -749,15 +701,7 @@ Partial Public Class frmReporteTesoreria
         ''' pantalla de espera.
         ''' </summary>
         Public Overrides Sub IniciarThread()
-            MyBase.BaseThreadCorriendo = True
-            Try
-                _reportSlot = GTReportes.ReporteEntidadesSumarial.CrearReporteEntidadesSumarial(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
-                MyBase.BaseThreadExitoso = True
-            Catch ex As Exception
-                MyBase.BaseThreadExitoso = False
-                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-            End Try
-            MyBase.BaseThreadCorriendo = False
+            MyBase.EjecutarTarea(Sub() _reportSlot = GTReportes.ReporteEntidadesSumarial.CrearReporteEntidadesSumarial(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos))
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.
@@ -866,15 +810,7 @@ Partial Public Class frmReporteTesoreria
         ''' pantalla de espera.
         ''' </summary>
         Public Overrides Sub IniciarThread()
-            MyBase.BaseThreadCorriendo = True
-            Try
-                _reportSlot = GTReportes.ReporteEntidadesDetallado.CrearReporteEntidadesDetallado(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _vista, _bIncluyeGrafico, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos)
-                MyBase.BaseThreadExitoso = True
-            Catch ex As Exception
-                MyBase.BaseThreadExitoso = False
-                MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-            End Try
-            MyBase.BaseThreadCorriendo = False
+            MyBase.EjecutarTarea(Sub() _reportSlot = GTReportes.ReporteEntidadesDetallado.CrearReporteEntidadesDetallado(_periodo, _dtFechaInicial, _dtFechaUltimo, _lsCliente, _lsProveedor, _lsEntidadTipo, _lsEntidad, _vista, _bIncluyeGrafico, _strNombreDeReporte, _dtFechaDeReporte, _bEsVertical, _bColoresNegativos))
 
             ' La pantalla de espera se cierra en su propio hilo. Si aun no se ha mostrado, MataMe
             ' solo deja la marca de cierre y la pantalla se cierra al mostrarse.

@@ -1125,20 +1125,14 @@ Partial Public Class ctrlPlugInMiTesoreriaLogs
     ''' del grid), deja la fila del log activo y cierra la pantalla de espera.
     ''' </summary>
     Public Overrides Sub IniciarThread()
-      MyBase.BaseThreadCorriendo = True
-      Try
+      MyBase.EjecutarTarea(Sub()
         _changeLogs = SoporteChangeLog.ObtenerChangeLogs(_iIDEmpresa, _dtFechaInicio, _dtFechaUltimo, _iIDArea, _lsChangeLogAccionTipo, _lsUsuario)
         If _grdLogs.InvokeRequired Then
           _grdLogs.Invoke(New MethodInvoker(AddressOf LlevarLogsAlGrid))
         Else
           LlevarLogsAlGrid()
         End If
-        MyBase.BaseThreadExitoso = True
-      Catch ex As Exception
-        MyBase.BaseThreadExitoso = False
-        MyBase.MsjError = TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-      End Try
-      MyBase.BaseThreadCorriendo = False
+      End Sub)
 
       ' La pantalla de espera vive en el hilo de la interfaz.
       _frmEspera.MataMe(Me, EventArgs.Empty)
