@@ -17,15 +17,8 @@ Public Class EscritorioPruebas
 
     Public Sub New()
         CatalogoNuevo()
-        ' Los textos que el programa lleva junto a su .exe (Resources\GestionTesoreria.resources, de los
-        ' Textos de 007, hoy sin textos) y su nombre base, como Aplicacion.Main: cada texto se lee
-        ' "N Falta Texto", como en el programa.
-        Dim strCarpeta As String = Path.Combine(Application.StartupPath, "Resources")
-        Directory.CreateDirectory(strCarpeta)
-        If Not File.Exists(Path.Combine(strCarpeta, "GestionTesoreria.resources")) Then
-            Using escritor As New Resources.ResourceWriter(Path.Combine(strCarpeta, "GestionTesoreria.resources"))
-            End Using
-        End If
+        ' Los textos que el programa lleva junto a su .exe (Resources\GestionTesoreria.resources, que la
+        ' compilacion deja junto a las pruebas) y su nombre base, como Aplicacion.Main.
         MitaVo.SoporteDeIdiomas.CulturaNombreBase = "GestionTesoreria"
     End Sub
 

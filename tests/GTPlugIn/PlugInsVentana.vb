@@ -54,19 +54,11 @@ Friend Class PlugInsVentana
     End Sub
 
     ''' <summary>
-    ''' Los textos que el programa lleva junto a su .exe (Resources\GestionTesoreria.resources) y su
-    ''' nombre base, como Aplicacion.Main. Sin el archivo de textos, un vacio: cada texto se lee
-    ''' "N Falta Texto", como en el programa. SoporteDeIdiomas guarda su lector por proceso: se olvida
-    ''' si se creo con otro nombre base.
+    ''' Los textos que el programa lleva junto a su .exe (Resources\GestionTesoreria.resources, que la
+    ''' compilacion deja junto a las pruebas) y su nombre base, como Aplicacion.Main. SoporteDeIdiomas
+    ''' guarda su lector por proceso: se olvida si se creo con otro nombre base.
     ''' </summary>
     Public Shared Sub Textos()
-        Dim strCarpeta As String = Path.Combine(Application.StartupPath, "Resources")
-
-        Directory.CreateDirectory(strCarpeta)
-        If Not File.Exists(Path.Combine(strCarpeta, "GestionTesoreria.resources")) Then
-            Using escritor As New System.Resources.ResourceWriter(Path.Combine(strCarpeta, "GestionTesoreria.resources"))
-            End Using
-        End If
         If MitaVo.SoporteDeIdiomas.CulturaNombreBase <> "GestionTesoreria" Then
             MitaVo.SoporteDeIdiomas.CulturaNombreBase = "GestionTesoreria"
             For Each strCampo As String In {"_resManager", "_culInfo"}

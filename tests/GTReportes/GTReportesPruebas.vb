@@ -13,7 +13,6 @@ Public Class GTReportesPruebas
 
     Public Sub New()
         CatalogoNuevo()
-        RepDefCopiar()
     End Sub
 
     <Fact>

@@ -14,7 +14,6 @@ Public Class ReporteAlarmasPruebas
 
     Public Sub New()
         CatalogoNuevo()
-        RepDefCopiar()
     End Sub
 
     <Fact>

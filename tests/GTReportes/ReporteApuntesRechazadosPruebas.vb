@@ -15,7 +15,6 @@ Public Class ReporteApuntesRechazadosPruebas
 
     Public Sub New()
         CatalogoNuevo()
-        RepDefCopiar()
     End Sub
 
     <Fact>

@@ -18,7 +18,6 @@ Public Class ReporteEntidadesDetalladoPruebas
 
     Public Sub New()
         CatalogoNuevo()
-        RepDefCopiar()
     End Sub
 
     <Fact>

@@ -14,7 +14,6 @@ Public Class ReporteEntidadesSumarialPruebas
 
     Public Sub New()
         CatalogoNuevo()
-        RepDefCopiar()
     End Sub
 
     <Fact>

@@ -15,7 +15,6 @@ Public Class ReporteMovimientoTesoreriaPruebas
 
     Public Sub New()
         CatalogoNuevo()
-        RepDefCopiar()
     End Sub
 
     <Fact>

@@ -14,7 +14,6 @@ Public Class ReporteNotificacionesPruebas
 
     Public Sub New()
         CatalogoNuevo()
-        RepDefCopiar()
     End Sub
 
     <Fact>

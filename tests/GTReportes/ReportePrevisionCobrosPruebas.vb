@@ -15,7 +15,6 @@ Public Class ReportePrevisionCobrosPruebas
 
     Public Sub New()
         CatalogoNuevo()
-        RepDefCopiar()
     End Sub
 
     <Fact>

@@ -15,7 +15,6 @@ Public Class ReportePrevisionPagosPruebas
 
     Public Sub New()
         CatalogoNuevo()
-        RepDefCopiar()
     End Sub
 
     <Fact>

@@ -15,7 +15,6 @@ Public Class ReportePrevisionTesoreriaPruebas
 
     Public Sub New()
         CatalogoNuevo()
-        RepDefCopiar()
     End Sub
 
     <Fact>

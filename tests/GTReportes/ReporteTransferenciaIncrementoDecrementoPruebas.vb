@@ -15,7 +15,6 @@ Public Class ReporteTransferenciaIncrementoDecrementoPruebas
 
     Public Sub New()
         CatalogoNuevo()
-        RepDefCopiar()
     End Sub
 
     <Fact>

@@ -10,18 +10,6 @@ Imports AlroVio
 Public Module Reportes
 
     ''' <summary>
-    ''' The reports read RepDef beside the running program (here the test runner), as the program reads
-    ''' the RepDef its build puts beside GTAplicacionUI.exe.
-    ''' </summary>
-    Public Sub RepDefCopiar()
-        Dim strDestino As String = Path.Combine(System.Windows.Forms.Application.StartupPath, "RepDef")
-        Directory.CreateDirectory(strDestino)
-        For Each strArchivo As String In Directory.GetFiles(Path.Combine(Path.GetDirectoryName(GetType(Reportes).Assembly.Location), "RepDef"))
-            File.Copy(strArchivo, Path.Combine(strDestino, Path.GetFileName(strArchivo)), True)
-        Next
-    End Sub
-
-    ''' <summary>
     ''' A company as frmEmpresaAgregarEditarVisualizar adds it, its bank (1000) and cash (200) and four
     ''' pending entries dated today: a receipt of 500 and a payment of 120.5 on the bank, a payment of 40
     ''' and an increase of 30 on the cash. It becomes the selected company of the first user, as after the login.
