@@ -262,6 +262,11 @@ Namespace Infragistics.Win.UltraWinSchedule
             MyBase.Clear()
             _info.AvisarVistas()
         End Sub
+
+        Public Overloads Sub Remove(h As Holiday)
+            MyBase.Remove(h)
+            _info.AvisarVistas()
+        End Sub
     End Class
 
     Public Class SelectedHolidaysCollection
@@ -422,7 +427,9 @@ Namespace Infragistics.Win.UltraWinSchedule
             Return Not e.Cancel
         End Function
 
+        ''' <summary>Selects the day's holiday, or none; AfterSelectedHolidaysChange is raised only when the selection changes.</summary>
         Friend Sub CambiarHolidaysSeleccionados(h As Holiday)
+            If If(h Is Nothing, SelectedHolidays.Count = 0, SelectedHolidays.Count = 1 AndAlso SelectedHolidays(0) Is h) Then Return
             SelectedHolidays.Clear()
             If h IsNot Nothing Then SelectedHolidays.Add(h)
             RaiseEvent AfterSelectedHolidaysChange(Me, EventArgs.Empty)
@@ -435,14 +442,38 @@ Namespace Infragistics.Win.UltraWinSchedule
         End Sub
     End Class
 
+    ''' <summary>The look of a day or of a weekday: an appearance set to Nothing is dropped; the next read gives a new, empty one.</summary>
+    Public MustInherit Class LookBase
+        Private _appearance As Infragistics.Win.Appearance
+        Private _headerAppearance As Infragistics.Win.Appearance
+
+        Public Property Appearance As Infragistics.Win.Appearance
+            Get
+                If _appearance Is Nothing Then _appearance = New Infragistics.Win.Appearance()
+                Return _appearance
+            End Get
+            Set(value As Infragistics.Win.Appearance)
+                _appearance = value
+            End Set
+        End Property
+
+        Public Property HeaderAppearance As Infragistics.Win.Appearance
+            Get
+                If _headerAppearance Is Nothing Then _headerAppearance = New Infragistics.Win.Appearance()
+                Return _headerAppearance
+            End Get
+            Set(value As Infragistics.Win.Appearance)
+                _headerAppearance = value
+            End Set
+        End Property
+    End Class
+
     Public Class DayLook
-        Public Property Appearance As New Infragistics.Win.Appearance()
-        Public Property HeaderAppearance As New Infragistics.Win.Appearance()
+        Inherits LookBase
     End Class
 
     Public Class DayOfWeekLook
-        Public Property Appearance As New Infragistics.Win.Appearance()
-        Public Property HeaderAppearance As New Infragistics.Win.Appearance()
+        Inherits LookBase
     End Class
 
     ''' <summary>How days look: the views bold the days whose look has a bold font.</summary>
