@@ -98,7 +98,7 @@ Namespace SD.LLBLGen.Pro.ORMSupportClasses
     <Serializable()>
     Public Class Context
         Private ReadOnly _entidades As New Dictionary(Of String, IEntity)
-        Private Shared Function Clave(e As IEntity) As String
+        Friend Shared Function Clave(e As IEntity) As String
             Dim partes As New List(Of String) From {e.LLBLGenProEntityName}
             For Each f As IEntityField In e.Fields.PrimaryKeyFields
                 partes.Add(Convert.ToString(f.CurrentValue, Globalization.CultureInfo.InvariantCulture))
@@ -337,6 +337,20 @@ Namespace SD.LLBLGen.Pro.ORMSupportClasses
         End Sub
 #End Region
 
+#Region "Igualdad"
+        ''' <summary>Two entities of one type are equal when their primary keys are; an entity with no key yet (new) equals only itself.</summary>
+        Public Overrides Function Equals(obj As Object) As Boolean
+            Dim otra As EntityBase = TryCast(obj, EntityBase)
+            If otra Is Me Then Return True
+            If otra Is Nothing OrElse _esNuevo OrElse otra._esNuevo OrElse otra.GetType() IsNot [GetType]() Then Return False
+            Return Context.Clave(Me) = Context.Clave(otra)
+        End Function
+
+        Public Overrides Function GetHashCode() As Integer
+            Return If(_esNuevo, MyBase.GetHashCode(), Context.Clave(Me).GetHashCode())
+        End Function
+#End Region
+
 #Region "Valores de campos"
         Private Function ValoresPorDefecto() As ITypeDefaultValue
             If _valoresPorDefecto Is Nothing Then _valoresPorDefecto = CreateTypeDefaultValueProvider()
@@ -470,7 +484,7 @@ Namespace SD.LLBLGen.Pro.ORMSupportClasses
                 If transPropia IsNot Nothing Then transPropia.Add(Me)
             End If
             Try
-                Dim blnResultado As Boolean = Guardar(updateRestriction, recurse, New HashSet(Of IEntity))
+                Dim blnResultado As Boolean = Guardar(updateRestriction, recurse, New List(Of IEntity))
                 If transPropia IsNot Nothing Then transPropia.Commit()
                 Return blnResultado
             Catch
@@ -481,8 +495,10 @@ Namespace SD.LLBLGen.Pro.ORMSupportClasses
             End Try
         End Function
 
-        Private Function Guardar(restriccion As IPredicate, recursivo As Boolean, vistas As HashSet(Of IEntity)) As Boolean
-            If Not vistas.Add(Me) Then Return True
+        Private Function Guardar(restriccion As IPredicate, recursivo As Boolean, vistas As List(Of IEntity)) As Boolean
+            ' Instances, not keys: two instances of one row are both saved.
+            If vistas.Exists(Function(v) v Is Me) Then Return True
+            vistas.Add(Me)
             ' The entities this one points to go first, so their keys exist.
             For Each sinc As KeyValuePair(Of IEntity, IEntityRelation) In New List(Of KeyValuePair(Of IEntity, IEntityRelation))(_sincronias.Values)
                 Dim relacionada As EntityBase = TryCast(sinc.Key, EntityBase)

@@ -72,13 +72,13 @@ Namespace SD.LLBLGen.Pro.ORMSupportClasses
         End Property
 
         Public Sub Add(elementToAdd As ITransactionalElement) Implements ITransaction.Add
-            If elementToAdd Is Nothing OrElse _elementos.Contains(elementToAdd) Then Return
+            If elementToAdd Is Nothing OrElse _elementos.Exists(Function(x) x Is elementToAdd) Then Return
             elementToAdd.Transaction = Me
             _elementos.Add(elementToAdd)
         End Sub
 
         Public Sub Remove(elementToRemove As ITransactionalElement) Implements ITransaction.Remove
-            If elementToRemove Is Nothing OrElse Not _elementos.Remove(elementToRemove) Then Return
+            If elementToRemove Is Nothing OrElse _elementos.RemoveAll(Function(x) x Is elementToRemove) = 0 Then Return
             elementToRemove.Transaction = Nothing
         End Sub
 
