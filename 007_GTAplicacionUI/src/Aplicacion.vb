@@ -241,9 +241,11 @@ Partial Public Class Aplicacion
 
     ''' <summary>
     ''' The splash is created on its own thread: while that thread runs, wait until the splash can
-    ''' take calls.
+    ''' take calls. On the splash thread itself (its own failure reaching the exception handlers)
+    ''' there is nothing to wait for.
     ''' </summary>
     Private Shared Function SplashListo() As Boolean
+        If Thread.CurrentThread Is _tSplash Then Return False
         While _tSplash IsNot Nothing AndAlso _tSplash.IsAlive AndAlso (_splash Is Nothing OrElse Not _splash.IsHandleCreated)
             Thread.Sleep(20)
         End While
