@@ -1505,6 +1505,7 @@ Public Class frmEmpresaAgregarEditarVisualizar
         If frm.ResultadoDePantalla = enResultadoDePantalla.OK Then
             frm.Hide()
             Call InicializarEmpresaGroups(True, frm.EmpresaGrupo.IdgrupoEmpresa)
+            ForceIsDirty = True
         End If
         frm.Dispose()
         frm = Nothing
