@@ -2328,10 +2328,12 @@ Public Class frmApunteAgregarEditarVisualizar
 
             ' Validar facturas.
             If Me.CampoValidacionPassedValidacion(Me.txtFactura) Then
-                ' Uniqueness is checked only when the company requires unique invoices and either
-                ' an invoice is mandatory for this VencidoNormal entry or one was typed. Inside
-                ' the parentheses And binds tighter than Or.
+                ' Uniqueness is checked only for receipts and payments (the only types that store
+                ' an invoice), when the company requires unique invoices and either an invoice is
+                ' mandatory for this VencidoNormal entry or one was typed. Inside the parentheses
+                ' And binds tighter than Or.
                 If EmpresaPref.ParametroFacturaUnicoParaApuntes AndAlso _
+                    (Me.cboApunteTipo.SelectedItem.ItemID = enDBApunteTipo.Cobros Or Me.cboApunteTipo.SelectedItem.ItemID = enDBApunteTipo.Pagos) AndAlso _
                     (Me.cboEstatus.SelectedItem.ItemID = enDBApunteEstatus.VencidoNormal And _
                     EmpresaPref.ParametroFacturaObligatoriaParaApuntes Or _
                     Me.txtFactura.Text.Trim().Length > 0) Then
