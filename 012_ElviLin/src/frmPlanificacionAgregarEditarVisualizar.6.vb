@@ -935,8 +935,12 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
                     ' Se verifica que es unico el numero de factura
                     If ModoPantalla = enModoPantalla.AGREGAR Then
                         ' AGREGAR passes -1 in place of a plan id, while EDITAR passes the plan's
-                        ' own id.
-                        bPlanJaExiste = GTAccesoCapaDatosSoporte.SoporteApunte.VerificaFacturaUnico(empresaPreferencia.Empresa.Idempresa, txtFactura.Text.Trim, -1, -1)
+                        ' own id. A plan made from an entry leaves that entry out.
+                        If _apunteInicial Is Nothing Then
+                            bPlanJaExiste = GTAccesoCapaDatosSoporte.SoporteApunte.VerificaFacturaUnico(empresaPreferencia.Empresa.Idempresa, txtFactura.Text.Trim, -1, -1)
+                        Else
+                            bPlanJaExiste = GTAccesoCapaDatosSoporte.SoporteApunte.VerificaFacturaUnico(empresaPreferencia.Empresa.Idempresa, txtFactura.Text.Trim, -1, _apunteInicial.Idapunte)
+                        End If
                     ElseIf ModoPantalla = enModoPantalla.EDITAR Then
                         bPlanJaExiste = GTAccesoCapaDatosSoporte.SoporteApunte.VerificaFacturaUnico(empresaPreferencia.Empresa.Idempresa, txtFactura.Text.Trim, _plan.Idplan, -1)
                     End If
