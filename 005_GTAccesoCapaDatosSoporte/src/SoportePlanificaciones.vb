@@ -95,13 +95,13 @@ Public Class SoportePlanificaciones
         End If
 
         If dicCriterioBusqueda.ContainsKey(enDBCriterioBusquedaPlanificacion.FechaInicialPlan) Then
-            ' Keeps plans that start on or before the given date. Together with FechaUltimoPlan,
-            ' this keeps plans whose span covers both dates.
-            oPredicate.AddWithAnd(HelperClasses.PlanFields.FechaInicialPlan <= dicCriterioBusqueda(enDBCriterioBusquedaPlanificacion.FechaInicialPlan))
+            ' Keeps plans that start on or after the given date. Together with FechaUltimoPlan,
+            ' this keeps plans that fall within both dates.
+            oPredicate.AddWithAnd(HelperClasses.PlanFields.FechaInicialPlan >= dicCriterioBusqueda(enDBCriterioBusquedaPlanificacion.FechaInicialPlan))
         End If
 
         If dicCriterioBusqueda.ContainsKey(enDBCriterioBusquedaPlanificacion.FechaUltimoPlan) Then
-            oPredicate.AddWithAnd(HelperClasses.PlanFields.FechaUltimoPlan >= dicCriterioBusqueda(enDBCriterioBusquedaPlanificacion.FechaUltimoPlan))
+            oPredicate.AddWithAnd(HelperClasses.PlanFields.FechaUltimoPlan <= dicCriterioBusqueda(enDBCriterioBusquedaPlanificacion.FechaUltimoPlan))
         End If
 
         If dicCriterioBusqueda.ContainsKey(enDBCriterioBusquedaPlanificacion.NotasPlan) Then
