@@ -525,7 +525,7 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
         If bConceptoLibre Then
             conceptoValorOriginalString = Me.CampoValidacionValorOriginal(cbeConcepto)
         Else
-            conceptoValorOriginalString = Me.CampoValidacionValorOriginal(cboConcepto)
+            conceptoValorOriginalString = CType(Me.CampoValidacionValorOriginal(cboConcepto), SimpleItem).NombreItem
         End If
 
         saldoActual = AlroVio.PresentacionNumeros.GetStringAsDouble(txtSaldoApuntes.Text.Trim)
