@@ -788,6 +788,8 @@ CREATE PROCEDURE [spEliminarPlan] (IN IDPlan INT, IN EliminarPermanente TINYINT(
 MODIFIES SQL DATA
 BEGIN
     DECLARE vPlan INT DEFAULT IDPlan;
+    -- Sus apuntes aun pendientes (estatus 1) se van con el plan.
+    DELETE FROM [Apunte] WHERE [Apunte].IDPlan = vPlan AND [Apunte].IDApunteEstatus = 1;
     IF EliminarPermanente THEN
         -- Los apuntes ya hechos quedan, sin plan.
         UPDATE [Apunte] a SET a.IDPlan = NULL WHERE a.IDPlan = vPlan;
