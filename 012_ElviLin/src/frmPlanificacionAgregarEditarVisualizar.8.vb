@@ -236,14 +236,14 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
         ' Only Egreso and Ingreso add a party segment, and any other entry type adds none. An
         ' entry whose party object is Nothing gets empty brackets.
         Select Case apunte.IdapunteTipo
-            Case enDBApunteTipo.Egreso
+            Case enDBApunteTipo.Ingreso
                 strDescripcion.Append("##**n**##".Replace("n", 12019.ToString))
                 If apunte.Cliente IsNot Nothing Then
                     strDescripcion.Append(" [" + apunte.Cliente.NombreCliente + "], ")
                 Else
                     strDescripcion.Append(" [ ], ")
                 End If
-            Case enDBApunteTipo.Ingreso
+            Case enDBApunteTipo.Egreso
                 strDescripcion.Append("##**n**##".Replace("n", 12020.ToString))
                 If apunte.Proveedor IsNot Nothing Then
                     strDescripcion.Append(" [" + apunte.Proveedor.NombreProveedor + "], ")
@@ -262,7 +262,7 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
 
         'Se agrega el ChangeLog
         SoporteChangeLog.AgregarChangeLog(_plan.Empresa.Idempresa, SistemaPreferencias.UsuarioConectado.Usuario.Idusuario, apunte.Idapunte, _
-                                          enDBChangeLogArea.Planificaciones, enDBChangeLogAccionTipo.InsertarRegistro, _
+                                          enDBChangeLogArea.Apuntes, enDBChangeLogAccionTipo.InsertarRegistro, _
                                           strDescripcion.ToString, trans)
 
         ' Set only after AgregarChangeLog returns. If that call throws, the flag is left as it
@@ -464,7 +464,7 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
 
         'Se agrega el ChangeLog
         SoporteChangeLog.AgregarChangeLog(_plan.Empresa.Idempresa, SistemaPreferencias.UsuarioConectado.Usuario.Idusuario, apunteCambiar.Apunte.Idapunte, _
-                                          enDBChangeLogArea.Planificaciones, enDBChangeLogAccionTipo.CambioDatos, _
+                                          enDBChangeLogArea.Apuntes, enDBChangeLogAccionTipo.CambioDatos, _
                                           strDescripcion.ToString, trans)
 
         EstaActualizadoLog = True
@@ -484,7 +484,7 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
         'Obtiene la descripcion del ChangeLog
         'Se elimino el apunte << concepto >>
         SoporteChangeLog.AgregarChangeLog(_plan.Empresa.Idempresa, SistemaPreferencias.UsuarioConectado.Usuario.Idusuario, apunte.Idapunte, _
-                                          enDBChangeLogArea.Planificaciones, enDBChangeLogAccionTipo.BorrarRegistro, _
+                                          enDBChangeLogArea.Apuntes, enDBChangeLogAccionTipo.BorrarRegistro, _
                                           "##**n**##".Replace("n", 58004.ToString) + " [" + Plan.ConceptoPlan.Trim() + "].", trans)
 
 
