@@ -67,13 +67,13 @@ Public Enum enDBUsuarioPermiso
     ManejarContabilidad = EditarBancoYDeCaja
     MTC_Editar = EditarBancoYDeCaja
     APUN_Agregar = EditarApunte
+    MTC_Visualizar = EditarApunte
     ApunteModificar = EditarApunte
     ApunteBorrar = EditarApunte
     MiTesoreriaBancoConciliacionIngresar = EditarApunte
     APUN_PrevisionAgregar = EscribirApunte
     ApunteCrear = EscribirApunte
     MiTesoreriaLibrosAuxiliaresLibroNotas = EscribirApunte
-    MTC_Visualizar = LeerApunte
     MiTesoreriaEscritorioLectura = LeerApunte
     APUN_PCEditarEliminarAntes = PermitirGestionarApuntesPeriodosHistoricos
     AgregarFechasMenoresAPeriodo = PermitirGestionarApuntesPeriodosHistoricos
