@@ -270,6 +270,109 @@ Public Class ElviLinFormulariosPruebas
         Assert.Equal(New Date(2026, 1, 20), objApunte.FechaApunte.Date)
     End Sub
 
+    ''' <summary>
+    ''' Trabajo M2: con factura obligatoria (64) y unica (256), como en una empresa nueva, y concepto de
+    ''' texto libre (16), el usuario agrega dos incrementos del banco el mismo dia: los dos quedan
+    ''' guardados, aunque los dos guardan la factura vacia.
+    ''' </summary>
+    <Fact>
+    Public Sub ApunteAgregar_DosIncrementosElMismoDia_QuedanGuardados()
+        Dim objEmpresa As EmpresaEntity = Sesion()
+        AlroVio.SistemaPreferencias.EmpresaSeleccionada.Empresa.ParametrizacionEmpresa = 64 Or 256 Or 16
+
+        For i As Integer = 1 To 2
+            Using frm As New ElviLin.frmApunteAgregarEditarVisualizar(enModoPantalla.Agregar, New Date(2026, 1, 20))
+                Mostrar(frm)
+                Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboApunteTipo"), enDBApunteTipo.IncrementoCajaOBanco)
+                Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboEntidadTipo"), enDBEntidadTipo.Banco)
+                Dim cboEntidad As MimeNix.GTComboBoxDropDownList = Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboEntidadDestino")
+                Elegir(cboEntidad, cboEntidad.ListItems.First(Function(it) it.NombreItem = "Banco").ItemID)
+                Campo(Of MimeNix.GTComboBoxEscribir)(frm, "cbeConcepto").Text = "Ajuste " & i
+                Campo(Of Control)(frm, "txtSaldo").Text = "10"
+                Pulsar(frm, "btnAceptar")
+
+                Assert.Equal(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+            End Using
+        Next
+        Assert.Equal(2, SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, New Date(2026, 1, 1), New Date(2026, 12, 31)).Count)
+    End Sub
+
+    ''' <summary>
+    ''' Trabajo M7: con factura unica (256), un cobro con factura PP-77 se convierte en plan de tres
+    ''' apuntes, como lo abre frmApunteCrearPlan: su propia factura no cuenta como repetida.
+    ''' </summary>
+    <Fact>
+    Public Sub PlanDesdeApunte_ConSuFactura_QuedaGuardado()
+        Dim objEmpresa As EmpresaEntity = Sesion()
+        AlroVio.SistemaPreferencias.EmpresaSeleccionada.Empresa.ParametrizacionEmpresa = 256
+        ApunteAgregar(objEmpresa.Idempresa, enDBApunteTipo.Cobro, SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Banco, True)(0).Identidad, 250)
+        Dim objApunte As ApunteEntity = SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, Today, Today)(0)
+        objApunte.FacturaApunte = "PP-77"
+        SoporteApunte.EditarApunte(objApunte)
+
+        Using frm As New ElviLin.frmPlanificacionAgregarEditarVisualizar(objApunte, 3, 7, 250)
+            Mostrar(frm)
+            Pulsar(frm, "btnAceptar")
+
+            Assert.Equal(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+        End Using
+        Dim objPlan As PlanEntity = Assert.Single(SoportePlanificaciones.ObtenerPlanificaciones(objEmpresa.Idempresa).Cast(Of PlanEntity))
+        Assert.Equal("PP-77", objPlan.FacturaApuntePlan)
+        Assert.Equal(3, objPlan.GetMultiApunte(True).Count)
+    End Sub
+
+    ''' <summary>
+    ''' Trabajo M11: el usuario abre un plan de un apunte para editarlo, lo pasa a cuatro apuntes de
+    ''' 90 y acepta: el plan queda con sus cuatro apuntes de 90.
+    ''' </summary>
+    <Fact>
+    Public Sub PlanEditar_CuatroApuntesDe90_QuedaGuardado()
+        Dim objEmpresa As EmpresaEntity = Sesion()
+        ApunteAgregar(objEmpresa.Idempresa, enDBApunteTipo.Cobro, SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Banco, True)(0).Identidad, 250)
+        Using frm As New ElviLin.frmPlanificacionAgregarEditarVisualizar(SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, Today, Today)(0), 1, 7, 250)
+            Mostrar(frm)
+            Pulsar(frm, "btnAceptar")
+        End Using
+        Dim objPlan As PlanEntity = SoportePlanificaciones.ObtenerPlanificaciones(objEmpresa.Idempresa)(0)
+
+        Using frm As New ElviLin.frmPlanificacionAgregarEditarVisualizar(enModoPantalla.Editar, objPlan)
+            Mostrar(frm)
+            Campo(Of Control)(frm, "txtApuntesEnPlan").Text = "4"
+            Campo(Of Control)(frm, "txtSaldoApuntes").Text = "90"
+            Pulsar(frm, "btnAceptar")
+
+            Assert.Equal(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+        End Using
+        Dim lsSaldos As List(Of Double) = SoportePlanificaciones.ObtenerPlanificacion(objPlan.Idplan).GetMultiApunte(True).Cast(Of ApunteEntity).Select(Function(a) a.SaldoApunte).ToList()
+        Assert.Equal({90.0, 90.0, 90.0, 90.0}, lsSaldos)
+    End Sub
+
+    ''' <summary>
+    ''' Trabajos M9/M10: con logs de apuntes (4096), un cobro de un cliente se convierte en plan de dos
+    ''' apuntes. El apunte nuevo del plan lleva su log en los apuntes, con su cliente como cliente, y
+    ''' el historial del plan no lleva los logs de sus apuntes.
+    ''' </summary>
+    <Fact>
+    Public Sub PlanDesdeApunte_LogsDeSusApuntesEnLosApuntes()
+        Dim objEmpresa As EmpresaEntity = Sesion()
+        Dim objCliente As New ClienteEntity With {.CodigoCliente = "C1", .NombreCliente = "Ana Perez", .Nifcliente = "C1X", .CuentaCliente = "430C1", .NotasCliente = String.Empty}
+        SoporteClientes.AgregarCliente(objEmpresa.Idempresa, objCliente, Nothing)
+        AlroVio.SistemaPreferencias.EmpresaSeleccionada.Empresa.ParametrizacionEmpresa = 4096
+        ApunteAgregar(objEmpresa.Idempresa, enDBApunteTipo.Cobro, SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Banco, True)(0).Identidad, 250)
+
+        Using frm As New ElviLin.frmPlanificacionAgregarEditarVisualizar(SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, Today, Today)(0), 2, 7, 250)
+            Mostrar(frm)
+            Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboClienteProveedor"), objCliente.Idcliente)
+            Pulsar(frm, "btnAceptar")
+        End Using
+        Dim objPlan As PlanEntity = SoportePlanificaciones.ObtenerPlanificaciones(objEmpresa.Idempresa)(0)
+        Dim objNuevo As ApunteEntity = objPlan.GetMultiApunte(True).Cast(Of ApunteEntity).Single(Function(a) a.NroVezPlanApunte = 2)
+
+        Dim objLog As ChangeLogEntity = Assert.Single(SoporteChangeLog.ObtenerChangeLogsParaItem(enDBChangeLogArea.Apuntes, objNuevo.Idapunte).Cast(Of ChangeLogEntity))
+        Assert.Contains("##**12019**## [Ana Perez]", objLog.DetalleChangeLog)
+        Assert.Empty(SoporteChangeLog.ObtenerChangeLogsParaItem(enDBChangeLogArea.Planificacion, objPlan.Idplan))
+    End Sub
+
     ''' <summary>El usuario agrega un cliente con su codigo, nombre y NIF.</summary>
     <Fact>
     Public Sub ClienteAgregar_RellenaYAcepta_QuedaGuardado()

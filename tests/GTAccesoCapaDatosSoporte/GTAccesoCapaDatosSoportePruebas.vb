@@ -196,6 +196,51 @@ Public Class GTAccesoCapaDatosSoportePruebas
         Assert.Single(SoporteApunte.ObtenerApuntes(objOtra.Idempresa, dtDesde, dtHasta))
     End Sub
 
+    ''' <summary>
+    ''' Job M9: the plan search as frmPlanificacionBuscar sends it by default, the company's date range,
+    ''' with the text "semanal", finds the weekly plan that falls within the range.
+    ''' </summary>
+    <Fact>
+    Public Sub BuscarPlanificaciones_PorTextoEnElRangoDeFechas()
+        Dim objEmpresa As EmpresaEntity = EmpresaAgregar("Empresa Planes")
+        Dim objBanco As EntidadEntity = EntidadAgregar(objEmpresa, enDBEntidadTipo.Banco, "Banco 1", 1000)
+        Dim objPlan As New PlanEntity With {.IdapunteTipo = enDBApunteTipo.Cobro, .IdplanFrecuenciaTipo = enDBPlanFrecuenciaTipo.Semanal, .IdentidadDestino = objBanco.Identidad,
+                                           .ConceptoPlan = "Cuota semanal", .NroApuntesPlan = 4, .FechaInicialPlan = New Date(2026, 3, 2), .FechaUltimoPlan = New Date(2026, 3, 23),
+                                           .PeriodicosIndefinidosPlan = False, .SaldoDefaultPlan = 50, .FacturaApuntePlan = String.Empty, .PorcentajePlan = 0, .NotasPlan = String.Empty}
+        SoportePlanificaciones.AgregarPlan(objPlan, New Dictionary(Of Integer, ApunteEntity), New Dictionary(Of Integer, ApunteCambiar), objEmpresa.Idempresa)
+
+        Dim dicCriterio As New Dictionary(Of enDBCriterioBusquedaPlanificacion, Object) From {
+            {enDBCriterioBusquedaPlanificacion.FechaInicio, New Date(2026, 1, 1)},
+            {enDBCriterioBusquedaPlanificacion.FechaFinal, New Date(2026, 12, 31)},
+            {enDBCriterioBusquedaPlanificacion.Concepto, "semanal"}}
+        Assert.Equal(objPlan.Idplan, Assert.Single(SoportePlanificaciones.ObtenerPlanificacionesBusqueda(objEmpresa.Idempresa, dicCriterio, False).Cast(Of PlanEntity)).Idplan)
+    End Sub
+
+    ''' <summary>
+    ''' Job M12: deleting a plan as the plans plug-in's worker does removes its pending entries; the
+    ''' applied one stays.
+    ''' </summary>
+    <Fact>
+    Public Sub EliminarPlanificacion_QuitaSusApuntesPendientes()
+        Dim objEmpresa As EmpresaEntity = EmpresaAgregar("Empresa Planes")
+        Dim objBanco As EntidadEntity = EntidadAgregar(objEmpresa, enDBEntidadTipo.Banco, "Banco 1", 1000)
+        Dim dicApuntes As New Dictionary(Of Integer, ApunteEntity)
+        For i As Integer = 1 To 3
+            dicApuntes.Add(i, New ApunteEntity With {.NroVezPlanApunte = i, .IdapunteTipo = enDBApunteTipo.Pago, .IdentidadDestino = objBanco.Identidad, .ConceptoApunte = "Alquiler",
+                                                     .IdapunteEstatus = If(i = 1, enDBApunteEstatus.Aplicado, enDBApunteEstatus.Pendiente), .SaldoApunte = 300,
+                                                     .FacturaApunte = String.Empty, .FechaApunte = New Date(2026, i, 1), .NotasApunte = String.Empty})
+        Next
+        Dim objPlan As New PlanEntity With {.IdapunteTipo = enDBApunteTipo.Pago, .IdplanFrecuenciaTipo = enDBPlanFrecuenciaTipo.Mensual, .IdentidadDestino = objBanco.Identidad,
+                                           .ConceptoPlan = "Alquiler", .NroApuntesPlan = 3, .FechaInicialPlan = New Date(2026, 1, 1), .FechaUltimoPlan = New Date(2026, 3, 1),
+                                           .PeriodicosIndefinidosPlan = False, .SaldoDefaultPlan = 300, .FacturaApuntePlan = String.Empty, .PorcentajePlan = 0, .NotasPlan = String.Empty}
+        SoportePlanificaciones.AgregarPlan(objPlan, dicApuntes, New Dictionary(Of Integer, ApunteCambiar), objEmpresa.Idempresa)
+
+        SoportePlanificaciones.EliminarPlanificacion(objPlan, True)
+
+        Dim objApunte As ApunteEntity = Assert.Single(SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, New Date(2026, 1, 1), New Date(2026, 12, 31)).Cast(Of ApunteEntity))
+        Assert.Equal(CInt(enDBApunteEstatus.Aplicado), CInt(objApunte.IdapunteEstatus))
+    End Sub
+
     <Fact>
     Public Sub BuscarClientes_SinYConCriterio()
         Dim objEmpresa As EmpresaEntity = EmpresaAgregar("Empresa Clientes")

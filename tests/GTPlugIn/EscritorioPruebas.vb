@@ -75,6 +75,44 @@ Public Class EscritorioPruebas
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Trabajo M4: un usuario cuyo grupo solo puede leer apuntes (LeerApunte) elige un apunte del dia
+    ''' y pulsa Intro: el apunte se abre para verlo, no para editarlo.
+    ''' </summary>
+    <Fact>
+    Public Sub Escritorio_LectorDeApuntes_AbreElApunteParaVerlo()
+        Dim objEmpresa As EmpresaEntity = EmpresaConApuntes()
+        Dim objGrupo As New UsuarioGrupoEntity With {.NombreUsuarioGrupo = "Lectores", .NotasUsuarioGrupo = String.Empty}
+        objGrupo.GetMultiUsuarioGrupoUsuarioPermiso(False).AddNew.IdusuarioPermiso = enDBUsuarioPermiso.LeerApunte
+        SoporteGrupodeUsuarios.AgregarUsuarioGrupo(objGrupo)
+        Dim objLector As New UsuarioEntity With {.NombreUsuario = "Lector", .InicialesUsuario = "LEC", .ContrasenaUsuario = "lector", .EmailUsuario = String.Empty,
+                                                .IdiomaUsuario = SistemaPreferencias.UsuarioConectado.Usuario.IdiomaUsuario, .NotasUsuario = String.Empty}
+        objLector.GetMultiUsuarioUsuarioGrupo(False).AddNew.IdusuarioGrupo = objGrupo.IdusuarioGrupo
+        With objLector.GetMultiEmpresaUsuario(False).AddNew
+            .Idempresa = objEmpresa.Idempresa
+            .EsEmpresaAdministrador = False
+        End With
+        SoporteUsuarios.AgregarUsuario(objLector)
+        PlugInsVentana.Sesion(objLector, objEmpresa)
+
+        Using frm As New PlugInsVentana()
+            frm.Show()
+            frm.Administrador._CDS(Nothing, enCDS.CDS104_PrimerVezPorIniciarSistema, Nothing, False)
+            ' El escritorio es el primer menu del lector; tras el login frmAplicacion lo enfoca.
+            frm.Administrador.FocusActualMenu()
+            Dim escritorio As GTPlugIn.ctrlPlugInMiTesoreriaEscritorio = frm.Panel.Controls.OfType(Of GTPlugIn.ctrlPlugInMiTesoreriaEscritorio)().Single()
+            Dim grdDiaria As UltraGrid = CType(Campo(escritorio, "_grdTesoreriaDiaria"), UltraGrid)
+            grdDiaria.ActiveRow = grdDiaria.Rows(1)
+            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grdDiaria, New Object() {New KeyEventArgs(Keys.Enter)})
+            Application.DoEvents()
+
+            Dim frmApunte As ElviLin.frmApunteAgregarEditarVisualizar = Assert.Single(Application.OpenForms.OfType(Of ElviLin.frmApunteAgregarEditarVisualizar)())
+            Dim intModo As Integer = CInt(GetType(ElviLin.frmBase).GetProperty("ModoPantalla", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frmApunte))
+            frmApunte.Close()
+            Assert.Equal(CInt(DorraVik.IBackgroundSkinBase.enModoPantalla.Visualizar), intModo)
+        End Using
+    End Sub
+
     Private Shared Function Campo(ByVal objeto As Object, ByVal strNombre As String) As Object
         Return objeto.GetType().GetField(strNombre, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(objeto)
     End Function
