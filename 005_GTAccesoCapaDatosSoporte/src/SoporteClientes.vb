@@ -142,7 +142,7 @@ Public Class SoporteClientes
 
     End Function
 
-    Public Shared Function ObtenerClienteIdPorCodigo(strCodigo As String) As Integer
+    Public Shared Function ObtenerClienteIdPorCodigo(iActualEmpresaSeleccionadaID As Integer, strCodigo As String) As Integer
 
         Dim ColClientes As ClienteCollection = Nothing
         Dim MiFiltro As IPredicateExpression = Nothing
@@ -150,15 +150,15 @@ Public Class SoporteClientes
 
         '   Crea el filtro dependiendo del tipo de busqueda
         MiFiltro = New PredicateExpression
-        ' There is no company condition here, so the first matching code from any company is
-        ' returned, or -1 when none matches; the code is used as a LIKE pattern, so % and _ in it
-        ' act as wildcards.
-        MiFiltro.Add(New FieldLikePredicate(ClienteFields.CodigoCliente, strCodigo))
+        ' The first matching code of the company is returned, or -1 when none matches; the code
+        ' is used as a LIKE pattern, so % and _ in it act as wildcards.
+        MiFiltro.Add(ClienteFields.Idempresa = iActualEmpresaSeleccionadaID)
+        MiFiltro.AddWithAnd(New FieldLikePredicate(ClienteFields.CodigoCliente, strCodigo))
 
         '   Pide los datos 
         ColClientes = New ClienteCollection
-        ' At most one row is read, so with duplicate codes the one returned depends on the
-        ' database's order.
+        ' At most one row is read, so with duplicate codes in the company the one returned
+        ' depends on the database's order.
         ColClientes.GetMulti(MiFiltro, 1)
 
         If ColClientes.Count > 0 Then

@@ -10,7 +10,7 @@ Imports CysaTo.StoredProcedureCallerClasses
 
 ''' <summary>
 ''' Data-access helpers for suppliers. Every query is scoped by company ID except
-''' ObtenerProveedor and ObtenerProveedorIdPorCodigo.
+''' ObtenerProveedor.
 ''' </summary>
 Public Class SoporteProveedores
     
@@ -137,19 +137,20 @@ Public Class SoporteProveedores
     End Function
             
     ''' <summary>
-    ''' Returns the ID of the first supplier whose code matches, or 0 when none does. The
-    ''' initial -1 is never returned. The search is not limited to one company and has no sort
-    ''' order, so when codes repeat across companies the row picked is not fixed.
+    ''' Returns the ID of the company's first supplier whose code matches, or 0 when none does.
+    ''' The initial -1 is never returned. The search has no sort order, so when codes repeat
+    ''' within the company the row picked is not fixed.
     ''' </summary>
-    Public Shared Function ObtenerProveedorIdPorCodigo(ByVal strCodigo As String) As Integer
+    Public Shared Function ObtenerProveedorIdPorCodigo(ByVal iActualEmpresaSeleccionadaID As Integer, ByVal strCodigo As String) As Integer
         Dim colProveedor As ProveedorCollection = Nothing
         Dim filtroPrincipal As IPredicateExpression = Nothing
         Dim iProveedorID As Integer = -1
         
         filtroPrincipal = New PredicateExpression
+        filtroPrincipal.Add(ProveedorFields.Idempresa = iActualEmpresaSeleccionadaID)
         ' A LIKE with no added wildcards, so it is an exact match unless strCodigo itself
         ' contains % or _.
-        filtroPrincipal.Add(New FieldLikePredicate(ProveedorFields.CodigoProveedor, strCodigo))
+        filtroPrincipal.AddWithAnd(New FieldLikePredicate(ProveedorFields.CodigoProveedor, strCodigo))
         
         colProveedor = New ProveedorCollection
         colProveedor.GetMulti(filtroPrincipal, 1)

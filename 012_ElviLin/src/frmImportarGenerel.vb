@@ -1982,7 +1982,7 @@ Public Class frmImportarGenerel
                 Else
                     Select Case enImportacionApunte.ApunteTipo
                         Case enImportacionApunteTipo.Factura
-                            iProveedorIdUnico = SoporteProveedores.ObtenerProveedorIdPorCodigo(enImportacionApunte.Codigo)
+                            iProveedorIdUnico = SoporteProveedores.ObtenerProveedorIdPorCodigo(egpa.Empresa.Idempresa, enImportacionApunte.Codigo)
                             If iProveedorIdUnico <= 0 Then
                                 bResultValidacion = False
                                 If bResultOkATodo = False Then
@@ -2003,7 +2003,7 @@ Public Class frmImportarGenerel
                             End If
 
                         Case enImportacionApunteTipo.Cobro
-                            iClienteIdUnico = SoporteClientes.ObtenerClienteIdPorCodigo(enImportacionApunte.Codigo)
+                            iClienteIdUnico = SoporteClientes.ObtenerClienteIdPorCodigo(egpa.Empresa.Idempresa, enImportacionApunte.Codigo)
                             If iClienteIdUnico <= 0 Then
                                 bResultValidacion = False
                                 If bResultOkATodo = False Then

@@ -315,4 +315,35 @@ Public Class ElviLinFormulariosPruebas
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Dos empresas con un cliente C001 cada una; el usuario importa en la segunda un archivo de
+    ''' apuntes con un cobro de C001: el cobro queda con el cliente C001 de la segunda empresa.
+    ''' </summary>
+    <Fact>
+    Public Sub ApuntesImportar_CobroDeC001_QuedaConElClienteDeSuEmpresa()
+        Dim strArchivo As String = IO.Path.Combine(IO.Path.GetTempPath(), "apuntes_" & Guid.NewGuid().ToString("N") & ".csv")
+        SoporteClientes.AgregarCliente(Sesion().Idempresa, New ClienteEntity() With {.NombreCliente = "Cliente Uno A", .Nifcliente = "A1", .CodigoCliente = "C001", .CuentaCliente = "430A1", .NotasCliente = String.Empty}, Nothing)
+        Dim objEmpresa As EmpresaEntity = Sesion()
+        Dim objCliente As New ClienteEntity() With {.NombreCliente = "Cliente Uno B", .Nifcliente = "B1", .CodigoCliente = "C001", .CuentaCliente = "430B1", .NotasCliente = String.Empty}
+        SoporteClientes.AgregarCliente(objEmpresa.Idempresa, objCliente, Nothing)
+        IO.File.WriteAllText(strArchivo, "tipo;fecha;status;concepto;codigo;tipoe;entidad;importe" & vbCrLf & "C;20/01/2026;P;Cobro importado;C001;B;Banco;50000" & vbCrLf)
+
+        Try
+            Using frm As New ElviLin.frmImportarGenerel()
+                Mostrar(frm)
+                Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboAplicacione"), 1)
+                Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboTipo"), 2)
+                Campo(Of Control)(frm, "txtArchivo").Text = strArchivo
+                Pulsar(frm, "btnAceptar")
+
+                Assert.Equal(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+            End Using
+        Finally
+            IO.File.Delete(strArchivo)
+        End Try
+
+        Dim objApunte As ApunteEntity = Assert.Single(SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, New Date(2026, 1, 1), New Date(2026, 12, 31)).Cast(Of ApunteEntity))
+        Assert.Equal(objCliente.Idcliente, objApunte.Idcliente)
+    End Sub
+
 End Class
