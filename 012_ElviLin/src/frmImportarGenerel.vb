@@ -620,9 +620,9 @@ Public Class frmImportarGenerel
 
         If bResult Then
             Try
-                ' The whole file is read into memory at once. The text is decoded as UTF-7 unless
-                ' a byte-order mark at its start names another encoding.
-                strLines = System.IO.File.ReadAllLines(strFullFileName, System.Text.Encoding.UTF7)
+                ' The whole file is read into memory at once. The text is decoded with the
+                ' system's default encoding unless a byte-order mark at its start names another.
+                strLines = System.IO.File.ReadAllLines(strFullFileName, System.Text.Encoding.Default)
             Catch ex As Exception
                 strMsgError = vbNewLine + vbNewLine + TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
                 AyudaPantalla.MostrarMensajeModal(Me, Me.Header, SoporteDeIdiomas.TomarTextoConArgs(45602, {SoporteDeIdiomas.TomarTextoConArgs(45602, strFullFileName, strMsgError)}), frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.OK, "")    'el archivo no se ha podido abrir                

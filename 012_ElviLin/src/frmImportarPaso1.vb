@@ -355,7 +355,7 @@ Public Class frmImportarPaso1
         If esOK Then
             Try
                 ' The whole file is read at once, and each line becomes one row of fields.
-                fileInfoRows = File.ReadAllLines(pathFile, Encoding.UTF7)
+                fileInfoRows = File.ReadAllLines(pathFile, Encoding.Default)
             Catch ex As Exception
                 textoError = Environment.NewLine & Environment.NewLine & TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
                 AyudaPantalla.MostrarMensajeModal(Me, Me.Header, TomarTextoConArgs(45602, TomarTextoConArgs(45602, pathFile, textoError)), frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.OK, "", "", "")

@@ -346,4 +346,70 @@ Public Class ElviLinFormulariosPruebas
         Assert.Equal(objCliente.Idcliente, objApunte.Idcliente)
     End Sub
 
+    ''' <summary>
+    ''' El usuario importa en la empresa un archivo de clientes y proveedores, escrito en la
+    ''' codificacion del sistema, con un cliente "Cliente Ñandú 30+60": queda con ese nombre.
+    ''' </summary>
+    <Fact>
+    Public Sub ClientesYProveedoresImportar_NombreConEnyeYMas_QuedaTalCual()
+        Dim strArchivo As String = IO.Path.Combine(IO.Path.GetTempPath(), "clientes_" & Guid.NewGuid().ToString("N") & ".csv")
+        Dim objEmpresa As EmpresaEntity = Sesion()
+        IO.File.WriteAllBytes(strArchivo, Text.Encoding.Default.GetBytes("tipo;codigo;nombre" & vbCrLf & "C;C005;Cliente Ñandú 30+60" & vbCrLf))
+
+        Try
+            Using frm As New ElviLin.frmImportarGenerel()
+                Mostrar(frm)
+                Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboAplicacione"), 1)
+                Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboTipo"), 1)
+                Campo(Of Control)(frm, "txtArchivo").Text = strArchivo
+                Pulsar(frm, "btnAceptar")
+            End Using
+        Finally
+            IO.File.Delete(strArchivo)
+        End Try
+
+        Assert.Equal("Cliente Ñandú 30+60", Assert.Single(SoporteClientes.ObtenerClientes(objEmpresa.Idempresa).Cast(Of ClienteEntity)).NombreCliente)
+    End Sub
+
+    ''' <summary>
+    ''' El usuario importa clientes (paso 1) de un archivo escrito en la codificacion del sistema y
+    ''' en el paso 2 lleva la primera columna al nombre y la segunda a las notas: el cliente queda
+    ''' con "Ñandú" en el nombre y "30+60" en las notas.
+    ''' </summary>
+    <Fact>
+    Public Sub ClientesImportarPasos_ArchivoConEnyeYMas_QuedaTalCual()
+        Dim strArchivo As String = IO.Path.Combine(IO.Path.GetTempPath(), "clientes_" & Guid.NewGuid().ToString("N") & ".csv")
+        Dim objEmpresa As EmpresaEntity = Sesion()
+        Dim tmrPaso2 As New Timer With {.Interval = 200}
+        IO.File.WriteAllBytes(strArchivo, Text.Encoding.Default.GetBytes("Nombre;Notas" & vbCrLf & "Cliente Cinco Ñandú SL;pago a 30+60 dias" & vbCrLf))
+        ' El paso 2 se abre modal: el usuario asocia las columnas (nombre, notas) y acepta.
+        AddHandler tmrPaso2.Tick, Sub()
+                                      For Each frm2 As ElviLin.frmImportarPaso2 In Application.OpenForms.OfType(Of ElviLin.frmImportarPaso2)().ToList()
+                                          tmrPaso2.Stop()
+                                          For Each strColumna As String() In {({"cboImporteColumna1", "1"}), ({"cboImporteColumna2", "5"})}
+                                              Dim cbo As MimeNix.GTComboBoxDropDownList = Campo(Of MimeNix.GTComboBoxDropDownList)(frm2, strColumna(0))
+                                              cbo.SelectedIndex = cbo.ListItems.FindIndex(Function(it) CType(it.ItemTag, RalvoNia.ImporteCampo).ItemKey = strColumna(1))
+                                          Next
+                                          Pulsar(frm2, "btnAceptar")
+                                      Next
+                                  End Sub
+
+        Try
+            Using frm As New ElviLin.frmImportarPaso1(AlroVio.enModoImporte.Clientes)
+                Mostrar(frm)
+                Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboSeperator"), 2)
+                Campo(Of Control)(frm, "txtFiloDeImportar").Text = strArchivo
+                tmrPaso2.Start()
+                Pulsar(frm, "btnAceptar")
+            End Using
+        Finally
+            tmrPaso2.Dispose()
+            IO.File.Delete(strArchivo)
+        End Try
+
+        Dim objCliente As ClienteEntity = Assert.Single(SoporteClientes.ObtenerClientes(objEmpresa.Idempresa).Cast(Of ClienteEntity))
+        Assert.Equal("Cliente Cinco Ñandú SL", objCliente.NombreCliente)
+        Assert.Equal("pago a 30+60 dias", objCliente.NotasCliente)
+    End Sub
+
 End Class
