@@ -455,11 +455,14 @@ Public Class ReporteEntidadesDetallado
         ' The status of synthetic rows shows as "-".
         diccEstatusTextos.Add(-99, "-")
 
-        ' Client, supplier, type and account filters are applied by the query itself. Every
-        ' entry returned must have a type and a status present in the two dictionaries above,
-        ' or the lookups below throw KeyNotFoundException.
+        ' Client, supplier, type and account filters are applied by the query itself. Rejected
+        ' entries are left out, as in the account's totals and balance. Every entry returned
+        ' must have a type and a status present in the two dictionaries above, or the lookups
+        ' below throw KeyNotFoundException.
         entidadesApuntes = ObtenerApuntesParaReporte(SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa, dtFechaInicial, dtFechaUltimo, _
-                                        Nothing, lsEntidadTipoEnum, lsEntidadComoId, Nothing, lsClienteComoId, lsProveedorComoId)
+                                        Nothing, lsEntidadTipoEnum, lsEntidadComoId, _
+                                        New List(Of enDBApunteEstatus)({enDBApunteEstatus.Pendiente, enDBApunteEstatus.Aplicado, enDBApunteEstatus.Retrasado}), _
+                                        lsClienteComoId, lsProveedorComoId)
 
         ' Calculo de los Saldos Iniciales 
         For Each entidadParaReporte In dicEntidadDetallado.Values

@@ -48,6 +48,22 @@ Public Class ReporteEntidadesDetalladoPruebas
     End Sub
 
     ''' <summary>
+    ''' A receipt of 90 on the bank, rejected in the entry form: the bank's totals leave it out, and so
+    ''' do its lines, which end at the same balance.
+    ''' </summary>
+    <Fact>
+    Public Sub ReporteEntidadesDetallado_ElApunteRechazadoNoEntraEnElRemanente()
+        Dim objEmpresa As EmpresaEntity = EmpresaConApuntes()
+        Dim objBanco As EntidadEntity = SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.BancoTesoreria, True, True)(0)
+        ApunteAgregar(objEmpresa.Idempresa, enDBApunteTipo.Cobro, objBanco.Identidad, 90)
+        Dim objApunte As ApunteEntity = SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, Today, Today).Single(Function(a) a.SaldoApunte = 90)
+        objApunte.IdapunteEstatus = enDBApunteEstatus.Rechazado
+        SoporteApunte.EditarApunte(objApunte, Nothing)
+
+        Assert.Equal(BancoEsperado(), Bloque(FilasDelReporte(objEmpresa, Nothing), "Banco 1"))
+    End Sub
+
+    ''' <summary>
     ''' The report as frmReporteEntidades builds it for the company's current year, with the view that
     ''' lists every entry (100), no chart, the lists of clients, suppliers and types left at "all".
     ''' </summary>
