@@ -620,9 +620,9 @@ Public Class frmImportarGenerel
 
         If bResult Then
             Try
-                ' The whole file is read into memory at once. The text is decoded as UTF-7 unless
-                ' a byte-order mark at its start names another encoding.
-                strLines = System.IO.File.ReadAllLines(strFullFileName, System.Text.Encoding.UTF7)
+                ' The whole file is read into memory at once. The text is decoded with the
+                ' system's default encoding unless a byte-order mark at its start names another.
+                strLines = System.IO.File.ReadAllLines(strFullFileName, System.Text.Encoding.Default)
             Catch ex As Exception
                 strMsgError = vbNewLine + vbNewLine + TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
                 AyudaPantalla.MostrarMensajeModal(Me, Me.Header, SoporteDeIdiomas.TomarTextoConArgs(45602, {SoporteDeIdiomas.TomarTextoConArgs(45602, strFullFileName, strMsgError)}), frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.OK, "")    'el archivo no se ha podido abrir                
@@ -1982,7 +1982,7 @@ Public Class frmImportarGenerel
                 Else
                     Select Case enImportacionApunte.ApunteTipo
                         Case enImportacionApunteTipo.Factura
-                            iProveedorIdUnico = SoporteProveedores.ObtenerProveedorIdPorCodigo(enImportacionApunte.Codigo)
+                            iProveedorIdUnico = SoporteProveedores.ObtenerProveedorIdPorCodigo(egpa.Empresa.Idempresa, enImportacionApunte.Codigo)
                             If iProveedorIdUnico <= 0 Then
                                 bResultValidacion = False
                                 If bResultOkATodo = False Then
@@ -2003,7 +2003,7 @@ Public Class frmImportarGenerel
                             End If
 
                         Case enImportacionApunteTipo.Cobro
-                            iClienteIdUnico = SoporteClientes.ObtenerClienteIdPorCodigo(enImportacionApunte.Codigo)
+                            iClienteIdUnico = SoporteClientes.ObtenerClienteIdPorCodigo(egpa.Empresa.Idempresa, enImportacionApunte.Codigo)
                             If iClienteIdUnico <= 0 Then
                                 bResultValidacion = False
                                 If bResultOkATodo = False Then
