@@ -1154,7 +1154,7 @@ Partial Public Class ctrlPlugInConfiguracionEntidades
         bBorrarBanco = False
 
         'revisar valor retornado
-        If DirectCast(_frmActualPantalla, DN.IPantallaStandard).ResultadoDePantalla = DN.enResultadoDePantalla.Aceptar Then
+        If DirectCast(_frmActualPantalla, DN.IPantallaStandard).ResultadoDePantalla = DN.enResultadoDePantalla.Si Then
             entidadBorrar = DirectCast(_frmActualPantalla.Tag, dcpe.EntidadEntity)
             bBorrarBanco = (entidadBorrar.IdentidadTipo = GE.enDBEntidadTipo.Banco)
 

@@ -775,8 +775,8 @@ Public Class ctrlPlugInConfiguracionAlarmas
         Dim AlarmaEnt As AlarmaEntity = Nothing
         Dim strMsgSupportError As String = String.Empty
 
-        ' Si resultd Ok eliminamos...del front end
-        If CType(Me._frmActualPantalla, IPantallaStandard).ResultadoDePantalla = enResultadoDePantalla.Aceptar Then
+        ' Si resulta Si eliminamos...del front end
+        If CType(Me._frmActualPantalla, IPantallaStandard).ResultadoDePantalla = enResultadoDePantalla.Si Then
 
             ' Recuperamos los datos de eliminación.
             AlarmaEnt = CType(Me._frmActualPantalla.Tag, AlarmaEntity)

@@ -1119,8 +1119,8 @@ Public Class ctrlPlugInConfiguracionUsuarios
 
         empresaSeleccionadaInfo = SistemaPreferencias.EmpresaSeleccionada
 
-        ' Only an OK result deletes. Any other dialog result leaves the user untouched.
-        If DirectCast(Me._frmActualPantalla, IPantallaStandard).ResultadoDePantalla = enResultadoDePantalla.OK Then
+        ' Only a Si result deletes. Any other dialog result leaves the user untouched.
+        If DirectCast(Me._frmActualPantalla, IPantallaStandard).ResultadoDePantalla = enResultadoDePantalla.Si Then
 
             ' The id is copied before the deletion so the change log can still name the removed
             ' user.

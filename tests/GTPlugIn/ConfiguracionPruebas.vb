@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports AlroVio
 Imports CysaTo.EntityClasses
@@ -40,6 +41,13 @@ Public Class ConfiguracionPruebas
         SoporteUsuarios.AgregarUsuario(objUsuario)
         Return New UsuarioEntity(objUsuario.Idusuario)
     End Function
+
+    ''' <summary>El usuario contesta Si (el primer boton) en la pregunta que el plug-in abrio.</summary>
+    Private Shared Sub ContestarSi()
+        Dim frmPregunta As ElviLin.frmMsgBox = Application.OpenForms.OfType(Of ElviLin.frmMsgBox)().Single()
+        GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmPregunta.Controls.Find("btnOption1", True).Single(), New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Application.DoEvents()
+    End Sub
 
 #End Region
 
@@ -98,6 +106,86 @@ Public Class ConfiguracionPruebas
             Assert.Equal("Alfa", CStr(grid.Rows.Cast(Of UltraGridRow).First(Function(r) CType(r.Tag, EmpresaEntity).NombreEmpresa = "Alfa").Cells("colNombre").Value))
             Assert.Same(grid.Rows(0), grid.ActiveRow)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Trabajo C10: en Entidades el usuario elige un banco (sin apuntes, con otro banco activo), pulsa
+    ''' Eliminar y contesta Si: el banco sale de la lista y del catalogo.
+    ''' </summary>
+    <Fact>
+    Public Sub Entidades_EliminarConSi_BorraElBanco()
+        Dim objEmpresa As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Alfa", 1)
+        EntidadAgregar(objEmpresa, enDBEntidadTipo.Banco, "Banco 1", 100)
+        Dim objBorrar As EntidadEntity = EntidadAgregar(objEmpresa, enDBEntidadTipo.Banco, "Banco 2", 0)
+        PlugInsVentana.Sesion(New UsuarioEntity(1), objEmpresa)
+
+        Using frm As New PlugInsVentana()
+            frm.Show()
+            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
+            frm.Pulsar("mnuConfiguracionEntidades")
+            Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdBancos")
+            frm.Buscar(Of UltraGrid)("grdCajas").ActiveRow = Nothing
+            grid.ActiveRow = grid.Rows.Cast(Of UltraGridRow).Single(Function(r) CType(r.Tag, EntidadEntity).Identidad = objBorrar.Identidad)
+            CType(frm.Panel.Controls(0), GTPlugIn.ctrlPlugInBase).ManejarHerramientaActivada("btnEntidadesEliminar")
+            ContestarSi()
+
+            Assert.Equal({"Banco 1"}, grid.Rows.Cast(Of UltraGridRow).Select(Function(r) CType(r.Tag, EntidadEntity).NombreEntidad))
+        End Using
+        Assert.Equal({"Banco 1"}, SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Banco, True).Cast(Of EntidadEntity).Select(Function(e) e.NombreEntidad))
+    End Sub
+
+    ''' <summary>
+    ''' Trabajo C16: en Alarmas el usuario elige una alarma, pulsa Eliminar y contesta Si: la alarma
+    ''' sale de la lista y del catalogo.
+    ''' </summary>
+    <Fact>
+    Public Sub Alarmas_EliminarConSi_BorraLaAlarma()
+        Dim objEmpresa As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Alfa", 1)
+        Dim objAlarma As New AlarmaEntity()
+        objAlarma.IdalarmaIcon = 1
+        objAlarma.IdalarmaTipo = enDBAlarmaTipo.TodasLasEntidades
+        objAlarma.IdalarmaGrupo = 1
+        objAlarma.NombreAlarma = "Saldo bajo"
+        objAlarma.NivelAlarma = 100
+        objAlarma.NotasAlarma = String.Empty
+        SoporteAlarmas.AgregarAlarma(objEmpresa.Idempresa, objAlarma)
+        PlugInsVentana.Sesion(New UsuarioEntity(1), objEmpresa)
+
+        Using frm As New PlugInsVentana()
+            frm.Show()
+            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
+            frm.Pulsar("mnuConfiguracionAlarmas")
+            Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdAlarmas")
+            grid.ActiveRow = grid.Rows.Cast(Of UltraGridRow).Single()
+            CType(frm.Panel.Controls(0), GTPlugIn.ctrlPlugInBase).ManejarHerramientaActivada("btnAlarmasEliminar")
+            ContestarSi()
+
+            Assert.Equal(0, grid.Rows.Count)
+        End Using
+        Assert.Equal(0, SoporteAlarmas.ObtenerAlarmas(objEmpresa.Idempresa, False).Count)
+    End Sub
+
+    ''' <summary>
+    ''' Trabajo C22: en Usuarios el administrador elige a otro usuario, pulsa Eliminar y contesta Si:
+    ''' el usuario sale de la lista y queda borrado en el catalogo.
+    ''' </summary>
+    <Fact>
+    Public Sub Usuarios_EliminarConSi_BorraElUsuario()
+        Dim objOtro As UsuarioEntity = UsuarioAgregar("OTR", enDBUsuarioPermiso.ConfiguracionGruposUsuariosLectura)
+        PlugInsVentana.Sesion(New UsuarioEntity(1), PlugInsVentana.EmpresaAgregar("Alfa", 1))
+
+        Using frm As New PlugInsVentana()
+            frm.Show()
+            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
+            frm.Pulsar("mnuConfiguracionUsuarios")
+            Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdUsuarios")
+            grid.ActiveRow = grid.Rows.Cast(Of UltraGridRow).Single(Function(r) CType(r.Tag, UsuarioEntity).Idusuario = objOtro.Idusuario)
+            CType(frm.Panel.Controls(0), GTPlugIn.ctrlPlugInBase).ManejarHerramientaActivada("btnUsuariosEliminar")
+            ContestarSi()
+
+            Assert.DoesNotContain(objOtro.Idusuario, grid.Rows.Cast(Of UltraGridRow).Select(Function(r) CType(r.Tag, UsuarioEntity).Idusuario))
+        End Using
+        Assert.True(New UsuarioEntity(objOtro.Idusuario).EsBorradoUsuario)
     End Sub
 
 End Class
