@@ -229,8 +229,8 @@ Public Class SoporteConceptos
         'Prepara filtro
         prfConceptos = New SD.LLBLGen.Pro.ORMSupportClasses.PredicateExpression
         prfConceptos.Add(New FieldCompareValuePredicate(ConceptoFields.NombreConcepto, ComparisonOperator.Equal, strNombre))
-        prfConceptos.AddWithAnd(New FieldCompareValuePredicate(ConceptoGrupoFields.Idempresa, ComparisonOperator.NotEqual, iIDEmpresa))
-        prfConceptos.AddWithAnd(New FieldCompareValuePredicate(ConceptoFields.IdconceptoGrupo, ComparisonOperator.NotEqual, iIDConceptoGrupo))
+        prfConceptos.AddWithAnd(New FieldCompareValuePredicate(ConceptoGrupoFields.Idempresa, ComparisonOperator.Equal, iIDEmpresa))
+        prfConceptos.AddWithAnd(New FieldCompareValuePredicate(ConceptoFields.IdconceptoGrupo, ComparisonOperator.Equal, iIDConceptoGrupo))
 
         ' A negative value skips this exclusion. Pass the concept's own id when editing so its
         ' current name does not count as taken.

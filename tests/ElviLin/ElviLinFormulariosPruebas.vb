@@ -315,4 +315,25 @@ Public Class ElviLinFormulariosPruebas
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Trabajo C12: el usuario agrega en el grupo Ventas un concepto con el nombre de uno que ya esta
+    ''' en el grupo (Cuota): se rechaza con su mensaje junto al nombre y no se guarda.
+    ''' </summary>
+    <Fact>
+    Public Sub ConceptoAgregar_NombreYaEnElGrupo_SeRechaza()
+        Dim objEmpresa As EmpresaEntity = Sesion()
+
+        Using frm As New ElviLin.frmConceptoAgregarEditarVisualizar()
+            Mostrar(frm)
+            Campo(Of Control)(frm, "txtNombreConcepto").Text = "Cuota"
+            Dim cboGrupo As MimeNix.GTComboBoxDropDownList = Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboConceptoGrupo")
+            Elegir(cboGrupo, cboGrupo.ListItems.First(Function(it) it.NombreItem = "Ventas").ItemID)
+            Pulsar(frm, "btnAceptar")
+
+            Assert.True(frm.Visible)
+            Assert.Equal(SoporteDeIdiomas.TomarTextoConArgs(33600, "Cuota"), ErrorDelCampo(frm, "txtNombreConcepto"))
+        End Using
+        Assert.Equal(1, SoporteConceptos.ObtenerConceptos(objEmpresa.Idempresa, True).Cast(Of ConceptoEntity).Count(Function(c) c.NombreConcepto = "Cuota"))
+    End Sub
+
 End Class
