@@ -1070,8 +1070,17 @@ MODIFIES SQL DATA
 BEGIN
     -- Una sola entidad primaria activa por empresa y tipo, y secuencias 1..n sin huecos
     -- para las activas (en su orden actual); las inactivas llevan -1 y no son primarias.
+    -- La entidad editada toma la posicion dada: en el empate con la que ya la tenia va
+    -- delante si sube y detras si baja (baja si le faltan otras antes de su posicion).
     DECLARE vEmpresa INT DEFAULT IDEmpresa;
     DECLARE vActual INT DEFAULT IDEntidadActual;
+    DECLARE vBaja TINYINT(1) DEFAULT 0;
+    IF vActual > 0 THEN
+        SELECT (SELECT COUNT(*) FROM [Entidad] e
+                WHERE e.IDEmpresa = vEmpresa AND e.IDEntidadTipo = ea.IDEntidadTipo AND e.EsActivoEntidad = 1
+                  AND e.IDEntidad <> vActual AND e.SecuenciaEntidad BETWEEN 1 AND ea.SecuenciaEntidad - 1) < ea.SecuenciaEntidad - 1
+        INTO vBaja FROM [Entidad] ea WHERE ea.IDEntidad = vActual;
+    END IF;
     IF vActual > 0 AND IDEntidadActualEsPrimaria THEN
         UPDATE [Entidad] e
         JOIN [Entidad] ea ON ea.IDEntidad = vActual
@@ -1088,7 +1097,8 @@ BEGIN
                 ELSE (s.EsPrimariaEntidad = 1 AND s.OrdenPrimaria = 1) END
     FROM (SELECT e.IDEntidad, e.EsPrimariaEntidad,
                  ROW_NUMBER() OVER (PARTITION BY e.IDEntidadTipo
-                                    ORDER BY CASE WHEN e.SecuenciaEntidad > 0 THEN 0 ELSE 1 END, e.SecuenciaEntidad, e.IDEntidad) AS Secuencia,
+                                    ORDER BY CASE WHEN e.SecuenciaEntidad > 0 THEN 0 ELSE 1 END, e.SecuenciaEntidad,
+                                             CASE WHEN e.IDEntidad = vActual THEN IF(vBaja, 1, -1) ELSE 0 END, e.IDEntidad) AS Secuencia,
                  SUM(e.EsPrimariaEntidad) OVER (PARTITION BY e.IDEntidadTipo) AS NroPrimarias,
                  ROW_NUMBER() OVER (PARTITION BY e.IDEntidadTipo, e.EsPrimariaEntidad
                                     ORDER BY CASE WHEN e.IDEntidad = vActual THEN 0 ELSE 1 END, e.SecuenciaEntidad, e.IDEntidad) AS OrdenPrimaria

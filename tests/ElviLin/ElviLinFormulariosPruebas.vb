@@ -336,4 +336,25 @@ Public Class ElviLinFormulariosPruebas
         Assert.Equal(1, SoporteConceptos.ObtenerConceptos(objEmpresa.Idempresa, True).Cast(Of ConceptoEntity).Count(Function(c) c.NombreConcepto = "Cuota"))
     End Sub
 
+    ''' <summary>
+    ''' Trabajo C9: el usuario edita el tercer banco y lo pone en la posicion 1: queda primero y los
+    ''' otros siguen en su orden.
+    ''' </summary>
+    <Fact>
+    Public Sub EntidadEditar_APosicionUno_QuedaPrimera()
+        Dim objEmpresa As EmpresaEntity = Sesion()
+        EntidadAgregar(objEmpresa, enDBEntidadTipo.Banco, "Banco 2", 0)
+        EntidadAgregar(objEmpresa, enDBEntidadTipo.Banco, "Banco 3", 0)
+        Dim objTercero As EntidadEntity = SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Banco, False).Cast(Of EntidadEntity).Single(Function(e) e.NombreEntidad = "Banco 3")
+
+        Using frm As New ElviLin.frmEntidadAgregarEditarVisualizar(enModoPantalla.Editar, objTercero)
+            Mostrar(frm)
+            Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboSimbolo"), 1)
+            Pulsar(frm, "btnAceptar")
+
+            Assert.Equal(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+        End Using
+        Assert.Equal({"Banco 3", "Banco", "Banco 2"}, SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Banco, False).Cast(Of EntidadEntity).OrderBy(Function(e) e.SecuenciaEntidad).Select(Function(e) e.NombreEntidad))
+    End Sub
+
 End Class
