@@ -571,6 +571,12 @@ Public Class frmEmpresaAgregarEditarVisualizar
             SetButtonOpcion1Visible(True, My.Resources.Resources.LogsLista_24x24, Nothing, SoporteDeIdiomas.TomarTexto(32204), Keys.F7)
         End If
 
+        ' The accounts button (F8) appears only when editing an existing company: the account list
+        ' (ManejarEntidades) has no read-only mode of its own.
+        If ModoPantalla = enModoPantalla.Editar Then
+            SetButtonOpcion2Visible(True, My.Resources.Resources.EntidadEditar_48x48, Nothing, SoporteDeIdiomas.TomarTexto(12049), Keys.F8)
+        End If
+
     End Sub
 
     Private Sub InicializarControlesPresentacionVisual()

@@ -27,7 +27,7 @@ Imports AlroVio.PresentacionNumeros
 
 
 ''' <summary>
-''' Lists the selected company's bank accounts and cash boxes in two grids and opens child screens
+''' Lists the given company's bank accounts and cash boxes in two grids and opens child screens
 ''' to add, edit or delete them. The result is applied when each child screen closes.
 ''' </summary>
 Public Class frmEntidadListaDesdeEmpresa
@@ -60,6 +60,7 @@ Public Class frmEntidadListaDesdeEmpresa
     Private Const GTI_GridNoTieneItemsTextoKey As String = "GridNoTieneItemsTextoKey"
     Private _bMostrarActivosChecked As Boolean = False
 
+    Private _empresa As EmpresaEntity = Nothing
     Private _frmActualPantalla As Form = Nothing
     ''' <summary>
     ''' Only one child screen is tracked at a time. Each Manejar method overwrites
@@ -84,6 +85,7 @@ Public Class frmEntidadListaDesdeEmpresa
         InitializeComponent()
 
         Me.ModoPantalla = Me.ModoPantalla
+        _empresa = empresa
 
         ' Order matters here: InicializarPantalla creates both grids, and every later step uses
         ' them.
@@ -208,10 +210,10 @@ Public Class frmEntidadListaDesdeEmpresa
         _selectorColumnaBancos = New SelectorColumna(_grdBancos)
 
 
-        If Not SistemaPreferencias.EmpresaSeleccionada.Empresa Is Nothing Then
-            ' With no company selected the collection is empty, so the grid gets only the seven
+        If Not _empresa Is Nothing Then
+            ' With no company given the collection is empty, so the grid gets only the seven
             ' fixed columns.
-            camposDeUsuario = SoporteCamposDeUsuarios.ObtenerCamposDeUsuariosEntidadBanco(SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa, False)
+            camposDeUsuario = SoporteCamposDeUsuarios.ObtenerCamposDeUsuariosEntidadBanco(_empresa.Idempresa, False)
         Else
             camposDeUsuario = New UsuarioCamposEntidadBancoMasterCollection
         End If
@@ -403,7 +405,7 @@ Public Class frmEntidadListaDesdeEmpresa
         End If
 
         empresaSeleccionada = SistemaPreferencias.EmpresaSeleccionada
-        empresa = SistemaPreferencias.EmpresaSeleccionada.Empresa
+        empresa = _empresa
         usuarioConectado = SistemaPreferencias.UsuarioConectado
         usuario = SistemaPreferencias.UsuarioConectado.Usuario
 
@@ -411,7 +413,7 @@ Public Class frmEntidadListaDesdeEmpresa
         dtFechaNominador = CalendarioInfo.ObtenerUltimoDelDia(Date.Today)
 
         'Limpiar la grilla de datos
-        oEntidades = SoporteEntidades.ObtenerEntidades(SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa, enDBEntidadTipo.Banco, _bMostrarActivosChecked, False)
+        oEntidades = SoporteEntidades.ObtenerEntidades(_empresa.Idempresa, enDBEntidadTipo.Banco, _bMostrarActivosChecked, False)
 
 
         iColumnsCount = _grdBancos.DisplayLayout.Bands(0).Columns.Count
@@ -539,8 +541,8 @@ Public Class frmEntidadListaDesdeEmpresa
         _selectorColumnaCajas.Clear()
         _selectorColumnaCajas = New SelectorColumna(_grdCajas)
 
-        If Not SistemaPreferencias.EmpresaSeleccionada.Empresa Is Nothing Then
-            camposDeUsuario = SoporteCamposDeUsuarios.ObtenerCamposDeUsuariosEntidadCaja(SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa, False)
+        If Not _empresa Is Nothing Then
+            camposDeUsuario = SoporteCamposDeUsuarios.ObtenerCamposDeUsuariosEntidadCaja(_empresa.Idempresa, False)
         Else
             camposDeUsuario = New UsuarioCamposEntidadCajaMasterCollection
         End If
@@ -715,14 +717,14 @@ Public Class frmEntidadListaDesdeEmpresa
         End If
 
         empresaSeleccionada = SistemaPreferencias.EmpresaSeleccionada
-        empresa = SistemaPreferencias.EmpresaSeleccionada.Empresa
+        empresa = _empresa
         usuarioConectado = SistemaPreferencias.UsuarioConectado
         usuario = SistemaPreferencias.UsuarioConectado.Usuario
 
         dtFechaNominador = CalendarioInfo.ObtenerUltimoDelDia(Date.Today)
 
         'Limpiar la grilla de datos
-        oEntidades = SoporteEntidades.ObtenerEntidades(SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa, enDBEntidadTipo.Caja, False, False)
+        oEntidades = SoporteEntidades.ObtenerEntidades(_empresa.Idempresa, enDBEntidadTipo.Caja, False, False)
 
         iColumnsCount = _grdCajas.DisplayLayout.Bands(0).Columns.Count
 
@@ -834,6 +836,21 @@ Public Class frmEntidadListaDesdeEmpresa
         Dim LEFT_X_OFFSET_Controles_Botones As Integer = -1
         Dim font As Font = Nothing
 
+        ' Each grid shows its header and five rows; the cash grid sits under the bank grid and the
+        ' form ends one button strip and three borders below it, as _Resize keeps it.
+        TOP_Y_OFFSET_Controles_Grids = _grdBancos.Top
+        Grids_OffSet = SchemaFuente.PantallaBorde
+        CONTROL_Y_Height_Minimo = SchemaFuente.GridAlturaCabecera + SchemaFuente.GridAlturaCampo * 5
+
+        _grdBancos.Height = CONTROL_Y_Height_Minimo
+        _grdCajas.Top = TOP_Y_OFFSET_Controles_Grids + CONTROL_Y_Height_Minimo + Grids_OffSet
+        _grdCajas.Left = _grdBancos.Left
+        _grdCajas.Width = _grdBancos.Width
+        _grdCajas.Height = CONTROL_Y_Height_Minimo
+
+        Me.Height = _grdCajas.Top + _grdCajas.Height + SchemaFuente.BotoneHeight + SchemaFuente.PantallaBorde * 3
+        Me.MinimumSize = New System.Drawing.Size(550, Me.Height)
+
     End Sub
 
 #End Region
@@ -848,6 +865,13 @@ Public Class frmEntidadListaDesdeEmpresa
 
             LEFT_X_OFFSET_Controles = SchemaFuente.PantallaBorde
             CONTROL_Y_Height = SchemaFuente.BotoneHeight
+
+            ' Both grids take the form's width and share its height above the button strip.
+            _grdBancos.Width = Me.Width - LEFT_X_OFFSET_Controles * 4
+            _grdCajas.Width = _grdBancos.Width
+            _grdBancos.Height = (Me.Height - (_grdBancos.Top + CONTROL_Y_Height + LEFT_X_OFFSET_Controles * 4)) \ 2
+            _grdCajas.Top = _grdBancos.Top + _grdBancos.Height + LEFT_X_OFFSET_Controles
+            _grdCajas.Height = _grdBancos.Height
         End If
 
     End Sub
@@ -992,8 +1016,8 @@ Public Class frmEntidadListaDesdeEmpresa
             End If
 
             ' ContarEntidadesActivos.
-            iNroDeEntidadesActivos = SoporteEntidades.ObtenerEntidadContarParaEntidadTipo(SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa, enDBEntidadTipo.Banco, False)
-            iNroDeEntidadesActivos = iNroDeEntidadesActivos + SoporteEntidades.ObtenerEntidadContarParaEntidadTipo(SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa, enDBEntidadTipo.Caja, False)
+            iNroDeEntidadesActivos = SoporteEntidades.ObtenerEntidadContarParaEntidadTipo(_empresa.Idempresa, enDBEntidadTipo.Banco, False)
+            iNroDeEntidadesActivos = iNroDeEntidadesActivos + SoporteEntidades.ObtenerEntidadContarParaEntidadTipo(_empresa.Idempresa, enDBEntidadTipo.Caja, False)
 
             ' The last active account of either kind cannot be removed, because banks and cash
             ' boxes are counted together. With one active bank and no active cash box, deleting
@@ -1158,7 +1182,7 @@ Public Class frmEntidadListaDesdeEmpresa
                         ' was already set to False above, so the entry reads active -> inactive.
                         ' It is written only after EditarEntidad returns; if the save throws,
                         ' control goes to Catch and nothing is logged.
-                        Call SoporteChangeLog.AgregarChangeLog(SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa, _
+                        Call SoporteChangeLog.AgregarChangeLog(_empresa.Idempresa, _
                             SistemaPreferencias.UsuarioConectado.Usuario.Idusuario, _
                             entidad.Identidad, _
                             enDBChangeLogArea.Entidad, enDBChangeLogAccionTipo.Editar, _
