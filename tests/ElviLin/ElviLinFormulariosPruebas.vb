@@ -357,4 +357,33 @@ Public Class ElviLinFormulariosPruebas
         Assert.Equal({"Banco 3", "Banco", "Banco 2"}, SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Banco, False).Cast(Of EntidadEntity).OrderBy(Function(e) e.SecuenciaEntidad).Select(Function(e) e.NombreEntidad))
     End Sub
 
+    ''' <summary>
+    ''' Trabajo C6: el usuario edita otra empresa que la seleccionada y pulsa su boton de entidades
+    ''' (opcion 2): la lista que se abre muestra los bancos de esa empresa.
+    ''' </summary>
+    <Fact>
+    Public Sub EmpresaEditar_Entidades_ListaLosBancosDeEsaEmpresa()
+        Sesion()
+        Dim objBeta As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Beta", 1)
+        EntidadAgregar(objBeta, enDBEntidadTipo.Banco, "Banco Beta", 0)
+        Dim lsBancos As List(Of String) = Nothing
+        Dim tmrLista As New Timer With {.Interval = 200}
+        AddHandler tmrLista.Tick, Sub()
+                                      For Each frmLista As ElviLin.frmEntidadListaDesdeEmpresa In Application.OpenForms.OfType(Of ElviLin.frmEntidadListaDesdeEmpresa)().ToList()
+                                          lsBancos = CType(Campo(Of Control)(frmLista, "grdBancos"), Infragistics.Win.UltraWinGrid.UltraGrid).Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) CType(r.Tag, EntidadEntity).NombreEntidad).ToList()
+                                          frmLista.Close()
+                                      Next
+                                  End Sub
+
+        Using frm As New ElviLin.frmEmpresaAgregarEditarVisualizar(enModoPantalla.Editar, SoporteEmpresas.ObtenerEmpresa(objBeta.Idempresa))
+            Mostrar(frm)
+            Assert.True(Campo(Of Control)(frm, "btnOpcion2").Visible)
+            tmrLista.Start()
+            Pulsar(frm, "btnOpcion2")
+            tmrLista.Stop()
+        End Using
+        Assert.Contains("Banco Beta", lsBancos)
+        Assert.DoesNotContain("Banco", lsBancos)
+    End Sub
+
 End Class
