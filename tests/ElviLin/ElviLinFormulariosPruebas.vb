@@ -515,4 +515,75 @@ Public Class ElviLinFormulariosPruebas
         Assert.Equal("pago a 30+60 dias", objCliente.NotasCliente)
     End Sub
 
+    ''' <summary>
+    ''' Trabajo C12: el usuario agrega en el grupo Ventas un concepto con el nombre de uno que ya esta
+    ''' en el grupo (Cuota): se rechaza con su mensaje junto al nombre y no se guarda.
+    ''' </summary>
+    <Fact>
+    Public Sub ConceptoAgregar_NombreYaEnElGrupo_SeRechaza()
+        Dim objEmpresa As EmpresaEntity = Sesion()
+
+        Using frm As New ElviLin.frmConceptoAgregarEditarVisualizar()
+            Mostrar(frm)
+            Campo(Of Control)(frm, "txtNombreConcepto").Text = "Cuota"
+            Dim cboGrupo As MimeNix.GTComboBoxDropDownList = Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboConceptoGrupo")
+            Elegir(cboGrupo, cboGrupo.ListItems.First(Function(it) it.NombreItem = "Ventas").ItemID)
+            Pulsar(frm, "btnAceptar")
+
+            Assert.True(frm.Visible)
+            Assert.Equal(SoporteDeIdiomas.TomarTextoConArgs(33600, "Cuota"), ErrorDelCampo(frm, "txtNombreConcepto"))
+        End Using
+        Assert.Equal(1, SoporteConceptos.ObtenerConceptos(objEmpresa.Idempresa, True).Cast(Of ConceptoEntity).Count(Function(c) c.NombreConcepto = "Cuota"))
+    End Sub
+
+    ''' <summary>
+    ''' Trabajo C9: el usuario edita el tercer banco y lo pone en la posicion 1: queda primero y los
+    ''' otros siguen en su orden.
+    ''' </summary>
+    <Fact>
+    Public Sub EntidadEditar_APosicionUno_QuedaPrimera()
+        Dim objEmpresa As EmpresaEntity = Sesion()
+        EntidadAgregar(objEmpresa, enDBEntidadTipo.Banco, "Banco 2", 0)
+        EntidadAgregar(objEmpresa, enDBEntidadTipo.Banco, "Banco 3", 0)
+        Dim objTercero As EntidadEntity = SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Banco, False).Cast(Of EntidadEntity).Single(Function(e) e.NombreEntidad = "Banco 3")
+
+        Using frm As New ElviLin.frmEntidadAgregarEditarVisualizar(enModoPantalla.Editar, objTercero)
+            Mostrar(frm)
+            Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboSimbolo"), 1)
+            Pulsar(frm, "btnAceptar")
+
+            Assert.Equal(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+        End Using
+        Assert.Equal({"Banco 3", "Banco", "Banco 2"}, SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Banco, False).Cast(Of EntidadEntity).OrderBy(Function(e) e.SecuenciaEntidad).Select(Function(e) e.NombreEntidad))
+    End Sub
+
+    ''' <summary>
+    ''' Trabajo C6: el usuario edita otra empresa que la seleccionada y pulsa su boton de entidades
+    ''' (opcion 2): la lista que se abre muestra los bancos de esa empresa.
+    ''' </summary>
+    <Fact>
+    Public Sub EmpresaEditar_Entidades_ListaLosBancosDeEsaEmpresa()
+        Sesion()
+        Dim objBeta As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Beta", 1)
+        EntidadAgregar(objBeta, enDBEntidadTipo.Banco, "Banco Beta", 0)
+        Dim lsBancos As List(Of String) = Nothing
+        Dim tmrLista As New Timer With {.Interval = 200}
+        AddHandler tmrLista.Tick, Sub()
+                                      For Each frmLista As ElviLin.frmEntidadListaDesdeEmpresa In Application.OpenForms.OfType(Of ElviLin.frmEntidadListaDesdeEmpresa)().ToList()
+                                          lsBancos = CType(Campo(Of Control)(frmLista, "grdBancos"), Infragistics.Win.UltraWinGrid.UltraGrid).Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) CType(r.Tag, EntidadEntity).NombreEntidad).ToList()
+                                          frmLista.Close()
+                                      Next
+                                  End Sub
+
+        Using frm As New ElviLin.frmEmpresaAgregarEditarVisualizar(enModoPantalla.Editar, SoporteEmpresas.ObtenerEmpresa(objBeta.Idempresa))
+            Mostrar(frm)
+            Assert.True(Campo(Of Control)(frm, "btnOpcion2").Visible)
+            tmrLista.Start()
+            Pulsar(frm, "btnOpcion2")
+            tmrLista.Stop()
+        End Using
+        Assert.Contains("Banco Beta", lsBancos)
+        Assert.DoesNotContain("Banco", lsBancos)
+    End Sub
+
 End Class
