@@ -150,7 +150,29 @@ Public Class frmEntidadListaDesdeEmpresa
 
     End Sub
 
+    ''' <summary>
+    ''' Los titulos de las columnas de las dos grillas y de sus selectores, los mismos que los de la
+    ''' pantalla de entidades (ctrlPlugInCOnfiguracionEntidades).
+    ''' </summary>
     Private Sub InicializarCamposTitulos()
+        _grdBancos.DisplayLayout.Bands(0).Columns(COL_BancosNombre).Header.Caption = TomarTexto(12015)
+        _grdBancos.DisplayLayout.Bands(0).Columns(COL_BancosSaldoInicial).Header.Caption = TomarTexto(34400)
+        _grdBancos.DisplayLayout.Bands(0).Columns(COL_BancosFechaInicial).Header.Caption = TomarTexto(12010)
+        _grdBancos.DisplayLayout.Bands(0).Columns(COL_BancosImporteActual).Header.Caption = TomarTexto(34401)
+        _grdBancos.DisplayLayout.Bands(0).Columns(COL_BancosPrimario).Header.Caption = TomarTexto(34402)
+        _grdBancos.DisplayLayout.Bands(0).Columns(COL_BancosNotas).Header.Caption = TomarTexto(12014)
+        _grdCajas.DisplayLayout.Bands(0).Columns(COL_CajasNombre).Header.Caption = TomarTexto(12015)
+        _grdCajas.DisplayLayout.Bands(0).Columns(COL_CajasSaldoInicial).Header.Caption = TomarTexto(34400)
+        _grdCajas.DisplayLayout.Bands(0).Columns(COL_CajasFechaInicial).Header.Caption = TomarTexto(12010)
+        _grdCajas.DisplayLayout.Bands(0).Columns(COL_CajasImporteActual).Header.Caption = TomarTexto(34401)
+        _grdCajas.DisplayLayout.Bands(0).Columns(COL_CajasPrimario).Header.Caption = TomarTexto(34402)
+        _grdCajas.DisplayLayout.Bands(0).Columns(COL_CajasNotas).Header.Caption = TomarTexto(12014)
+        For Each strColumna As String In {COL_BancosNombre, COL_BancosSaldoInicial, COL_BancosFechaInicial, COL_BancosImporteActual, COL_BancosPrimario, COL_BancosNotas}
+            _selectorColumnaBancos.LlevatTexto(strColumna, _grdBancos.DisplayLayout.Bands(0).Columns(strColumna).Header.Caption)
+        Next
+        For Each strColumna As String In {COL_CajasNombre, COL_CajasSaldoInicial, COL_CajasFechaInicial, COL_CajasImporteActual, COL_CajasPrimario, COL_CajasNotas}
+            _selectorColumnaCajas.LlevatTexto(strColumna, _grdCajas.DisplayLayout.Bands(0).Columns(strColumna).Header.Caption)
+        Next
     End Sub
 
     Private Sub InicializarValidacion()
