@@ -15,6 +15,9 @@ Partial Class GTComboBoxDropDownList
             End If
         Finally
             MyBase.Dispose(disposing)
+            ' The popup goes with its owner, and with it a host still holding the list (left open),
+            ' so neither is disposed later by the finalizer, off the UI thread.
+            If disposing Then _popUp.Dispose()
         End Try
     End Sub
 
