@@ -448,7 +448,7 @@ Namespace Infragistics.Win.UltraWinGrid
                     End Using
                 End If
                 g.DrawLine(pen, rc.Right - 1, rc.Top, rc.Right - 1, rc.Bottom - 1)
-                Dim img As Image = If(Ap(celda.Appearance).GetImage(), Ap(t.Item1.CellAppearance).GetImage())
+                Dim img As Image = If(If(TryCast(celda.Value, Image), Ap(celda.Appearance).GetImage()), Ap(t.Item1.CellAppearance).GetImage())
                 Dim rt As Rectangle = rc
                 If img IsNot Nothing Then
                     Dim lado As Integer = Math.Min(img.Height, rc.Height - 2)

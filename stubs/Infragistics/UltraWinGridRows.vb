@@ -182,7 +182,7 @@ Namespace Infragistics.Win.UltraWinGrid
                     Dim i As Integer = vl.IndiceDe(v)
                     If i >= 0 Then Return vl.ValueListItems(i).DisplayText
                 End If
-                If v Is Nothing OrElse TypeOf v Is DBNull Then Return String.Empty
+                If v Is Nothing OrElse TypeOf v Is DBNull OrElse TypeOf v Is Image Then Return String.Empty
                 If Not String.IsNullOrEmpty(Column.Format) AndAlso TypeOf v Is IFormattable Then Return DirectCast(v, IFormattable).ToString(Column.Format, Nothing)
                 Return v.ToString()
             End Get
