@@ -637,10 +637,16 @@ Namespace Infragistics.Win.UltraWinSchedule
                         d = d.AddDays(1)
                     End While
                 End If
-                BoldedDates = negritas.ToArray()
+                If Not negritas.SequenceEqual(BoldedDates) Then BoldedDates = negritas.ToArray()
             Finally
                 _sincronizando = False
             End Try
+        End Sub
+
+        ''' <summary>Paints with the looks and holidays as they are now (a look set while the view was hidden shows when it is painted).</summary>
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            Actualizar()
+            MyBase.OnPaint(e)
         End Sub
 
         Protected Overrides Sub OnDateChanged(e As DateRangeEventArgs)
