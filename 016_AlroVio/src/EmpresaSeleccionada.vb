@@ -196,6 +196,9 @@ Public Class EmpresaSeleccionada
     Private Sub AgregarDias(ByVal dtInicio As Date, ByVal dtUltimo As Date)
         Dim dtDia As Date = CalendarioInfo.ObtenerPrimerDelDia(dtInicio)
 
+        ' Una lista nueva: el calendario compara la que tiene con la que se le da para borrar los dias que ya no estan.
+        _lsDiaNoLaborableDia = New List(Of Date)(_lsDiaNoLaborableDia)
+
         While dtDia <= CalendarioInfo.ObtenerPrimerDelDia(dtUltimo)
             _lsDiaNoLaborableDia.Add(dtDia)
             dtDia = dtDia.AddDays(1)
@@ -204,6 +207,9 @@ Public Class EmpresaSeleccionada
 
     Private Sub QuitarDias(ByVal dtInicio As Date, ByVal dtUltimo As Date)
         Dim dtDia As Date = CalendarioInfo.ObtenerPrimerDelDia(dtInicio)
+
+        ' Una lista nueva: el calendario compara la que tiene con la que se le da para borrar los dias que ya no estan.
+        _lsDiaNoLaborableDia = New List(Of Date)(_lsDiaNoLaborableDia)
 
         While dtDia <= CalendarioInfo.ObtenerPrimerDelDia(dtUltimo)
             _lsDiaNoLaborableDia.Remove(dtDia)
