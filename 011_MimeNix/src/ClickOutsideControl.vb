@@ -8,6 +8,7 @@ Imports System.Windows.Forms
 ''' The event can be captured to get the mouse button clicked outside the control.
 ''' </summary>
 Public Class ClickOutsideControl
+	Implements IMessageFilter
 
 
 #Region "Low Level Mouse Interop stuff"
@@ -163,7 +164,7 @@ Public Class ClickOutsideControl
 
 	''' <summary>
 	''' Calling again while listening only updates the watched size. Exceptions are swallowed,
-	''' so a failed install is silent: hMouseHook stays 0 and no event is raised. Low-level hook
+	''' so a failed install is silent: hMouseHook stays 0 and a message filter listens. Low-level hook
 	''' callbacks arrive through the installing thread's message loop, so call this from a
 	''' thread that pumps messages.
 	''' </summary>
@@ -185,6 +186,11 @@ Public Class ClickOutsideControl
 			End If
 		Catch e As Exception
 		End Try
+		' Without the hook, the message filter listens; removed first so a second call adds it once.
+		If hMouseHook = 0 Then
+			Application.RemoveMessageFilter(Me)
+			Application.AddMessageFilter(Me)
+		End If
 
 	End Sub
 
@@ -192,6 +198,7 @@ Public Class ClickOutsideControl
 	''' Can be called any number of times; it unhooks only when a hook is installed.
 	''' </summary>
 	Public Sub StopListen()
+		Application.RemoveMessageFilter(Me)
 		Try
 				If hMouseHook <> 0 Then
 					' Remove the mouse hook
@@ -210,9 +217,6 @@ Public Class ClickOutsideControl
 	Private Function MouseHookProc(ByVal iCode As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As Integer
 		Dim result As Integer
 		Dim lParamStruct As MouseLLHookStruct = Nothing
-		Dim btn As MouseButtons = MouseButtons.None
-		Dim pt As New System.Drawing.Point(0, 0)
-		Dim bEncontrado As Boolean = False
 
 		'Marshall the data from callback.
 		Try
@@ -220,50 +224,7 @@ Public Class ClickOutsideControl
 			If (iCode >= 0) Then
 				' Only pt is read; it is the cursor position in screen coordinates.
 				lParamStruct = DirectCast(Marshal.PtrToStructure(lParam, GetType(MouseLLHookStruct)), MouseLLHookStruct)
-				bEncontrado = False
-
-				'Has the Mouse been clicked inside allowable area of our control?
-				If _excludeArea <> Rectangle.Empty Then
-					' A click strictly inside this band also sets bEncontrado and raises the
-					' event. The band runs from ExcludeArea.X to the watched width
-					' horizontally and from ExcludeArea.Y to Y+Height vertically. Example:
-					' target origin at screen (100,200), size 300x150, ExcludeArea
-					' (10,20,50,30) gives x between 110 and 400, y between 220 and 250, edges
-					' not included.
-					If lParamStruct.pt.x > _ctrlTarget.PointToScreen(pt).X + _excludeArea.X And lParamStruct.pt.x < _ctrlTarget.PointToScreen(pt).X + _tamano.Width And lParamStruct.pt.y > _ctrlTarget.PointToScreen(pt).Y + _excludeArea.Y And lParamStruct.pt.y < (_ctrlTarget.PointToScreen(pt).Y + _excludeArea.Y + _excludeArea.Height) Then
-						bEncontrado = True
-					End If
-				End If
-
-				' PointToScreen of (0,0) is recomputed on each event, so moving the target is
-				' tracked. Edges count as inside: with origin (100,200) and size 300x150,
-				' x=400 is inside and x=401 is outside.
-				If lParamStruct.pt.x < _ctrlTarget.PointToScreen(pt).X Or lParamStruct.pt.x > _ctrlTarget.PointToScreen(pt).X + _tamano.Width Or lParamStruct.pt.y < _ctrlTarget.PointToScreen(pt).Y Or lParamStruct.pt.y > _ctrlTarget.PointToScreen(pt).Y + _tamano.Height Then
-					bEncontrado = True
-				End If
-
-				If bEncontrado Then
-					Select Case wParam.ToInt32()
-						Case WM_LBUTTONDOWN
-							' Button was the left mouse button.
-							btn = MouseButtons.Left
-						Case WM_RBUTTONDOWN
-							' Button was the right mouse button.
-							btn = MouseButtons.Right
-						Case WM_MBUTTONDOWN
-							' Button was the middle mouse button.
-							btn = MouseButtons.Middle
-						Case Else
-
-
-					End Select
-
-					' btn stays None for any other message, so nothing is raised.
-					If btn <> MouseButtons.None Then
-						RaiseEvent OnMouseClickOutsideControl(btn)
-					End If
-
-				End If
+				AvisarSiFuera(New System.Drawing.Point(lParamStruct.pt.x, lParamStruct.pt.y), wParam.ToInt32())
 			End If
 
 			' result value (If the hook was successfully handled)
@@ -273,6 +234,69 @@ Public Class ClickOutsideControl
 
 		' If an exception was swallowed above, result is still 0.
 		Return result
+	End Function
+
+	''' <summary>
+	''' Raises the event for a button press at ptPantalla (screen coordinates) outside the watched
+	''' area, or inside the ExcludeArea band.
+	''' </summary>
+	Private Sub AvisarSiFuera(ByVal ptPantalla As System.Drawing.Point, ByVal iMensaje As Integer)
+		Dim btn As MouseButtons = MouseButtons.None
+		Dim pt As New System.Drawing.Point(0, 0)
+		Dim bEncontrado As Boolean = False
+
+		'Has the Mouse been clicked inside allowable area of our control?
+		If _excludeArea <> Rectangle.Empty Then
+			' A click strictly inside this band also sets bEncontrado and raises the
+			' event. The band runs from ExcludeArea.X to the watched width
+			' horizontally and from ExcludeArea.Y to Y+Height vertically. Example:
+			' target origin at screen (100,200), size 300x150, ExcludeArea
+			' (10,20,50,30) gives x between 110 and 400, y between 220 and 250, edges
+			' not included.
+			If ptPantalla.X > _ctrlTarget.PointToScreen(pt).X + _excludeArea.X And ptPantalla.X < _ctrlTarget.PointToScreen(pt).X + _tamano.Width And ptPantalla.Y > _ctrlTarget.PointToScreen(pt).Y + _excludeArea.Y And ptPantalla.Y < (_ctrlTarget.PointToScreen(pt).Y + _excludeArea.Y + _excludeArea.Height) Then
+				bEncontrado = True
+			End If
+		End If
+
+		' PointToScreen of (0,0) is recomputed on each event, so moving the target is
+		' tracked. Edges count as inside: with origin (100,200) and size 300x150,
+		' x=400 is inside and x=401 is outside.
+		If ptPantalla.X < _ctrlTarget.PointToScreen(pt).X Or ptPantalla.X > _ctrlTarget.PointToScreen(pt).X + _tamano.Width Or ptPantalla.Y < _ctrlTarget.PointToScreen(pt).Y Or ptPantalla.Y > _ctrlTarget.PointToScreen(pt).Y + _tamano.Height Then
+			bEncontrado = True
+		End If
+
+		If bEncontrado Then
+			Select Case iMensaje
+				Case WM_LBUTTONDOWN
+					' Button was the left mouse button.
+					btn = MouseButtons.Left
+				Case WM_RBUTTONDOWN
+					' Button was the right mouse button.
+					btn = MouseButtons.Right
+				Case WM_MBUTTONDOWN
+					' Button was the middle mouse button.
+					btn = MouseButtons.Middle
+				Case Else
+
+
+			End Select
+
+			' btn stays None for any other message, so nothing is raised.
+			If btn <> MouseButtons.None Then
+				RaiseEvent OnMouseClickOutsideControl(btn)
+			End If
+
+		End If
+	End Sub
+
+	''' <summary>
+	''' Where the hook can't be installed (under Mono there is no User32), the application's own
+	''' button presses are watched here instead, before any window or open drop-down gets them.
+	''' The message goes on as usual.
+	''' </summary>
+	Private Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+		AvisarSiFuera(Control.MousePosition, m.Msg)
+		Return False
 	End Function
 
 End Class
