@@ -11,9 +11,10 @@ Partial Class GTRibbonQuickAccessMenuDropDownList
             End If
         Finally
             MyBase.Dispose(disposing)
-            ' The popup goes with its owner, and with it a host still holding the list (left open),
-            ' so neither is disposed later by the finalizer, off the UI thread.
-            If disposing Then _popUp.Dispose()
+            ' The list goes with its owner also when it is still in the popup (left open), so the
+            ' popup's host does not dispose it later from the finalizer, off the UI thread. The popup
+            ' itself is not disposed: Mono may still hold it as the strip that has the keyboard.
+            If disposing Then lbComboBoxItems.Dispose()
         End Try
     End Sub
 
