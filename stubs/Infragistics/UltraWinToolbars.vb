@@ -98,18 +98,27 @@ Namespace Infragistics.Win.UltraWinToolbars
     ''' <summary>Settings of one instance of a tool on a toolbar.</summary>
     Public Class InstanceProps
         Friend Herramienta As ToolBase
-        Friend AnchoPintado As Integer
         Public Property IsFirstInGroup As Boolean
         Public Property AppearancesSmall As New ToolAppearances()
 
-        Public Property Width As Integer
+        ''' <summary>
+        ''' The width of the button the manager builds for the tool as it is now (caption, image and
+        ''' display style, in the toolbars' font), so a new caption or image counts at once, not
+        ''' only once the toolbars are rebuilt.
+        ''' </summary>
+        Public ReadOnly Property Width As Integer
             Get
-                If AnchoPintado > 0 Then Return AnchoPintado
-                Return TextRenderer.MeasureText(If(Herramienta.SharedProps.Caption, String.Empty), SystemFonts.MenuFont).Width + 16
+                Dim m As UltraToolbarsManager = Herramienta.Manager
+                If m Is Nothing Then Return TextRenderer.MeasureText(If(Herramienta.SharedProps.Caption, String.Empty), SystemFonts.MenuFont).Width + 16
+                Dim it As ToolStripItem = m.Boton(Herramienta, New ToolStripButton())
+                If it Is Nothing Then Return 0
+                ' Measured laid out on a strip like the toolbars' own; only then does the image count.
+                Dim barra As New ToolStrip()
+                If m.Areas.Count > 0 Then barra.Font = m.Areas(0).Barra.Font
+                barra.Items.Add(it)
+                barra.PerformLayout()
+                Return it.GetPreferredSize(Size.Empty).Width
             End Get
-            Set(value As Integer)
-                AnchoPintado = value
-            End Set
         End Property
     End Class
 
@@ -153,7 +162,6 @@ Namespace Infragistics.Win.UltraWinToolbars
         Protected Sub New(key As String)
             Me.Key = key
             _shared.Herramienta = Me
-            _shared.Caption = key
             InstanceProps = New InstanceProps() With {.Herramienta = Me}
         End Sub
 
@@ -656,21 +664,19 @@ Namespace Infragistics.Win.UltraWinToolbars
                 area.Barra.Items.AddRange(items.ToArray())
                 area.Barra.Visible = items.Count > 0
                 area.Barra.ResumeLayout()
+                ' Laid out once more: Mono counts an item's image only from its second layout on.
+                area.Barra.PerformLayout()
                 Dim pref As Size = area.Barra.PreferredSize
                 If area.Dock = DockStyle.Top OrElse area.Dock = DockStyle.Bottom Then
                     area.Height = If(items.Count > 0, pref.Height, 0)
                 Else
                     area.Width = If(items.Count > 0, pref.Width, 0)
                 End If
-                For Each it As ToolStripItem In items
-                    Dim t As ToolBase = TryCast(it.Tag, ToolBase)
-                    If t IsNot Nothing Then t.InstanceProps.AnchoPintado = it.Width
-                Next
             Next
         End Sub
 
         ''' <summary>The item that shows a tool, or Nothing when the tool is hidden.</summary>
-        Private Function Boton(t As ToolBase, it As ToolStripItem) As ToolStripItem
+        Friend Function Boton(t As ToolBase, it As ToolStripItem) As ToolStripItem
             Dim sp As SharedProps = t.SharedProps
             If Not sp.Visible Then Return Nothing
             Dim cc As ControlContainerTool = TryCast(t, ControlContainerTool)
