@@ -30,9 +30,10 @@ Public Class MimeNixPruebas
     End Function
 
     ''' <summary>
-    ''' A left click in the middle of the control, then the events are let through.
+    ''' A left click in the middle of the control, then the events are let through (or, with
+    ''' bEsperar False, left to the message loop that is running).
     ''' </summary>
-    Private Shared Sub Clic(ByVal ctrl As Control)
+    Private Shared Sub Clic(ByVal ctrl As Control, Optional ByVal bEsperar As Boolean = True)
         Dim pt As Point = ctrl.PointToScreen(New Point(ctrl.Width \ 2, ctrl.Height \ 2))
         Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
         Assert.NotEqual(IntPtr.Zero, display)
@@ -41,7 +42,7 @@ Public Class MimeNixPruebas
         XTestFakeButtonEvent(display, 1, 0, UIntPtr.Zero)
         XFlush(display)
         XCloseDisplay(display)
-        Esperar(300)
+        If bEsperar Then Esperar(300)
     End Sub
 
     Private Shared Sub Esperar(ByVal intMs As Integer)
@@ -136,6 +137,44 @@ Public Class MimeNixPruebas
             Assert.Equal(New String() {"Banco", "Cliente"}, combo.CheckedItems.Select(Function(i) i.NombreItem).ToArray())
             Assert.Equal("[Banco], [Cliente]", combo.Controls.OfType(Of GTHighlightLabel)().First().Text)
             Assert.Equal(New Integer() {1, 3}, lsAvisados.ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GTComboBoxCheck_SeCierraConUnClicFuera()
+        Dim bAbierto As Boolean = False
+        Dim intPaso As Integer = 0
+
+        Using frm As Form = NuevoFormulario()
+            Dim combo As New GTComboBoxCheck()
+            combo.Location = New Point(10, 10)
+            combo.Width = 250
+            frm.Controls.Add(combo)
+            Dim otro As New Button()
+            otro.SetBounds(10, 250, 100, 30)
+            frm.Controls.Add(otro)
+            combo.BeginUpdate()
+            combo.AgregarItem(-1, "Banco", 1, False)
+            combo.EndUpdate()
+            Dim lista As GTListBoxCheck = combo.Controls.OfType(Of GTListBoxCheck)().First()
+            Dim boton As GTBoton = combo.Controls.OfType(Of GTBoton)().First()
+
+            ' The user opens the list and clicks elsewhere on the form; the click goes through the
+            ' form's own message loop, as in the program.
+            Using tmr As New Timer() With {.Interval = 400}
+                AddHandler tmr.Tick, Sub()
+                                         intPaso += 1
+                                         If intPaso = 1 Then Clic(boton)
+                                         If intPaso = 2 Then bAbierto = combo.EsDroppedDown : Clic(otro, False)
+                                         If intPaso = 3 Then frm.Close()
+                                     End Sub
+                tmr.Start()
+                frm.ShowDialog()
+            End Using
+
+            Assert.True(bAbierto)
+            Assert.False(combo.EsDroppedDown)
+            Assert.Same(combo, lista.Parent)
         End Using
     End Sub
 
