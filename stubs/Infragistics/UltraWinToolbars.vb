@@ -109,15 +109,19 @@ Namespace Infragistics.Win.UltraWinToolbars
         Public ReadOnly Property Width As Integer
             Get
                 Dim m As UltraToolbarsManager = Herramienta.Manager
-                If m Is Nothing Then Return TextRenderer.MeasureText(If(Herramienta.SharedProps.Caption, String.Empty), SystemFonts.MenuFont).Width + 16
+                ' A control container keeps the caption's measure: its control must not move onto (and
+                ' be disposed with) the spare strip below.
+                If m Is Nothing OrElse TypeOf Herramienta Is ControlContainerTool Then Return TextRenderer.MeasureText(If(Herramienta.SharedProps.Caption, String.Empty), SystemFonts.MenuFont).Width + 16
                 Dim it As ToolStripItem = m.Boton(Herramienta, New ToolStripButton())
                 If it Is Nothing Then Return 0
                 ' Measured laid out on a strip like the toolbars' own; only then does the image count.
-                Dim barra As New ToolStrip()
-                If m.Areas.Count > 0 Then barra.Font = m.Areas(0).Barra.Font
-                barra.Items.Add(it)
-                barra.PerformLayout()
-                Return it.GetPreferredSize(Size.Empty).Width
+                ' The strip and its button are disposed here, on the UI thread, not left to the finalizer.
+                Using barra As New ToolStrip()
+                    If m.Areas.Count > 0 Then barra.Font = m.Areas(0).Barra.Font
+                    barra.Items.Add(it)
+                    barra.PerformLayout()
+                    Return it.GetPreferredSize(Size.Empty).Width
+                End Using
             End Get
         End Property
     End Class
