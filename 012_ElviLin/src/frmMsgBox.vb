@@ -222,16 +222,16 @@ Public Class frmMsgBox
             ColorYFuenteSchemaAntes.AnchoFondoPantallasBasicoCapaInterna + _
             ColorYFuenteSchemaAntes.AnchoFondoPantallasBasicoCapaExternaBorde
 
-        ' Turning AutoSize off and on again makes the new MaximumSize width apply, so long text
-        ' wraps and the label grows down instead of out. A height of 0 leaves the height
-        ' unbounded.
+        ' The label takes the size of its text wrapped at the MaximumSize width, so long text
+        ' grows down instead of out (AutoSize alone keeps it on one line under Mono). A height
+        ' of 0 leaves the height unbounded.
         lblMessage.AutoSize = False
         If _msgBoxBotones = enMsgBoxBotones.SiATodoSiNoNoATodoCancelar Then
             lblMessage.MaximumSize = New Size(550, 0)
         Else
             lblMessage.MaximumSize = New Size(400, 0)
         End If
-        lblMessage.AutoSize = True
+        lblMessage.Size = TextRenderer.MeasureText(_strMessage, lblMessage.Font, lblMessage.MaximumSize, TextFormatFlags.WordBreak)
 
 
         'redimencionar la forma

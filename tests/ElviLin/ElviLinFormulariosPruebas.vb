@@ -586,4 +586,21 @@ Public Class ElviLinFormulariosPruebas
         Assert.DoesNotContain("Banco", lsBancos)
     End Sub
 
+    ''' <summary>
+    ''' Un mensaje largo (27605) se lee entero: la etiqueta lo parte en lineas dentro de su ancho
+    ''' maximo (400) y el mensaje crece hacia abajo.
+    ''' </summary>
+    <Fact>
+    Public Sub MsgBox_TextoLargo_SeLeeEnVariasLineas()
+        Using frmCorto As New ElviLin.frmMsgBox("Conceptos", "No.", ElviLin.frmMsgBox.enMsgBoxTipo.Pregunta, ElviLin.frmMsgBox.enMsgBoxBotones.SiNo),
+              frmLargo As New ElviLin.frmMsgBox("Conceptos", SoporteDeIdiomas.TomarTexto(27605), ElviLin.frmMsgBox.enMsgBoxTipo.Pregunta, ElviLin.frmMsgBox.enMsgBoxBotones.SiNo)
+            Dim lblCorto As Label = Campo(Of Label)(frmCorto, "lblMessage")
+            Dim lblLargo As Label = Campo(Of Label)(frmLargo, "lblMessage")
+
+            Assert.InRange(lblLargo.Width, 300, 400)
+            Assert.True(lblLargo.Height >= 2 * lblCorto.Height, "alto " & lblLargo.Height & " (una linea " & lblCorto.Height & ")")
+            Assert.Equal(lblLargo.Height - lblCorto.Height, frmLargo.Height - frmCorto.Height)
+        End Using
+    End Sub
+
 End Class
