@@ -661,7 +661,9 @@ Public Class GTComboBoxCheck
             ptUbicacion.Y += _iHeightFixed
 
             ' The list is taken out of this control's Controls before the popup gets it. Closing
-            ' adds it back, so it always has exactly one owner at a time.
+            ' adds it back, so it always has exactly one owner at a time. It keeps this control's
+            ' font, not the popup's, so its names fit its rows.
+            clbComboBoxItems.Font = Me.Font
             Me.Controls.Remove(clbComboBoxItems)
             _popUp.PopupShow(clbComboBoxItems, Me.Parent, ptUbicacion)
 
