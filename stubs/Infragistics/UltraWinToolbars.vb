@@ -643,7 +643,10 @@ Namespace Infragistics.Win.UltraWinToolbars
             _pendiente = False
             For Each area As UltraToolbarsDockArea In Areas
                 Dim items As New List(Of ToolStripItem)
-                If area.DockedPosition = DockedPosition.Top AndAlso Ribbon.Visible Then
+                ' An edge of a container shows the toolbars once, in the last dock area given for it;
+                ' an earlier one of that edge (a designer may hand several) stays empty.
+                Dim propia As Boolean = area Is Areas.FindLast(Function(a) a.Parent Is area.Parent AndAlso a.DockedPosition = area.DockedPosition)
+                If propia AndAlso area.DockedPosition = DockedPosition.Top AndAlso Ribbon.Visible Then
                     Dim menu As New ToolStripDropDownButton(If(Ribbon.ApplicationMenuButtonImage Is Nothing, "Menu", String.Empty), Ribbon.ApplicationMenuButtonImage)
                     For Each t As ToolBase In Ribbon.ApplicationMenu.ToolAreaLeft.Tools.Cast(Of ToolBase)().Concat(Ribbon.ApplicationMenu.ToolAreaRight.Tools.Cast(Of ToolBase)())
                         Dim it As ToolStripItem = Boton(t, New ToolStripMenuItem())
@@ -656,7 +659,7 @@ Namespace Infragistics.Win.UltraWinToolbars
                     Next
                 End If
                 For Each tb As UltraToolbar In Toolbars
-                    If tb.DockedPosition <> area.DockedPosition OrElse Not tb.Visible Then Continue For
+                    If Not propia OrElse tb.DockedPosition <> area.DockedPosition OrElse Not tb.Visible Then Continue For
                     For Each t As ToolBase In tb.Tools
                         If t.InstanceProps.IsFirstInGroup AndAlso items.Count > 0 Then items.Add(New ToolStripSeparator())
                         Dim it As ToolStripItem = Boton(t, New ToolStripButton())
@@ -694,7 +697,8 @@ Namespace Infragistics.Win.UltraWinToolbars
             it.Enabled = sp.Enabled
             it.Tag = t
             Dim estilo As ToolDisplayStyle = If(sp.DisplayStyle <> ToolDisplayStyle.DefaultForToolType, sp.DisplayStyle, ToolbarSettings.ToolDisplayStyle)
-            If estilo = ToolDisplayStyle.ImageOnlyOnToolbars AndAlso it.Image IsNot Nothing AndAlso TypeOf it Is ToolStripButton Then
+            ' A button's own style (DefaultForToolType) is image only on a toolbar, image and text on a menu.
+            If (estilo = ToolDisplayStyle.ImageOnlyOnToolbars OrElse estilo = ToolDisplayStyle.DefaultForToolType) AndAlso it.Image IsNot Nothing AndAlso TypeOf it Is ToolStripButton Then
                 it.DisplayStyle = ToolStripItemDisplayStyle.Image
             ElseIf estilo = ToolDisplayStyle.TextOnlyAlways OrElse it.Image Is Nothing Then
                 it.DisplayStyle = ToolStripItemDisplayStyle.Text
