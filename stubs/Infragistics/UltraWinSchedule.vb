@@ -516,11 +516,16 @@ Namespace Infragistics.Win.UltraWinSchedule
             Return l
         End Function
 
+        ''' <summary>
+        ''' Bold when the day's own look says so; where the day's look leaves bold unset (or the day
+        ''' has none), the look of its weekday decides.
+        ''' </summary>
         Friend Function EsNegrita(fecha As Date) As Boolean
             Dim l As DayLook = GetDayLook(fecha, False)
-            If l Is Nothing Then Return False
-            Return (l.Appearance IsNot Nothing AndAlso l.Appearance.FontData.Bold = DefaultableBoolean.True) OrElse
-                   (l.HeaderAppearance IsNot Nothing AndAlso l.HeaderAppearance.FontData.Bold = DefaultableBoolean.True)
+            Dim negrita As DefaultableBoolean = If(l Is Nothing, DefaultableBoolean.Default, l.Appearance.FontData.Bold)
+            If negrita = DefaultableBoolean.Default Then negrita = DaysOfWeekLook(CType(fecha.DayOfWeek, DayOfWeekEnum)).Appearance.FontData.Bold
+            Return negrita = DefaultableBoolean.True OrElse
+                   (l IsNot Nothing AndAlso l.HeaderAppearance.FontData.Bold = DefaultableBoolean.True)
         End Function
     End Class
 #End Region
