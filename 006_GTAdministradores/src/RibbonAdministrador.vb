@@ -264,6 +264,7 @@ Partial Public Class RibbonAdministrador
         ' Text, language and profile events refresh the captions, the counter and the alarms.
         Select Case cds
             Case enCDS.Idiomas_cargados, _
+                 enCDS.ActEmpresa, enCDS.DiaNuevo, _
                  enCDS.ArranqueFCParaColorState_Completo, _
                  enCDS.ApuntesCambiados, _
                  enCDS.ArranqueFCParaColorStateAEFin_Completo, _

@@ -120,4 +120,72 @@ Public Class GTAdministradoresPruebas
         Assert.Equal(Date.Today, SoporteEmpresas.ObtenerEmpresa(SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa).TiempoUltimoControlPeriodoEmpresa.Date)
     End Sub
 
+    ''' <summary>
+    ''' The ribbon as frmAplicacion builds it: the administrator over a toolbars manager holding the
+    ''' ribbon's menu tools (its MENURIBBON_* keys).
+    ''' </summary>
+    Private Shared Function RibbonNuevo(ByVal utmRibbon As UltraToolbarsManager) As RibbonAdministrador
+        For Each campo As FieldInfo In GetType(RibbonAdministrador).GetFields(BindingFlags.NonPublic Or BindingFlags.Static)
+            If campo.IsLiteral AndAlso campo.Name.StartsWith("MENURIBBON_") Then utmRibbon.Tools.Add(New ButtonTool(CStr(campo.GetValue(Nothing))))
+        Next
+        Return New RibbonAdministrador(utmRibbon)
+    End Function
+
+    ''' <summary>The caption of the ribbon's notifications counter.</summary>
+    Private Shared Function Notificaciones(ByVal utmRibbon As UltraToolbarsManager) As String
+        Return CType(CType(utmRibbon.Tools("ccNotificacione"), ControlContainerTool).Control, MimeNix.GTRibbonQuickAccessMenuButton).ButtonText
+    End Function
+
+    ''' <summary>
+    ''' Job S9: Alfa has two entries due today, Beta one. The user changes from Alfa to Beta and
+    ''' frmAplicacion sends ActEmpresa: the ribbon counts Beta's notifications.
+    ''' </summary>
+    <Fact>
+    Public Sub Ribbon_CambioDeEmpresa_MuestraLasNotificacionesDeLaNuevaEmpresa()
+        Dim objAlfa As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Alfa", 1)
+        Dim objBeta As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Beta", 1)
+        Dim objBancoAlfa As EntidadEntity = EntidadAgregar(objAlfa, enDBEntidadTipo.Banco, "Banco Alfa", 0)
+        ApunteAgregar(objAlfa.Idempresa, enDBApunteTipo.Cobro, objBancoAlfa.Identidad, 100)
+        ApunteAgregar(objAlfa.Idempresa, enDBApunteTipo.Cobro, objBancoAlfa.Identidad, 100)
+        ApunteAgregar(objBeta.Idempresa, enDBApunteTipo.Cobro, EntidadAgregar(objBeta, enDBEntidadTipo.Banco, "Banco Beta", 0).Identidad, 50)
+        PlugInsVentana.Sesion(New UsuarioEntity(1), objAlfa)
+
+        Using utmRibbon As New UltraToolbarsManager()
+            Dim ribbon As RibbonAdministrador = RibbonNuevo(utmRibbon)
+            ribbon._CDS(enCDS.ActUsuarioConectado, Nothing)
+            Assert.Equal(MitaVo.SoporteDeIdiomas.TomarTextoConArgs(5500, New String() {"2"}), Notificaciones(utmRibbon))
+
+            ' frmAplicacion.FormClosedRibbonCambiarEmpresa: the new company, then its message.
+            SistemaPreferencias.EmpresaSeleccionada.LlevarEmpresa(SoporteEmpresas.ObtenerEmpresa(objBeta.Idempresa))
+            ribbon._CDS(enCDS.ActEmpresa, Nothing)
+            ribbon.MataMe()
+
+            Assert.Equal(MitaVo.SoporteDeIdiomas.TomarTextoConArgs(5501, New String() {"1"}), Notificaciones(utmRibbon))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Job B1: after midnight an entry that was not due yesterday is due today (here one added after
+    ''' the ribbon last counted). The timer sends DiaNuevo: the ribbon counts it.
+    ''' </summary>
+    <Fact>
+    Public Sub Ribbon_DiaNuevo_CuentaLasNotificacionesDelDia()
+        Dim objAlfa As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Alfa", 1)
+        Dim objBanco As EntidadEntity = EntidadAgregar(objAlfa, enDBEntidadTipo.Banco, "Banco Alfa", 0)
+        ApunteAgregar(objAlfa.Idempresa, enDBApunteTipo.Cobro, objBanco.Identidad, 100)
+        PlugInsVentana.Sesion(New UsuarioEntity(1), objAlfa)
+
+        Using utmRibbon As New UltraToolbarsManager()
+            Dim ribbon As RibbonAdministrador = RibbonNuevo(utmRibbon)
+            ribbon._CDS(enCDS.ActUsuarioConectado, Nothing)
+            Assert.Equal(MitaVo.SoporteDeIdiomas.TomarTextoConArgs(5501, New String() {"1"}), Notificaciones(utmRibbon))
+
+            ApunteAgregar(objAlfa.Idempresa, enDBApunteTipo.Pago, objBanco.Identidad, 30)
+            ribbon._CDS(enCDS.DiaNuevo, Nothing)
+            ribbon.MataMe()
+
+            Assert.Equal(MitaVo.SoporteDeIdiomas.TomarTextoConArgs(5500, New String() {"2"}), Notificaciones(utmRibbon))
+        End Using
+    End Sub
+
 End Class
