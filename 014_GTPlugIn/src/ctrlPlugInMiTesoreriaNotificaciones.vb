@@ -159,6 +159,7 @@ Public Class ctrlPlugInMiTesoreriaNotificaciones
 
         Call MyBase.AgregarCDS(enCDS.ModNotificaciones, New CDSEscribo(AddressOf Me._CDS_ModNotificaciones_ModEntidades_ModConceptos))
         Call MyBase.AgregarCDS(enCDS.ModEntidades, New CDSEscribo(AddressOf Me._CDS_ModNotificaciones_ModEntidades_ModConceptos))
+        Call MyBase.AgregarCDS(enCDS.ModApuntes, New CDSEscribo(AddressOf Me._CDS_ModNotificaciones_ModEntidades_ModConceptos))
 
     End Sub
 

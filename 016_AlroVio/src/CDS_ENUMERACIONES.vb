@@ -265,7 +265,7 @@ Public Enum enCDS
     ModPlanes = ModApuntes
     Apunte = ModNotificaciones
     NotificacionesActualizar = ModNotificaciones
-    MiTesoreriaNotificacionesCambia = ModNotificaciones
+    MiTesoreriaNotificacionesCambia = ModApuntes
     PERIODOS_Actualizado = ModPeriodos
     cdsActFechaPeriodo = ModPeriodos
     PeriodosLlevados = ModPeriodos

@@ -27,6 +27,38 @@ Public Class MiTesoreriaPruebas
     End Sub
 
     ''' <summary>
+    ''' Un plan como lo guarda frmPlanificacionAgregarEditarVisualizar: un cobro de 100 en el banco, con
+    ''' su unico apunte pendiente hoy (una notificacion).
+    ''' </summary>
+    Private Shared Sub PlanAgregar(ByVal objEmpresa As EmpresaEntity, ByVal objBanco As EntidadEntity)
+        Dim objPlan As New PlanEntity()
+        Dim objApunte As New ApunteEntity()
+
+        objPlan.IdapunteTipo = enDBApunteTipo.Cobro
+        objPlan.IdplanFrecuenciaTipo = enDBPlanFrecuenciaTipo.Mensual
+        objPlan.IdentidadDestino = objBanco.Identidad
+        objPlan.ConceptoPlan = "Alquiler"
+        objPlan.NroApuntesPlan = 1
+        objPlan.FechaInicialPlan = Today
+        objPlan.FechaUltimoPlan = Today
+        objPlan.PeriodicosIndefinidosPlan = False
+        objPlan.SaldoDefaultPlan = 100
+        objPlan.FacturaApuntePlan = String.Empty
+        objPlan.PorcentajePlan = 0
+        objPlan.NotasPlan = String.Empty
+        objApunte.IdapunteTipo = enDBApunteTipo.Cobro
+        objApunte.IdapunteEstatus = enDBApunteEstatus.Pendiente
+        objApunte.IdentidadDestino = objBanco.Identidad
+        objApunte.ConceptoApunte = "Alquiler"
+        objApunte.SaldoApunte = 100
+        objApunte.FacturaApunte = String.Empty
+        objApunte.FechaApunte = Today
+        objApunte.NotasApunte = String.Empty
+        objApunte.NroVezPlanApunte = 1
+        SoportePlanificaciones.AgregarPlan(objPlan, New Dictionary(Of Integer, ApunteEntity) From {{1, objApunte}}, New Dictionary(Of Integer, ApunteCambiar), objEmpresa.Idempresa)
+    End Sub
+
+    ''' <summary>
     ''' Trabajo M16: el usuario entra con una empresa seleccionada y pulsa Clientes; la lista muestra
     ''' los clientes de esa empresa (y no los de otra), con su nombre y codigo.
     ''' </summary>
@@ -53,6 +85,58 @@ Public Class MiTesoreriaPruebas
             Assert.Equal({"Ana Perez", "Juan Gomez"}, filas.Select(Function(r) CType(r.Tag, ClienteEntity).NombreCliente).OrderBy(Function(s) s))
             Assert.Equal({"Ana Perez", "Juan Gomez"}, filas.Select(Function(r) CStr(r.Cells("colNombre").Value)).OrderBy(Function(s) s))
             Assert.Equal("C2", CStr(filas.Single(Function(r) CStr(r.Cells("colNombre").Value) = "Juan Gomez").Cells("ColCodigo").Value))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Trabajo M13: con Notificaciones abierto, el usuario guarda un plan cuyo apunte vence hoy y
+    ''' Planificaciones envia ModPlanes: la lista muestra el apunte del plan al momento.
+    ''' </summary>
+    <Fact>
+    Public Sub Notificaciones_PlanGuardado_ListaSuApunte()
+        Dim objAlfa As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Alfa", 1)
+        Dim objBanco As EntidadEntity = EntidadAgregar(objAlfa, enDBEntidadTipo.Banco, "Banco 1", 0)
+        ApunteAgregar(objAlfa.Idempresa, enDBApunteTipo.Pago, objBanco.Identidad, 30)
+        PlugInsVentana.Sesion(New UsuarioEntity(1), objAlfa)
+
+        Using frm As New PlugInsVentana()
+            frm.Show()
+            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
+            frm.Pulsar("mnuMiTesoreriaNotificaciones")
+            Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdNotificaciones")
+            Assert.Equal(1, grid.Rows.Count)
+
+            PlanAgregar(objAlfa, objBanco)
+            frm.Administrador._CDS(Nothing, enCDS.ModPlanes, Nothing, False)
+
+            Assert.Contains("Alquiler", grid.Rows.Cast(Of UltraGridRow).Select(Function(r) CType(r.Tag, ApunteEntity).ConceptoApunte))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Trabajo M14: con Periodos abierto, el usuario guarda un plan cuyo apunte vence hoy y
+    ''' Planificaciones envia ModPlanes; el doble clic en el periodo de hoy abre sus notificaciones.
+    ''' </summary>
+    <Fact>
+    Public Sub Periodos_PlanGuardado_DobleClicAbreLasNotificacionesDelPeriodo()
+        Dim objAlfa As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Alfa", 1)
+        Dim objBanco As EntidadEntity = EntidadAgregar(objAlfa, enDBEntidadTipo.Banco, "Banco 1", 0)
+        PlugInsVentana.Sesion(New UsuarioEntity(1), objAlfa)
+
+        Using frm As New PlugInsVentana()
+            frm.Show()
+            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
+            frm.Pulsar("mnuMiTesoreriaPeriodos")
+            Dim plugIn As Control = frm.Panel.Controls(0)
+            Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdPeriodos")
+
+            PlanAgregar(objAlfa, objBanco)
+            frm.Administrador._CDS(Nothing, enCDS.ModPlanes, Nothing, False)
+            grid.ActiveRow = grid.Rows.Cast(Of UltraGridRow).Single(Function(r) CDate(r.Tag) <= Today AndAlso Today <= CDate(r.Cells("colFechaUltimo").Tag))
+            plugIn.GetType().GetMethod("_gridDoubleClickRow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(plugIn, New Object() {grid, Nothing})
+            Application.DoEvents()
+
+            Assert.IsType(Of GTPlugIn.ctrlPlugInMiTesoreriaNotificaciones)(frm.Panel.Controls(0))
         End Using
     End Sub
 
