@@ -897,6 +897,9 @@ Public Class ctrlPlugInConfiguracionEmpresas
 
         End If
 
+        ' The account list (option 2) saves its accounts at once, whatever the form returns.
+        _CDSEnviar(enCDS.CuentasActualizar, Nothing, False)
+
     End Sub
     Private Sub FormClosedEliminarEmpresa()
 

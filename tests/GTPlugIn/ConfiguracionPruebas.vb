@@ -135,6 +135,32 @@ Public Class ConfiguracionPruebas
     End Sub
 
     ''' <summary>
+    ''' Trabajo C6: el usuario edita la empresa en Empresas, en su lista de entidades (opcion 2) agrega
+    ''' un banco, que se guarda al momento, y cierra la empresa sin otros cambios: Bancos y cajas
+    ''' muestra el banco nuevo.
+    ''' </summary>
+    <Fact>
+    Public Sub Entidades_BancoAgregadoDesdeLaEmpresa_SaleEnLaLista()
+        Dim objEmpresa As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Alfa", 1)
+        EntidadAgregar(objEmpresa, enDBEntidadTipo.Banco, "Banco 1", 100)
+        PlugInsVentana.Sesion(New UsuarioEntity(1), objEmpresa)
+
+        Using frm As New PlugInsVentana()
+            frm.Show()
+            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
+            frm.Pulsar("mnuConfiguracionEmpresas")
+            CType(frm.Panel.Controls(0), GTPlugIn.ctrlPlugInBase).ManejarHerramientaActivada("btnEmpresasEditar")
+            Dim frmEmpresa As ElviLin.frmEmpresaAgregarEditarVisualizar = Application.OpenForms.OfType(Of ElviLin.frmEmpresaAgregarEditarVisualizar)().Single()
+            EntidadAgregar(objEmpresa, enDBEntidadTipo.Banco, "Banco 2", 0)
+            frmEmpresa.Close()
+            Application.DoEvents()
+            frm.Pulsar("mnuConfiguracionEntidades")
+
+            Assert.Contains("Banco 2", frm.Buscar(Of UltraGrid)("grdBancos").Rows.Cast(Of UltraGridRow).Select(Function(r) CType(r.Tag, EntidadEntity).NombreEntidad))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Trabajo C16: en Alarmas el usuario elige una alarma, pulsa Eliminar y contesta Si: la alarma
     ''' sale de la lista y del catalogo.
     ''' </summary>
