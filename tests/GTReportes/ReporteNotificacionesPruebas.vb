@@ -48,4 +48,22 @@ Public Class ReporteNotificacionesPruebas
         Assert.Contains(String.Join("|", {M(575), M(-160.5), M(500 + 75 - 120.5), M(-40), M(575 - 160.5)}), lsFilas)
     End Sub
 
+    ''' <summary>
+    ''' Job R9: the report names a pending entry's status (1) as the entry screens and grids name it,
+    ''' by the status's own text (ApunteEstatus.IDIdiomaApunteEstatus).
+    ''' </summary>
+    <Fact>
+    Public Sub ReporteNotificaciones_ApuntePendiente_LlevaElNombreDeSuEstado()
+        Dim objEmpresa As EmpresaEntity = EmpresaConApuntes()
+        Dim dtPeriodo As Date = SistemaPreferencias.EmpresaSeleccionada.FechaPrimerDiaPeriodoEnCurso
+        Dim lsPeriodos As New List(Of SimpleItemCheckList) From {New SimpleItemCheckList(-1, PeriodoInfo.ObtenerPeriodoPresentacionCorto(dtPeriodo, True), 1, True, dtPeriodo)}
+        Dim strNombre As String = String.Empty
+        Dim dtFecha As Date
+
+        Dim rsSlot As PerpetuumSoft.Reporting.Components.ReportSlot = ReporteNotificaciones.CrearReporteNotificaciones(lsPeriodos, strNombre, dtFecha, True, False)
+
+        Dim strPendiente As String = MitaVo.SoporteDeIdiomas.TomarTexto(New ApunteEstatusEntity(enDBApunteEstatus.Pendiente).IdidiomaApunteEstatus)
+        Assert.Contains(strPendiente, FilasExportadas(rsSlot).Single(Function(f) f.Contains("Varios: " & enDBApunteTipo.Cobro.ToString)))
+    End Sub
+
 End Class
