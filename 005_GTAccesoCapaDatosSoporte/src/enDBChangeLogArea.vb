@@ -32,11 +32,11 @@ Public Enum enDBChangeLogArea
    Planificaciones = Planificacion
    Plan = Planificacion
    Tarea = Planificacion
-   cuentaEnCursoAcumulado = Planificacion
+   cuentaEnCursoSimple = Planificacion
    FlujoProyecto = Planificacion
    DiaNoLaborableMaster = DiasNoLaborables
    ConceptoDNL = DiasNoLaborables
-   cuentaEnCursoSimple = DiasNoLaborables
+   cuentaEnCursoAcumulado = DiasNoLaborables
    FlujoCategoria = DiasNoLaborables
    Cliente = Clientes
    Cliente_Proveedor = Clientes

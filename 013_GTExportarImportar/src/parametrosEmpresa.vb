@@ -5,15 +5,15 @@
 ''' </summary>
 <System.Flags()> _
 Public Enum parametrosEmpresa
-    UsaApunte = 4096
+    UsaApunte = 256
     ''' <summary>
     ''' Clientes y proveedores comparten el mismo bit.
     ''' </summary>
-    UsaCliente = 8192
-    UsaPlanificacion = 16384
+    UsaCliente = 2048
+    UsaPlanificacion = 512
     ''' <summary>
     ''' Campos de usuario de clientes, proveedores, bancos y cajas.
     ''' </summary>
-    UsaClienteCampos = 32768
-    UsaDiaNoLaborable = 65536
+    UsaClienteCampos = 4096
+    UsaDiaNoLaborable = 1024
 End Enum

@@ -22,10 +22,10 @@ Public Class EmpresaSeleccionada
 #Region " Variables "
 
     ''' <summary>
-    ''' Bits de EmpresaEntity.ParametrizacionEmpresa, en el orden en que la pantalla de la empresa
-    ''' lista las opciones (textos 32603 a 32618). El 1 (sábado no laborable) lo confirma esa
-    ''' pantalla; el orden de los demás se dedujo de sus nombres y de los que una empresa nueva trae
-    ''' marcados (32, 64, 256, 512, 4096, 8192, 16384).
+    ''' Bits de EmpresaEntity.ParametrizacionEmpresa, los de la pantalla de la empresa (textos 32603 a
+    ''' 32618). Los de logs son los que esa pantalla y el paso 1.0.6 a 1.0.7 de ManejarBBDD borran por
+    ''' área (256 apuntes, 512 planes, 1024 días no laborables, 2048 clientes y proveedores, 4096 sus
+    ''' campos de usuario, 8192 elementos eliminados); las otras tres opciones van en los que quedan.
     ''' </summary>
     Private Enum enParametro
         SabadoEsDiaNoLaboral = 1
@@ -35,15 +35,15 @@ Public Class EmpresaSeleccionada
         ConceptoPermiteLibreTexto = 16
         ClienteYProveedorObligatorioParaApuntes = 32
         FacturaObligatoriaParaApuntes = 64
-        FacturaUnicoParaApuntes = 256
-        CodigoObligatorioParaClientesYProveedores = 512
-        NIFObligatorioParaClientesYProveedores = 1024
-        LogsMantenerLogParaItemEliminados = 2048
-        LogsDeApuntes = 4096
-        LogsDeClientesYProveedores = 8192
-        LogsDePlanificacion = 16384
-        LogsDeCamposDeUsuario = 32768
-        LogsDeDiasNoLaborables = 65536
+        FacturaUnicoParaApuntes = 16384
+        CodigoObligatorioParaClientesYProveedores = 32768
+        NIFObligatorioParaClientesYProveedores = 65536
+        LogsMantenerLogParaItemEliminados = 8192
+        LogsDeApuntes = 256
+        LogsDeClientesYProveedores = 2048
+        LogsDePlanificacion = 512
+        LogsDeCamposDeUsuario = 4096
+        LogsDeDiasNoLaborables = 1024
     End Enum
 
     Private _empresa As EmpresaEntity = Nothing

@@ -271,14 +271,14 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo M2: con factura obligatoria (64) y unica (256), como en una empresa nueva, y concepto de
+    ''' Trabajo M2: con factura obligatoria (64) y unica (16384), como en una empresa nueva, y concepto de
     ''' texto libre (16), el usuario agrega dos incrementos del banco el mismo dia: los dos quedan
     ''' guardados, aunque los dos guardan la factura vacia.
     ''' </summary>
     <Fact>
     Public Sub ApunteAgregar_DosIncrementosElMismoDia_QuedanGuardados()
         Dim objEmpresa As EmpresaEntity = Sesion()
-        AlroVio.SistemaPreferencias.EmpresaSeleccionada.Empresa.ParametrizacionEmpresa = 64 Or 256 Or 16
+        AlroVio.SistemaPreferencias.EmpresaSeleccionada.Empresa.ParametrizacionEmpresa = 64 Or 16384 Or 16
 
         For i As Integer = 1 To 2
             Using frm As New ElviLin.frmApunteAgregarEditarVisualizar(enModoPantalla.Agregar, New Date(2026, 1, 20))
@@ -298,13 +298,13 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo M7: con factura unica (256), un cobro con factura PP-77 se convierte en plan de tres
+    ''' Trabajo M7: con factura unica (16384), un cobro con factura PP-77 se convierte en plan de tres
     ''' apuntes, como lo abre frmApunteCrearPlan: su propia factura no cuenta como repetida.
     ''' </summary>
     <Fact>
     Public Sub PlanDesdeApunte_ConSuFactura_QuedaGuardado()
         Dim objEmpresa As EmpresaEntity = Sesion()
-        AlroVio.SistemaPreferencias.EmpresaSeleccionada.Empresa.ParametrizacionEmpresa = 256
+        AlroVio.SistemaPreferencias.EmpresaSeleccionada.Empresa.ParametrizacionEmpresa = 16384
         ApunteAgregar(objEmpresa.Idempresa, enDBApunteTipo.Cobro, SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Banco, True)(0).Identidad, 250)
         Dim objApunte As ApunteEntity = SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, Today, Today)(0)
         objApunte.FacturaApunte = "PP-77"
@@ -348,7 +348,7 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajos M9/M10: con logs de apuntes (4096), un cobro de un cliente se convierte en plan de dos
+    ''' Trabajos M9/M10: con logs de apuntes (256), un cobro de un cliente se convierte en plan de dos
     ''' apuntes. El apunte nuevo del plan lleva su log en los apuntes, con su cliente como cliente, y
     ''' el historial del plan no lleva los logs de sus apuntes.
     ''' </summary>
@@ -357,7 +357,7 @@ Public Class ElviLinFormulariosPruebas
         Dim objEmpresa As EmpresaEntity = Sesion()
         Dim objCliente As New ClienteEntity With {.CodigoCliente = "C1", .NombreCliente = "Ana Perez", .Nifcliente = "C1X", .CuentaCliente = "430C1", .NotasCliente = String.Empty}
         SoporteClientes.AgregarCliente(objEmpresa.Idempresa, objCliente, Nothing)
-        AlroVio.SistemaPreferencias.EmpresaSeleccionada.Empresa.ParametrizacionEmpresa = 4096
+        AlroVio.SistemaPreferencias.EmpresaSeleccionada.Empresa.ParametrizacionEmpresa = 256
         ApunteAgregar(objEmpresa.Idempresa, enDBApunteTipo.Cobro, SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Banco, True)(0).Identidad, 250)
 
         Using frm As New ElviLin.frmPlanificacionAgregarEditarVisualizar(SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, Today, Today)(0), 2, 7, 250)
