@@ -586,4 +586,40 @@ Public Class ElviLinFormulariosPruebas
         Assert.DoesNotContain("Banco", lsBancos)
     End Sub
 
+    ''' <summary>
+    ''' El usuario edita la empresa, con todas sus opciones de logs marcadas, y desmarca "Logs de
+    ''' planificaciones": el programa pregunta por el historial de la planificacion, borra los logs de
+    ''' los planes y no los de los dias no laborables, y la empresa deja de llevar logs de planes.
+    ''' </summary>
+    <Fact>
+    Public Sub EmpresaEditar_DesmarcaLogsDePlanificaciones_BorraSoloLosLogsDeLosPlanes()
+        Dim objEmpresa As EmpresaEntity = Sesion()
+        Dim iIDUsuario As Integer = AlroVio.SistemaPreferencias.UsuarioConectado.Usuario.Idusuario
+        objEmpresa.ParametrizacionEmpresa = &H1FF00
+        objEmpresa.PeriodosEnEstudioEmpresa = 2
+        SoporteEmpresas.EditarEmpresa(objEmpresa)
+        SoporteChangeLog.AgregarChangeLog(objEmpresa.Idempresa, iIDUsuario, 1, enDBChangeLogArea.Planificacion, enDBChangeLogAccionTipo.Agregar, String.Empty)
+        SoporteChangeLog.AgregarChangeLog(objEmpresa.Idempresa, iIDUsuario, 1, enDBChangeLogArea.DiasNoLaborables, enDBChangeLogAccionTipo.Agregar, String.Empty)
+
+        Using frm As New ElviLin.frmEmpresaAgregarEditarVisualizar(enModoPantalla.Editar, SoporteEmpresas.ObtenerEmpresa(objEmpresa.Idempresa))
+            Mostrar(frm)
+            ' El usuario abre la lista de opciones, baja hasta la opcion, la desmarca y cierra la lista.
+            Dim cbcParametrizacion As MimeNix.GTComboBoxCheck = Campo(Of MimeNix.GTComboBoxCheck)(frm, "cbcParametrizacionValores")
+            Dim btnLista As MimeNix.GTBoton = cbcParametrizacion.Controls.OfType(Of MimeNix.GTBoton)().First()
+            Dim lstOpciones As MimeNix.GTListBoxCheck = cbcParametrizacion.Controls.OfType(Of MimeNix.GTListBoxCheck)().First()
+            ClicReal(btnLista)
+            lstOpciones.SelectedIndex = lstOpciones.ListItems.FindIndex(Function(it) it.NombreItem = "Logs de planificaciones")
+            ClicReal(lstOpciones.Controls.OfType(Of CheckBox)().Single(Function(c) c.Visible And c.Text = "Logs de planificaciones"))
+            ClicReal(btnLista)
+            Pulsar(frm, "btnAceptar")
+
+            Assert.Equal(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+        End Using
+        Assert.Contains("planificación", Assert.Single(_lsMensajes))
+        Assert.Empty(SoporteChangeLog.ObtenerChangeLogsParaItem(enDBChangeLogArea.Planificacion, 1))
+        Assert.Single(SoporteChangeLog.ObtenerChangeLogsParaItem(enDBChangeLogArea.DiasNoLaborables, 1))
+        AlroVio.SistemaPreferencias.EmpresaSeleccionada.LlevarEmpresa(SoporteEmpresas.ObtenerEmpresa(objEmpresa.Idempresa))
+        Assert.False(AlroVio.SistemaPreferencias.EmpresaSeleccionada.ParametroLogsDePlanificacion)
+    End Sub
+
 End Class
