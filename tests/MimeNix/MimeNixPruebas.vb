@@ -128,6 +128,9 @@ Public Class MimeNixPruebas
             Dim boton As GTBoton = combo.Controls.OfType(Of GTBoton)().First()
             Clic(boton)
             Assert.True(combo.EsDroppedDown)
+            ' Its rows are written in the combo's own font (Arial 9), not in the popup's.
+            Assert.Equal(combo.Font, lista.Font)
+            Assert.Equal(New String() {"Banco", "Caja", "Cliente"}, Filas(lista).Select(Function(c) c.Text).ToArray())
             Clic(Filas(lista)(0))
             Clic(Filas(lista)(2))
             Clic(boton)
@@ -175,31 +178,6 @@ Public Class MimeNixPruebas
             Assert.True(bAbierto)
             Assert.False(combo.EsDroppedDown)
             Assert.Same(combo, lista.Parent)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub GTComboBoxCheck_AbiertaSusItemsLlevanLaFuenteDelControl()
-        Using frm As Form = NuevoFormulario()
-            Dim combo As New GTComboBoxCheck()
-            combo.Location = New Point(10, 10)
-            combo.Width = 250
-            frm.Controls.Add(combo)
-            combo.BeginUpdate()
-            combo.AgregarItem(-1, "Banco", 1, False)
-            combo.AgregarItem(-1, "Caja", 2, False)
-            combo.EndUpdate()
-            frm.Show()
-            Esperar(300)
-
-            ' The user opens the list: its rows are written in the combo's own font (Arial 9), not
-            ' in the popup's.
-            Dim lista As GTListBoxCheck = combo.Controls.OfType(Of GTListBoxCheck)().First()
-            Clic(combo.Controls.OfType(Of GTBoton)().First())
-            Assert.True(combo.EsDroppedDown)
-
-            Assert.Equal(combo.Font, lista.Font)
-            Assert.Equal(New String() {"Banco", "Caja"}, Filas(lista).Select(Function(c) c.Text).ToArray())
         End Using
     End Sub
 
