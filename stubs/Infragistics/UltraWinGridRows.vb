@@ -18,7 +18,17 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Public ReadOnly Property ListObject As Object
         Public ReadOnly Property Cells As CellsCollection
-        Public Property Appearance As New Appearance()
+        ''' <summary>Set to Nothing it is dropped; the next read gives a new, empty appearance.</summary>
+        Public Property Appearance As Appearance
+            Get
+                If _appearance Is Nothing Then _appearance = New Appearance()
+                Return _appearance
+            End Get
+            Set(value As Appearance)
+                _appearance = value
+            End Set
+        End Property
+        Private _appearance As Appearance
         Public Property Hidden As Boolean
         Public Property Height As Integer
 
