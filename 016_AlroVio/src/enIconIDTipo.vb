@@ -21,10 +21,11 @@ Public Enum enIconIDTipo
     apunte_Transfererencia = NODEFINIDO
 
     ' Otros nombres de los mismos tipos (iconos de grid, notificaciones, busqueda e informes).
-    ApunteTipoCobro = Cobro
+    ' IconoParaGrid da al ingreso ApunteTipoPago y al egreso ApunteTipoCobro: el cobro es Cobro.
+    ApunteTipoCobro = Pago
     ApunteProyecto = Cobro
     enitTarea = Cobro
-    ApunteTipoPago = Pago
+    ApunteTipoPago = Cobro
     AnyadirCobro = Pago
     enitDocumentosCobrar = Pago
     ApunteTipoIncrementoBanco = IncrementoBanco

@@ -114,6 +114,29 @@ Public Class MiTesoreriaPruebas
     End Sub
 
     ''' <summary>
+    ''' Trabajo M13: un cobro sin cliente y un pago sin proveedor, pendientes hoy; Notificaciones
+    ''' marca el cobro "Sin cliente" (10044) y el pago "Sin proveedor" (10045).
+    ''' </summary>
+    <Fact>
+    Public Sub Notificaciones_CobroYPagoSinTercero_NombranLaParteQueFalta()
+        Dim objAlfa As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Alfa", 1)
+        Dim objBanco As EntidadEntity = EntidadAgregar(objAlfa, enDBEntidadTipo.Banco, "Banco 1", 0)
+        ApunteAgregar(objAlfa.Idempresa, enDBApunteTipo.Cobro, objBanco.Identidad, 50)
+        ApunteAgregar(objAlfa.Idempresa, enDBApunteTipo.Pago, objBanco.Identidad, 30)
+        PlugInsVentana.Sesion(New UsuarioEntity(1), objAlfa)
+
+        Using frm As New PlugInsVentana()
+            frm.Show()
+            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
+            frm.Pulsar("mnuMiTesoreriaNotificaciones")
+            Dim filas As List(Of UltraGridRow) = frm.Buscar(Of UltraGrid)("grdNotificaciones").Rows.Cast(Of UltraGridRow).ToList()
+
+            Assert.Equal("<< " & MitaVo.SoporteDeIdiomas.TomarTexto(10044) & " >>", CStr(filas.Single(Function(r) CType(r.Tag, ApunteEntity).IdapunteTipo = enDBApunteTipo.Cobro).Cells("colClienteProveedor").Value))
+            Assert.Equal("<< " & MitaVo.SoporteDeIdiomas.TomarTexto(10045) & " >>", CStr(filas.Single(Function(r) CType(r.Tag, ApunteEntity).IdapunteTipo = enDBApunteTipo.Pago).Cells("colClienteProveedor").Value))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Trabajo M14: con Periodos abierto, el usuario guarda un plan cuyo apunte vence hoy y
     ''' Planificaciones envia ModPlanes; el doble clic en el periodo de hoy abre sus notificaciones.
     ''' </summary>
