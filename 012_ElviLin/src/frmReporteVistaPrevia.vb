@@ -123,6 +123,7 @@ Public Class frmReporteVistaPrevia
 
         ' Cerrando el inicializador, ya seteado todas las propiedades, ponemos el flag de que esta inicializado
         Me.EsInitializado = True
+        Me._Resize(Me, EventArgs.Empty)
     End Sub
 
     ''' <summary>
@@ -311,7 +312,7 @@ Public Class frmReporteVistaPrevia
         Dim iPantallaControlesheight As Integer = -1
 
         ' EsInitializado becomes True only at the end of the constructor, so resizes made during
-        ' construction are ignored here. The viewer height is first computed on a later resize.
+        ' construction are ignored here. The constructor then calls this once for the viewer height.
         If MyBase.EsInitializado Then
             iPantallaBorde = SchemaFuente.PantallaBorde
             iPantallaControlesheight = SchemaFuente.BotoneHeight

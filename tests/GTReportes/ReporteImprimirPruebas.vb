@@ -65,4 +65,24 @@ Public Class ReporteImprimirPruebas
         Assert.Equal(Paginas(strExportado), Paginas(strPdf))
     End Sub
 
+    ''' <summary>
+    ''' The user opens a report's preview: its viewer fills the window below the zoom buttons, down to
+    ''' the margin _Resize leaves (one button height and three borders), not the designer's 228 px.
+    ''' </summary>
+    <Fact>
+    Public Sub ReporteVistaPrevia_AlAbrir_ElVisorLlenaLaPantalla()
+        Dim dtInicial As New Date(Today.Year, Today.Month, 1)
+        Dim strNombre As String = String.Empty
+        Dim dtFecha As DateTime
+        EmpresaConApuntes()
+        Dim rsSlot As PerpetuumSoft.Reporting.Components.ReportSlot = ReporteMovimientoTesoreria.CrearReporteMovimientoTesoreria(dtInicial, dtInicial.AddMonths(1).AddDays(-1), Nothing, Nothing, Nothing, Nothing, Nothing, strNombre, dtFecha, True, False, False)
+        Using frm As New ElviLin.frmReporteVistaPrevia(ElviLin.frmReporteVistaPrevia.enReporteModo.ReporteTesoreria, rsSlot, strNombre, dtFecha)
+            frm.Show()
+            Application.DoEvents()
+            Dim ctlVisor As Control = frm.Controls.Find("rvActualReporte", True).Single()
+            Assert.True(ctlVisor.Top > frm.Controls.Find("btnZoomBajar", True).Single().Bottom)
+            Assert.Equal(frm.Height - DorraVik.SchemaFuente.BotoneHeight - DorraVik.SchemaFuente.PantallaBorde * 3, ctlVisor.Bottom)
+        End Using
+    End Sub
+
 End Class
