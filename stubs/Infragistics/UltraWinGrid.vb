@@ -457,6 +457,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 End If
                 Dim color As Color = letraFila
                 If color.IsEmpty Then color = Ap(celda.Appearance).ForeColor
+                If color.IsEmpty Then color = Ap(fila.Appearance).ForeColor
                 If color.IsEmpty Then color = Ap(t.Item1.CellAppearance).ForeColor
                 If color.IsEmpty Then color = ForeColor
                 Dim flags As TextFormatFlags = TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis Or TextFormatFlags.SingleLine

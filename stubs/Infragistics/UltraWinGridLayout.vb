@@ -491,9 +491,10 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Public Property Height As Integer
 
+        ''' <summary>Position among all the band's columns in the order they are shown; a hidden column keeps its place.</summary>
         Public Property VisiblePositionWithinBand As Integer
             Get
-                Return Column.Band.ColumnasVisibles().IndexOf(Column)
+                Return Column.Band.Columns.Cast(Of UltraGridColumn)().OrderBy(Function(c) c.Header.VisiblePosition).ThenBy(Function(c) c.Index).ToList().IndexOf(Column)
             End Get
             Set(value As Integer)
                 VisiblePosition = value
