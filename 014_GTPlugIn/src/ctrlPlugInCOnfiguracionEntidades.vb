@@ -164,8 +164,8 @@ Partial Public Class ctrlPlugInConfiguracionEntidades
     End Sub
 
     ''' <summary>
-    ''' Several messages share one handler. Add, edit and delete of entities, and changes of
-    ''' currency account, all reload both grids.
+    ''' Several messages share one handler. Add, edit and delete of entities and of entries, and
+    ''' changes of currency account, all reload both grids.
     ''' </summary>
     Private Sub InicializarCDS()
         MyBase.AgregarCDS(GP.enCDS.Idioma_Cambiar, AddressOf _CDS_ActIdioma)
@@ -182,6 +182,7 @@ Partial Public Class ctrlPlugInConfiguracionEntidades
 
         MyBase.AgregarCDS(GP.enCDS.Entidad_Agregar, AddressOf _CDS_LlevarGrids)
         MyBase.AgregarCDS(GP.enCDS.Entidad_Editar, AddressOf _CDS_LlevarGrids)
+        MyBase.AgregarCDS(GP.enCDS.ApuntesActualizar, AddressOf _CDS_LlevarGrids)
 
         MyBase.AgregarCDS(GP.enCDS.Al_ActDia_Nuevo, AddressOf _CDS_ActAL_ActDiaNuevo)
         MyBase.AgregarCDS(GP.enCDS.Al_ActMes_Nuevo, AddressOf _CDS_ActAL_ActDiaNuevo)

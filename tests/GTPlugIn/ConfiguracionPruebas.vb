@@ -135,6 +135,27 @@ Public Class ConfiguracionPruebas
     End Sub
 
     ''' <summary>
+    ''' Trabajo C7: con Bancos y cajas abierto, el escritorio agrega un cobro de 50 en Banco 1 (saldo
+    ''' inicial 100) y avisa como tras cada alta: la fila del banco muestra el saldo de hoy, 150.
+    ''' </summary>
+    <Fact>
+    Public Sub Entidades_CobroAgregadoEnElEscritorio_ActualizaElSaldo()
+        Dim objEmpresa As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Alfa", 1)
+        Dim objBanco As EntidadEntity = EntidadAgregar(objEmpresa, enDBEntidadTipo.Banco, "Banco 1", 100)
+        PlugInsVentana.Sesion(New UsuarioEntity(1), objEmpresa)
+
+        Using frm As New PlugInsVentana()
+            frm.Show()
+            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
+            frm.Pulsar("mnuConfiguracionEntidades")
+            ApunteAgregar(objEmpresa.Idempresa, enDBApunteTipo.Cobro, objBanco.Identidad, 50)
+            frm.Administrador._CDS(Nothing, enCDS.UpdatingApuntesDeTesorieriaDiaria, Nothing, False)
+
+            Assert.Equal(PresentacionNumeros.GetDoubleAsMoneyString(150), CStr(frm.Buscar(Of UltraGrid)("grdBancos").Rows.Cast(Of UltraGridRow).Single().Cells("colBancosImporteActual").Value))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Trabajo C6: el usuario edita la empresa en Empresas, en su lista de entidades (opcion 2) agrega
     ''' un banco, que se guarda al momento, y cierra la empresa sin otros cambios: Bancos y cajas
     ''' muestra el banco nuevo.
