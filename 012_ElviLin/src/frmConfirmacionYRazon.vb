@@ -127,11 +127,11 @@ Public Class frmConfirmacionYRazon
 
         intComponentesSeparacion = (ColorYFuenteSchemaAntes.AnchoFondoPantallasBasicoCapaInterna + ColorYFuenteSchemaAntes.AnchoFondoPantallasBasicoCapaExternaBorde)
 
-        ' AutoSize is turned off and on around setting MaximumSize, so the label re-measures with
-        ' a 400 px width cap and wraps long messages onto more lines.
+        ' The label takes the size of its text wrapped at the 400 px MaximumSize width, so long
+        ' messages grow down onto more lines (AutoSize alone keeps them on one line under Mono).
         lblMessage.AutoSize = False
         lblMessage.MaximumSize = New Drawing.Size(400, 0)
-        lblMessage.AutoSize = True
+        lblMessage.Size = TextRenderer.MeasureText(_strMessage, lblMessage.Font, lblMessage.MaximumSize, TextFormatFlags.WordBreak)
         If lblMessage.Width < 300 Then
             ' The content width is never under 300. For example, with a separation of 10 the form
             ' is 40 + 300 = 340 wide.

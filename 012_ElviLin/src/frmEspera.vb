@@ -99,10 +99,10 @@ Partial Public Class frmEspera
 
         'Configuramos el Label
         lblMessage.AutoSize = False
-        ' A height of 0 leaves height unlimited, so the re-enabled AutoSize wraps text at 400
-        ' px and grows downward.
+        ' A height of 0 leaves height unlimited, so the label takes the size of its text wrapped
+        ' at 400 px and grows downward (AutoSize alone keeps it on one line under Mono).
         lblMessage.MaximumSize = New Size(400, 0)
-        lblMessage.AutoSize = True ' lo ajustamos para que no se salga del formulario
+        lblMessage.Size = TextRenderer.MeasureText(_strMessage, lblMessage.Font, lblMessage.MaximumSize, TextFormatFlags.WordBreak) ' lo ajustamos para que no se salga del formulario
         ' The form width is four border widths plus the label width, with at least 300 px for
         ' the label. For example, a border of 5 gives 20 + 300 = 320.
         If lblMessage.Width < 300 Then

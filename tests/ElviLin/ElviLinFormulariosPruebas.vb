@@ -604,6 +604,31 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
+    ''' Los mensajes largos de la confirmacion con razon (37608, al borrar un apunte de un plan) y de
+    ''' la espera (66008, la consolidacion de tesorerias) se leen enteros: la etiqueta los parte en
+    ''' lineas dentro de su ancho maximo (400) y el formulario crece hacia abajo lo mismo que ella.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfirmacionYEspera_TextoLargo_SeLeeEnVariasLineas()
+        Using frmCorto As New ElviLin.frmConfirmacionYRazon("Apuntes", "No.", ElviLin.frmConfirmacionYRazon.enConfirmacionYRazonTipo.EliminacionConLogs),
+              frmLargo As New ElviLin.frmConfirmacionYRazon("Apuntes", SoporteDeIdiomas.TomarTexto(37608), ElviLin.frmConfirmacionYRazon.enConfirmacionYRazonTipo.EliminacionConLogs),
+              frmEsperaCorto As New ElviLin.frmEspera("No."),
+              frmEsperaLargo As New ElviLin.frmEspera(SoporteDeIdiomas.TomarTexto(66008))
+            Dim lblCorto As Label = Campo(Of Label)(frmCorto, "lblMessage")
+            Dim lblLargo As Label = Campo(Of Label)(frmLargo, "lblMessage")
+            Dim lblEsperaCorto As Label = Campo(Of Label)(frmEsperaCorto, "lblMessage")
+            Dim lblEsperaLargo As Label = Campo(Of Label)(frmEsperaLargo, "lblMessage")
+
+            Assert.InRange(lblLargo.Width, 300, 400)
+            Assert.True(lblLargo.Height >= 2 * lblCorto.Height, "alto " & lblLargo.Height & " (una linea " & lblCorto.Height & ")")
+            Assert.Equal(lblLargo.Height - lblCorto.Height, frmLargo.Height - frmCorto.Height)
+            Assert.InRange(lblEsperaLargo.Width, 300, 400)
+            Assert.True(lblEsperaLargo.Height > lblEsperaCorto.Height, "alto " & lblEsperaLargo.Height & " (corto " & lblEsperaCorto.Height & ")")
+            Assert.Equal(lblEsperaLargo.Height - lblEsperaCorto.Height, frmEsperaLargo.Height - frmEsperaCorto.Height)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' El usuario edita la empresa, con todas sus opciones de logs marcadas, y desmarca "Logs de
     ''' planificaciones": el programa pregunta por el historial de la planificacion, borra los logs de
     ''' los planes y no los de los dias no laborables, y la empresa deja de llevar logs de planes.
