@@ -520,7 +520,17 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property Width As Integer = 100
         Public Property MinWidth As Integer
         Public Property MaxWidth As Integer
+        ''' <summary>Hiding or showing a column redraws its grid.</summary>
         Public Property Hidden As Boolean
+            Get
+                Return _hidden
+            End Get
+            Set(value As Boolean)
+                _hidden = value
+                If Band IsNot Nothing Then Band.Layout.Grid.Invalidate()
+            End Set
+        End Property
+        Private _hidden As Boolean
         Public Property SortComparer As IComparer
         Public Property CellAppearance As New Appearance()
         Public Property Format As String
