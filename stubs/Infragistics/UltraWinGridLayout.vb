@@ -321,13 +321,14 @@ Namespace Infragistics.Win.UltraWinGrid
         ''' <summary>The columns the rows are sorted by (the grid sorts by one).</summary>
         Public ReadOnly Property SortedColumns As New SortedColumnsCollection()
 
+        ''' <summary>All columns in the order they are shown; a hidden column keeps its place.</summary>
+        Friend Function ColumnasEnOrden() As List(Of UltraGridColumn)
+            Return Columns.Cast(Of UltraGridColumn)().OrderBy(Function(c) c.Header.VisiblePosition).ThenBy(Function(c) c.Index).ToList()
+        End Function
+
         ''' <summary>Visible columns in the order they are shown.</summary>
         Friend Function ColumnasVisibles() As List(Of UltraGridColumn)
-            Dim lista As New List(Of UltraGridColumn)
-            For Each c As UltraGridColumn In Columns
-                If Not c.Hidden Then lista.Add(c)
-            Next
-            Return lista.OrderBy(Function(c) c.Header.VisiblePosition).ThenBy(Function(c) c.Index).ToList()
+            Return ColumnasEnOrden().Where(Function(c) Not c.Hidden).ToList()
         End Function
     End Class
 
@@ -491,10 +492,10 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Public Property Height As Integer
 
-        ''' <summary>Position among all the band's columns in the order they are shown; a hidden column keeps its place.</summary>
+        ''' <summary>Position among all the band's columns, hidden ones included.</summary>
         Public Property VisiblePositionWithinBand As Integer
             Get
-                Return Column.Band.Columns.Cast(Of UltraGridColumn)().OrderBy(Function(c) c.Header.VisiblePosition).ThenBy(Function(c) c.Index).ToList().IndexOf(Column)
+                Return Column.Band.ColumnasEnOrden().IndexOf(Column)
             End Get
             Set(value As Integer)
                 VisiblePosition = value
