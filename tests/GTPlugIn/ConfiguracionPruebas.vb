@@ -93,10 +93,7 @@ Public Class ConfiguracionPruebas
         PlugInsVentana.Sesion(objAdm, objEmpresa)
 
         Using frm As New PlugInsVentana()
-            frm.Show()
-            ' Tras el login el programa avisa a todos los plug-ins del usuario conectado.
-            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
-            frm.Pulsar("mnuConfiguracionEmpresas")
+            frm.Abrir("mnuConfiguracionEmpresas")
 
             Assert.IsType(Of GTPlugIn.ctrlPlugInConfiguracionEmpresas)(frm.Panel.Controls(0))
             Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdEmpresas")
@@ -120,9 +117,7 @@ Public Class ConfiguracionPruebas
         PlugInsVentana.Sesion(New UsuarioEntity(1), objEmpresa)
 
         Using frm As New PlugInsVentana()
-            frm.Show()
-            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
-            frm.Pulsar("mnuConfiguracionEntidades")
+            frm.Abrir("mnuConfiguracionEntidades")
             Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdBancos")
             frm.Buscar(Of UltraGrid)("grdCajas").ActiveRow = Nothing
             grid.ActiveRow = grid.Rows.Cast(Of UltraGridRow).Single(Function(r) CType(r.Tag, EntidadEntity).Identidad = objBorrar.Identidad)
@@ -145,9 +140,7 @@ Public Class ConfiguracionPruebas
         PlugInsVentana.Sesion(New UsuarioEntity(1), objEmpresa)
 
         Using frm As New PlugInsVentana()
-            frm.Show()
-            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
-            frm.Pulsar("mnuConfiguracionEntidades")
+            frm.Abrir("mnuConfiguracionEntidades")
             ApunteAgregar(objEmpresa.Idempresa, enDBApunteTipo.Cobro, objBanco.Identidad, 50)
             frm.Administrador._CDS(Nothing, enCDS.UpdatingApuntesDeTesorieriaDiaria, Nothing, False)
 
@@ -167,9 +160,7 @@ Public Class ConfiguracionPruebas
         PlugInsVentana.Sesion(New UsuarioEntity(1), objEmpresa)
 
         Using frm As New PlugInsVentana()
-            frm.Show()
-            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
-            frm.Pulsar("mnuConfiguracionEmpresas")
+            frm.Abrir("mnuConfiguracionEmpresas")
             CType(frm.Panel.Controls(0), GTPlugIn.ctrlPlugInBase).ManejarHerramientaActivada("btnEmpresasEditar")
             Dim frmEmpresa As ElviLin.frmEmpresaAgregarEditarVisualizar = Application.OpenForms.OfType(Of ElviLin.frmEmpresaAgregarEditarVisualizar)().Single()
             EntidadAgregar(objEmpresa, enDBEntidadTipo.Banco, "Banco 2", 0)
@@ -199,9 +190,7 @@ Public Class ConfiguracionPruebas
         PlugInsVentana.Sesion(New UsuarioEntity(1), objEmpresa)
 
         Using frm As New PlugInsVentana()
-            frm.Show()
-            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
-            frm.Pulsar("mnuConfiguracionAlarmas")
+            frm.Abrir("mnuConfiguracionAlarmas")
             Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdAlarmas")
             grid.ActiveRow = grid.Rows.Cast(Of UltraGridRow).Single()
             CType(frm.Panel.Controls(0), GTPlugIn.ctrlPlugInBase).ManejarHerramientaActivada("btnAlarmasEliminar")
@@ -222,9 +211,7 @@ Public Class ConfiguracionPruebas
         PlugInsVentana.Sesion(New UsuarioEntity(1), PlugInsVentana.EmpresaAgregar("Alfa", 1))
 
         Using frm As New PlugInsVentana()
-            frm.Show()
-            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
-            frm.Pulsar("mnuConfiguracionUsuarios")
+            frm.Abrir("mnuConfiguracionUsuarios")
             Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdUsuarios")
             grid.ActiveRow = grid.Rows.Cast(Of UltraGridRow).Single(Function(r) CType(r.Tag, UsuarioEntity).Idusuario = objOtro.Idusuario)
             CType(frm.Panel.Controls(0), GTPlugIn.ctrlPlugInBase).ManejarHerramientaActivada("btnUsuariosEliminar")

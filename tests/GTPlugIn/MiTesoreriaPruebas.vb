@@ -73,10 +73,7 @@ Public Class MiTesoreriaPruebas
         PlugInsVentana.Sesion(objAdm, objAlfa)
 
         Using frm As New PlugInsVentana()
-            frm.Show()
-            ' Tras el login el programa avisa a todos los plug-ins del usuario conectado.
-            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
-            frm.Pulsar("mnuMiTesoreriaClientes")
+            frm.Abrir("mnuMiTesoreriaClientes")
 
             Assert.IsType(Of GTPlugIn.ctrlPlugInMiTesoreriaClientes)(frm.Panel.Controls(0))
             Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdClientes")
@@ -100,9 +97,7 @@ Public Class MiTesoreriaPruebas
         PlugInsVentana.Sesion(New UsuarioEntity(1), objAlfa)
 
         Using frm As New PlugInsVentana()
-            frm.Show()
-            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
-            frm.Pulsar("mnuMiTesoreriaNotificaciones")
+            frm.Abrir("mnuMiTesoreriaNotificaciones")
             Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdNotificaciones")
             Assert.Equal(1, grid.Rows.Count)
 
@@ -126,9 +121,7 @@ Public Class MiTesoreriaPruebas
         PlugInsVentana.Sesion(New UsuarioEntity(1), objAlfa)
 
         Using frm As New PlugInsVentana()
-            frm.Show()
-            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
-            frm.Pulsar("mnuMiTesoreriaNotificaciones")
+            frm.Abrir("mnuMiTesoreriaNotificaciones")
             Dim filas As List(Of UltraGridRow) = frm.Buscar(Of UltraGrid)("grdNotificaciones").Rows.Cast(Of UltraGridRow).ToList()
 
             Assert.Equal("<< " & MitaVo.SoporteDeIdiomas.TomarTexto(10044) & " >>", CStr(filas.Single(Function(r) CType(r.Tag, ApunteEntity).IdapunteTipo = enDBApunteTipo.Cobro).Cells("colClienteProveedor").Value))
@@ -147,9 +140,7 @@ Public Class MiTesoreriaPruebas
         PlugInsVentana.Sesion(New UsuarioEntity(1), objAlfa)
 
         Using frm As New PlugInsVentana()
-            frm.Show()
-            frm.Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
-            frm.Pulsar("mnuMiTesoreriaPeriodos")
+            frm.Abrir("mnuMiTesoreriaPeriodos")
             Dim plugIn As Control = frm.Panel.Controls(0)
             Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdPeriodos")
 

@@ -73,6 +73,16 @@ Friend Class PlugInsVentana
             .Select(Function(f) CStr(f.GetRawConstantValue())).ToList()
     End Function
 
+    ''' <summary>
+    ''' La ventana se muestra, avisa a los plug-ins del usuario conectado (como el programa tras el
+    ''' login) y pulsa strItem.
+    ''' </summary>
+    Public Sub Abrir(ByVal strItem As String)
+        Me.Show()
+        Administrador._CDS(Nothing, enCDS.ActUsuarioConectado, Nothing, False)
+        Pulsar(strItem)
+    End Sub
+
     ''' <summary>El usuario pulsa el elemento del menu.</summary>
     Public Sub Pulsar(ByVal strItem As String)
         Menu.GetItemByKey(strItem).Group.Expanded = True
