@@ -219,8 +219,8 @@ Public Class SoporteCamposDeUsuarios
 	End Sub
 
 	''' <summary>
-	''' Deletes a client field through a stored procedure after updating the sequences of other
-	''' fields. bEliminarLogs is passed on to the procedure unchanged.
+	''' Deletes a client field through a stored procedure after moving the company's fields
+	''' numbered after it down by one. bEliminarLogs is passed on to the procedure unchanged.
 	''' </summary>
 	Public Shared Sub EliminarCampoDeUsuarionCliente(ByVal usuarioCamposClienteMaster As UsuarioCamposClienteMasterEntity, ByVal bEliminarLogs As Boolean)
 
@@ -234,7 +234,8 @@ Public Class SoporteCamposDeUsuarios
 		Try
 
 			prdPorSecuencia = New PredicateExpression
-			prdPorSecuencia.Add(UsuarioCamposClienteMasterFields.SecuenciaUsuarioCamposClienteMaster < usuarioCamposClienteMaster.SecuenciaUsuarioCamposClienteMaster)
+			prdPorSecuencia.Add(UsuarioCamposClienteMasterFields.SecuenciaUsuarioCamposClienteMaster > usuarioCamposClienteMaster.SecuenciaUsuarioCamposClienteMaster)
+			prdPorSecuencia.AddWithAnd(UsuarioCamposClienteMasterFields.Idempresa = usuarioCamposClienteMaster.Idempresa)
 			colUsuarioCamposClienteMaster = New UsuarioCamposClienteMasterCollection
 			colUsuarioCamposClienteMaster.GetMulti(prdPorSecuencia)
 
@@ -465,7 +466,7 @@ Public Class SoporteCamposDeUsuarios
 		Try
 
 			prdPorSecuencia = New PredicateExpression
-			prdPorSecuencia.Add(UsuarioCamposEmpresaMasterFields.SecuenciaUsuarioCamposEmpresaMaster < usuarioCamposEmpresaMaster.SecuenciaUsuarioCamposEmpresaMaster)
+			prdPorSecuencia.Add(UsuarioCamposEmpresaMasterFields.SecuenciaUsuarioCamposEmpresaMaster > usuarioCamposEmpresaMaster.SecuenciaUsuarioCamposEmpresaMaster)
 			colUsuarioCamposEmpresaMaster = New UsuarioCamposEmpresaMasterCollection
 			colUsuarioCamposEmpresaMaster.GetMulti(prdPorSecuencia)
 
@@ -716,7 +717,8 @@ Public Class SoporteCamposDeUsuarios
 		Try
 
 			prdPorSecuencia = New PredicateExpression
-			prdPorSecuencia.Add(UsuarioCamposEntidadBancoMasterFields.SecuenciaUsuarioCamposEntidadBancoMaster < usuarioCamposEntidadBancoMaster.SecuenciaUsuarioCamposEntidadBancoMaster)
+			prdPorSecuencia.Add(UsuarioCamposEntidadBancoMasterFields.SecuenciaUsuarioCamposEntidadBancoMaster > usuarioCamposEntidadBancoMaster.SecuenciaUsuarioCamposEntidadBancoMaster)
+			prdPorSecuencia.AddWithAnd(UsuarioCamposEntidadBancoMasterFields.Idempresa = usuarioCamposEntidadBancoMaster.Idempresa)
 			colUsuarioCamposEntidadBancoMaster = New UsuarioCamposEntidadBancoMasterCollection
 			colUsuarioCamposEntidadBancoMaster.GetMulti(prdPorSecuencia)
 
@@ -936,7 +938,8 @@ Public Class SoporteCamposDeUsuarios
 		Try
 
 			prdPorSecuencia = New PredicateExpression
-			prdPorSecuencia.Add(UsuarioCamposEntidadCajaMasterFields.SecuenciaUsuarioCamposEntidadCajaMaster < usuarioCamposEntidadCajaMaster.SecuenciaUsuarioCamposEntidadCajaMaster)
+			prdPorSecuencia.Add(UsuarioCamposEntidadCajaMasterFields.SecuenciaUsuarioCamposEntidadCajaMaster > usuarioCamposEntidadCajaMaster.SecuenciaUsuarioCamposEntidadCajaMaster)
+			prdPorSecuencia.AddWithAnd(UsuarioCamposEntidadCajaMasterFields.Idempresa = usuarioCamposEntidadCajaMaster.Idempresa)
 			colUsuarioCamposEntidadCajaMaster = New UsuarioCamposEntidadCajaMasterCollection
 			colUsuarioCamposEntidadCajaMaster.GetMulti(prdPorSecuencia)
 
@@ -1156,7 +1159,8 @@ Public Class SoporteCamposDeUsuarios
 		Try
 
 			prdPorSecuencia = New PredicateExpression
-			prdPorSecuencia.Add(UsuarioCamposProveedorMasterFields.SecuenciaUsuarioCamposProveedorMaster < usuarioCamposProveedorMaster.SecuenciaUsuarioCamposProveedorMaster)
+			prdPorSecuencia.Add(UsuarioCamposProveedorMasterFields.SecuenciaUsuarioCamposProveedorMaster > usuarioCamposProveedorMaster.SecuenciaUsuarioCamposProveedorMaster)
+			prdPorSecuencia.AddWithAnd(UsuarioCamposProveedorMasterFields.Idempresa = usuarioCamposProveedorMaster.Idempresa)
 			colUsuarioCamposProveedorMaster = New UsuarioCamposProveedorMasterCollection
 			colUsuarioCamposProveedorMaster.GetMulti(prdPorSecuencia)
 

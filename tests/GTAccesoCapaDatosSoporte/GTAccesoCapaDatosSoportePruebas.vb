@@ -5,7 +5,7 @@ Imports Xunit
 ''' <summary>
 ''' The data-access helpers (Soporte*) on a catalog created from GestionTesoreria.sql: login,
 ''' system settings, a company with its bank, cash and entries, its balances and its deletion,
-''' and the client search.
+''' the client search and the deletion of a client user field.
 ''' </summary>
 <Collection("DALNENIA")>
 Public Class GTAccesoCapaDatosSoportePruebas
@@ -259,6 +259,28 @@ Public Class GTAccesoCapaDatosSoportePruebas
         Assert.Equal({"Ana Perez", "Juan Gomez"}, SoporteClientes.ObtenerClientes(intID, dicVacio, False).Cast(Of ClienteEntity).Select(Function(c) c.NombreCliente).ToArray())
         Assert.Equal({"Ana Perez"}, SoporteClientes.ObtenerClientes(intID, dicNombre, False).Cast(Of ClienteEntity).Select(Function(c) c.NombreCliente).ToArray())
         Assert.Equal({"Ana Perez", "Mariana Ruiz"}, SoporteClientes.ObtenerClientes(intID, dicNombre, True).Cast(Of ClienteEntity).Select(Function(c) c.NombreCliente).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' Deleting a client user field as the Campos de usuarios plug-in does (FormClosedEliminarCliente)
+    ''' moves the company's fields after it up one place. The client form and the Clientes list read
+    ''' ObtenerCamposDeUsuariosCliente and put each field's box, column and value at its sequence.
+    ''' Another company's fields keep theirs.
+    ''' </summary>
+    <Fact>
+    Public Sub EliminarCampoDeUsuarioCliente_LosSiguientesSubenUnLugar()
+        Dim objEmpresa As EmpresaEntity = EmpresaAgregar("Empresa Campos")
+        Dim objOtra As EmpresaEntity = EmpresaAgregar("Otra Empresa")
+        For Each strNombre As String In {"Sector", "Zona"}
+            For Each intIDEmpresa As Integer In {objEmpresa.Idempresa, objOtra.Idempresa}
+                SoporteCamposDeUsuarios.AgregarCampoDeUsuarionCliente(intIDEmpresa, New UsuarioCamposClienteMasterEntity With {.NombreUsuarioCamposClienteMaster = strNombre, .NotasUsuarioCamposClienteMaster = String.Empty})
+            Next
+        Next
+
+        SoporteCamposDeUsuarios.EliminarCampoDeUsuarionCliente(SoporteCamposDeUsuarios.ObtenerCamposDeUsuariosCliente(objEmpresa.Idempresa)(0), False)
+
+        Assert.Equal({"Zona 1"}, SoporteCamposDeUsuarios.ObtenerCamposDeUsuariosCliente(objEmpresa.Idempresa).Cast(Of UsuarioCamposClienteMasterEntity).Select(Function(c) c.NombreUsuarioCamposClienteMaster & " " & c.SecuenciaUsuarioCamposClienteMaster).ToArray())
+        Assert.Equal({"Sector 1", "Zona 2"}, SoporteCamposDeUsuarios.ObtenerCamposDeUsuariosCliente(objOtra.Idempresa).Cast(Of UsuarioCamposClienteMasterEntity).Select(Function(c) c.NombreUsuarioCamposClienteMaster & " " & c.SecuenciaUsuarioCamposClienteMaster).ToArray())
     End Sub
 
 End Class
