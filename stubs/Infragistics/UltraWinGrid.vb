@@ -428,8 +428,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim activa As Boolean = fila Is _activeRow
             Dim apFila As Appearance = Ap(If(activa, ov.ActiveRowAppearance, ov.RowAppearance))
             Dim fondoFila As Color = If(Not Ap(fila.Appearance).BackColor.IsEmpty, Ap(fila.Appearance).BackColor, apFila.BackColor)
+            Dim letraFila As Color = If(activa AndAlso Not apFila.ForeColor.IsEmpty, apFila.ForeColor, If(activa AndAlso fondoFila.IsEmpty, SystemColors.HighlightText, Color.Empty))
             If activa AndAlso fondoFila.IsEmpty Then fondoFila = SystemColors.Highlight
-            Dim letraFila As Color = If(activa AndAlso Not apFila.ForeColor.IsEmpty, apFila.ForeColor, If(activa, SystemColors.HighlightText, Color.Empty))
             If Not fondoFila.IsEmpty Then
                 Using b As New SolidBrush(fondoFila)
                     g.FillRectangle(b, r)
@@ -514,7 +514,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim fila As UltraGridRow = Nothing
             If ElementoEn(e.Location, col, fila).IsEmpty Then Return
             If fila Is Nothing Then
-                If col.SortIndicator <> SortIndicator.Disabled AndAlso DisplayLayout.Bands(0).Override.HeaderClickAction <> HeaderClickAction.Default OrElse DisplayLayout.Override.HeaderClickAction = HeaderClickAction.SortSingle Then
+                If e.Button = MouseButtons.Left AndAlso (col.SortIndicator <> SortIndicator.Disabled AndAlso DisplayLayout.Bands(0).Override.HeaderClickAction <> HeaderClickAction.Default OrElse DisplayLayout.Override.HeaderClickAction = HeaderClickAction.SortSingle) Then
                     col.SortIndicator = If(col.SortIndicator = SortIndicator.Ascending, SortIndicator.Descending, SortIndicator.Ascending)
                 End If
                 Return
