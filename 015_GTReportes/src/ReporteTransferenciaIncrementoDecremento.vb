@@ -497,9 +497,9 @@ Public Class ReporteTransferenciaIncrementoDecremento
             End Select
 
             ' The column name is written out here but must stay equal to RTIDI_EntidadTipo.
-            ' Transfers use the text id after the destination type's own id; adjustments use
-            ' the id itself.
-            dataRowApunte("EntidadTipo") = SoporteDeIdiomas.TomarTexto(apunte.EntidadDestino.EntidadTipo.IdidiomaEntidadTipo + 1)
+            ' Transfers show their direction (strSigno, from the icon above); adjustments show
+            ' the destination's type.
+            dataRowApunte("EntidadTipo") = strSigno
 
             If (apunte.EntidadOrigen.EsActivoEntidad) Then
                 strNombreCliente = apunte.EntidadOrigen.NombreEntidad

@@ -42,6 +42,8 @@ Public Class ReporteTransferenciaIncrementoDecrementoPruebas
         Assert.Equal({Fila(strIncremento, "Caja 1", 30), Fila("Traspaso 100", "Banco 1->Caja 1", 100), Fila("Traspaso 25", "Caja 1->Banco 1", 25),
                       Fila("Varios: " & enDBApunteTipo.DecrementoCajaOBanco.ToString, "Caja 1", -10), Fila(strIncremento, "Caja 1", 15)},
                      lsFilas.Where(Function(f) f.Length = 6).Skip(1).Select(Function(f) {f(0), f(2), f(4), f(5)}).ToArray())
+        ' Entity type column: a transfer reads its direction, an increment or decrement its account's type.
+        Assert.Equal({"Caja", "Banco a caja", "Caja a banco", "Caja", "Caja"}, lsFilas.Where(Function(f) f.Length = 6).Skip(1).Select(Function(f) f(3)).ToArray())
         ' Per account: number, name, transfers, adjustments, total.
         Assert.Equal({{"1", "Banco 1"}.Concat(Dinero({-75.0, 0, -75.0})).ToArray(), {"1", "Caja 1"}.Concat(Dinero({75.0, 35.0, 110.0})).ToArray()},
                      lsFilas.Where(Function(f) f.Length = 5).Skip(1).ToArray())
