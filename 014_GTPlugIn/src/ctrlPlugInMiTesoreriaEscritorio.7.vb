@@ -53,7 +53,8 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
                 ' Eliminado status and saved. Only entries without an import id are deleted below.
                 If Not apunteActualizar.TestCurrentFieldValueForNull(ApunteFieldIndex.Idimportacion) Then
                     If empresaActual.ParametroLogsDeApuntes Then
-                        strRazon = DirectCast(Me._frmActualPantalla, frmConfirmacionYRazon).Razon
+                        ' Only the 37608 box carries a reason; the 37601 question has none.
+                        If TypeOf Me._frmActualPantalla Is frmConfirmacionYRazon Then strRazon = DirectCast(Me._frmActualPantalla, frmConfirmacionYRazon).Razon
                         ' Replace swaps the letter n in the token for the number, so 37623 yields
                         ' "##**37623**##" followed by the reason in brackets.
                         strRazon = "##**n**##".Replace("n", (37623).ToString()) & " [" & strRazon & "]. "
@@ -71,10 +72,12 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
                     SistemaPreferencias.ActualPeriodo.EditarExisteApunte(apunteActualizar, apunteActualizar.FechaApunte)
                     SoporteApunte.EditarApunte(apunteActualizar, Nothing)
                 Else
-                    ' A confirmation with reason is asked only when logging is on and logs of
-                    ' deleted items are kept. Cancelling returns before anything is deleted or
-                    ' logged.
-                    If empresaActual.ParametroLogsMantenerLogParaItemEliminados And empresaActual.ParametroLogsDeApuntes Then
+                    ' The reason given in the 37608 box is not asked again. Otherwise a confirmation
+                    ' with reason is asked only when logging is on and logs of deleted items are
+                    ' kept. Cancelling returns before anything is deleted or logged.
+                    If TypeOf Me._frmActualPantalla Is frmConfirmacionYRazon Then
+                        strRazon = "##**n**##".Replace("n", (37621).ToString()) & " [" & DirectCast(Me._frmActualPantalla, frmConfirmacionYRazon).Razon & "]."
+                    ElseIf empresaActual.ParametroLogsMantenerLogParaItemEliminados And empresaActual.ParametroLogsDeApuntes Then
                         resultadoConfirmacion = AyudaPantalla.MostrarConfirmacionYRazonModal(Me, SoporteDeIdiomas.TomarTexto(36202), SoporteDeIdiomas.TomarTexto(37605), frmConfirmacionYRazon.enConfirmacionYRazonTipo.Eliminar, strRazon)
                         If resultadoConfirmacion = enResultadoDePantalla.OK Then
                             strRazon = "##**n**##".Replace("n", (37621).ToString()) & " [" & strRazon & "]."

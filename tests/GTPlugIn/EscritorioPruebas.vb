@@ -113,6 +113,51 @@ Public Class EscritorioPruebas
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Issue 34, 1: con los logs de apuntes y de elementos eliminados, el usuario elige en el
+    ''' escritorio un apunte importado, pulsa Supr y contesta Si a la pregunta 37601: el apunte queda
+    ''' Eliminado, con su log de eliminacion, y no sale ningun mensaje de error.
+    ''' </summary>
+    <Fact>
+    Public Sub Escritorio_EliminarApunteImportadoConLogs_QuedaEliminadoConSuLog()
+        Dim objEmpresa As EmpresaEntity = EmpresaConApuntes()
+        Dim lsMensajes As New List(Of String)
+        objEmpresa.ParametrizacionEmpresa = 256 Or 8192
+        SoporteEmpresas.EditarEmpresa(objEmpresa)
+        ' Un apunte que ya existe pasa a importado, como lo guarda frmImportarGenerel.ImportarApuntes.
+        Dim trans As New CysaTo.HelperClasses.Transaction(Data.IsolationLevel.ReadCommitted, "ImportarApuntes")
+        Dim objApunte As ApunteEntity = SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, Today, Today).Cast(Of ApunteEntity).First()
+        objApunte.IdImpExt = SoporteApunteImportacion.AgregarImportacion(objEmpresa.Idempresa, New ImportacionEntity With {.IdimportacionAplicacion = 1, .Idusuario = 1, .FechaImportacion = Today, .NombreArchivoImportacion = "apuntes.csv"}, trans)
+        SoporteApunte.EditarApunte(objApunte, trans)
+        trans.Commit()
+        PlugInsVentana.Sesion(SoporteUsuarios.ObtenerUsuario(1), objEmpresa)
+
+        Using frm As New PlugInsVentana(), tmrMensajes As New Timer With {.Interval = 200}
+            frm.Abrir("mnuMiTesoreriaEscritorio")
+            ' Tras el login frmAplicacion enfoca el menu actual.
+            frm.Administrador.FocusActualMenu()
+            Dim grdDiaria As UltraGrid = CType(Campo(frm.Panel.Controls.OfType(Of GTPlugIn.ctrlPlugInMiTesoreriaEscritorio)().Single(), "_grdTesoreriaDiaria"), UltraGrid)
+            grdDiaria.ActiveRow = grdDiaria.Rows.Cast(Of UltraGridRow).Single(Function(f) CType(f.Tag, ApunteEntity).Idapunte = objApunte.Idapunte)
+            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grdDiaria, New Object() {New KeyEventArgs(Keys.Delete)})
+            Application.DoEvents()
+
+            ' El usuario lee y cierra el mensaje (modal) que el borrado abriera tras su Si.
+            AddHandler tmrMensajes.Tick, Sub()
+                                             For Each frmMensaje As ElviLin.frmMsgBox In Application.OpenForms.OfType(Of ElviLin.frmMsgBox)().ToList()
+                                                 lsMensajes.Add(frmMensaje.Controls.Find("lblMessage", True).Single().Text)
+                                                 frmMensaje.Close()
+                                             Next
+                                         End Sub
+            tmrMensajes.Start()
+            GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Application.OpenForms.OfType(Of ElviLin.frmMsgBox)().Single().Controls.Find("btnOption1", True).Single(), New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+            Application.DoEvents()
+        End Using
+
+        Assert.Empty(lsMensajes)
+        Assert.Equal(CInt(enDBApunteEstatus.Eliminado), CInt(SoporteApunte.ObtenerApunte(objApunte.Idapunte).IdapunteEstatus))
+        Assert.Contains(SoporteChangeLog.ObtenerChangeLogsParaItem(enDBChangeLogArea.Apunte, objApunte.Idapunte).Cast(Of ChangeLogEntity), Function(l) l.IdchangeLogAccionTipo = enDBChangeLogAccionTipo.Eliminar)
+    End Sub
+
     Private Shared Function Campo(ByVal objeto As Object, ByVal strNombre As String) As Object
         Return objeto.GetType().GetField(strNombre, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(objeto)
     End Function
