@@ -114,7 +114,7 @@ Public Class EscritorioPruebas
     End Sub
 
     ''' <summary>
-    ''' Issue 34, 1: con los logs de apuntes y de elementos eliminados, el usuario elige en el
+    ''' Con los logs de apuntes y de elementos eliminados, el usuario elige en el
     ''' escritorio un apunte importado, pulsa Supr y contesta Si a la pregunta 37601: el apunte queda
     ''' Eliminado, con su log de eliminacion, y no sale ningun mensaje de error.
     ''' </summary>
