@@ -42,13 +42,6 @@ Public Class ConfiguracionPruebas
         Return New UsuarioEntity(objUsuario.Idusuario)
     End Function
 
-    ''' <summary>El usuario contesta Si (el primer boton) en la pregunta que el plug-in abrio.</summary>
-    Private Shared Sub ContestarSi()
-        Dim frmPregunta As ElviLin.frmMsgBox = Application.OpenForms.OfType(Of ElviLin.frmMsgBox)().Single()
-        GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmPregunta.Controls.Find("btnOption1", True).Single(), New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-        Application.DoEvents()
-    End Sub
-
 #End Region
 
     ''' <summary>
@@ -122,7 +115,7 @@ Public Class ConfiguracionPruebas
             frm.Buscar(Of UltraGrid)("grdCajas").ActiveRow = Nothing
             grid.ActiveRow = grid.Rows.Cast(Of UltraGridRow).Single(Function(r) CType(r.Tag, EntidadEntity).Identidad = objBorrar.Identidad)
             CType(frm.Panel.Controls(0), GTPlugIn.ctrlPlugInBase).ManejarHerramientaActivada("btnEntidadesEliminar")
-            ContestarSi()
+            PlugInsVentana.ContestarSi()
 
             Assert.Equal({"Banco 1"}, grid.Rows.Cast(Of UltraGridRow).Select(Function(r) CType(r.Tag, EntidadEntity).NombreEntidad))
         End Using
@@ -194,7 +187,7 @@ Public Class ConfiguracionPruebas
             Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdAlarmas")
             grid.ActiveRow = grid.Rows.Cast(Of UltraGridRow).Single()
             CType(frm.Panel.Controls(0), GTPlugIn.ctrlPlugInBase).ManejarHerramientaActivada("btnAlarmasEliminar")
-            ContestarSi()
+            PlugInsVentana.ContestarSi()
 
             Assert.Equal(0, grid.Rows.Count)
         End Using
@@ -215,7 +208,7 @@ Public Class ConfiguracionPruebas
             Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdUsuarios")
             grid.ActiveRow = grid.Rows.Cast(Of UltraGridRow).Single(Function(r) CType(r.Tag, UsuarioEntity).Idusuario = objOtro.Idusuario)
             CType(frm.Panel.Controls(0), GTPlugIn.ctrlPlugInBase).ManejarHerramientaActivada("btnUsuariosEliminar")
-            ContestarSi()
+            PlugInsVentana.ContestarSi()
 
             Assert.DoesNotContain(objOtro.Idusuario, grid.Rows.Cast(Of UltraGridRow).Select(Function(r) CType(r.Tag, UsuarioEntity).Idusuario))
         End Using

@@ -149,8 +149,7 @@ Public Class EscritorioPruebas
                                              Next
                                          End Sub
             tmrMensajes.Start()
-            GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Application.OpenForms.OfType(Of ElviLin.frmMsgBox)().Single().Controls.Find("btnOption1", True).Single(), New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-            Application.DoEvents()
+            PlugInsVentana.ContestarSi()
         End Using
 
         Assert.Empty(lsMensajes)

@@ -90,6 +90,13 @@ Friend Class PlugInsVentana
         Application.DoEvents()
     End Sub
 
+    ''' <summary>El usuario contesta Si (el primer boton) en la pregunta que el plug-in abrio.</summary>
+    Public Shared Sub ContestarSi()
+        Dim frmPregunta As ElviLin.frmMsgBox = Application.OpenForms.OfType(Of ElviLin.frmMsgBox)().Single()
+        GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmPregunta.Controls.Find("btnOption1", True).Single(), New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>El plug-in que el panel muestra y su control de nombre strNombre.</summary>
     Public Function Buscar(Of T As Control)(ByVal strNombre As String) As T
         Return CType(Panel.Controls(0).Controls.Find(strNombre, True).Single(), T)
