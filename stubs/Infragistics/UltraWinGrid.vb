@@ -276,7 +276,9 @@ Namespace Infragistics.Win.UltraWinGrid
                 For Each kv As KeyValuePair(Of Object, UltraGridRow) In vistas
                     _porObjeto.Add(kv.Key, kv.Value)
                 Next
-                Ordenar()
+                ' While the grid is being filled a row just added stays last, where the parts read it
+                ' back to tag it; EndUpdate sorts again.
+                If _actualizando = 0 Then Ordenar()
                 Selected.Rows.RemoveAll(Function(f) Not _filas.Contains(f))
                 If _activeRow IsNot Nothing AndAlso Not _filas.Contains(_activeRow) Then
                     _activeRow = Nothing
@@ -328,7 +330,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Public Sub EndUpdate()
             If _actualizando > 0 Then _actualizando -= 1
-            If _actualizando = 0 Then Invalidate()
+            If _actualizando = 0 Then Reordenar()
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
