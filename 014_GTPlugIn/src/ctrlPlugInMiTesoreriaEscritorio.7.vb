@@ -71,6 +71,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
                     apunteActualizar.IdapunteEstatus = enDBApunteEstatus.Eliminado
                     SistemaPreferencias.ActualPeriodo.EditarExisteApunte(apunteActualizar, apunteActualizar.FechaApunte)
                     SoporteApunte.EditarApunte(apunteActualizar, Nothing)
+                    SistemaPreferencias.ActualPeriodo.LlevarEmpresaSaldoYRemanente(apunteActualizar.FechaApunte)
                 Else
                     ' The reason given in the 37608 box is not asked again. Otherwise a confirmation
                     ' with reason is asked only when logging is on and logs of deleted items are
@@ -169,11 +170,13 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
         fActualForm = DirectCast(Me._frmActualPantalla, frmImportarGenerel)
 
         If fActualForm.ResultadoDePantalla = enResultadoDePantalla.OK Then
-            ' An import can add accounts and categories as well as entries, so all three are
-            ' refreshed before the grids reload.
+            ' An import can add accounts, categories, clients and suppliers as well as entries,
+            ' so all of them are refreshed before the grids reload.
             _CDSEnviar(enCDS.CuentasActualizar, Nothing, False)
             _CDSEnviar(enCDS.CategoriasActualizar, Nothing, False)
             _CDSEnviar(enCDS.ApuntesActualizar, Nothing, False)
+            _CDSEnviar(enCDS.ModClientes, -1, False)
+            _CDSEnviar(enCDS.ModProveedores, -1, False)
 
             ActualizarDataDelGrids(True, -1)
 

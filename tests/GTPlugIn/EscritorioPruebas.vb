@@ -115,8 +115,9 @@ Public Class EscritorioPruebas
 
     ''' <summary>
     ''' Con los logs de apuntes y de elementos eliminados, el usuario elige en el
-    ''' escritorio un apunte importado, pulsa Supr y contesta Si a la pregunta 37601: el apunte queda
-    ''' Eliminado, con su log de eliminacion, y no sale ningun mensaje de error.
+    ''' escritorio un apunte importado (el pago de banco de 120,50), pulsa Supr y contesta Si a la
+    ''' pregunta 37601: el apunte queda Eliminado, con su log de eliminacion, los totales del dia ya no
+    ''' lo cuentan y no sale ningun mensaje de error.
     ''' </summary>
     <Fact>
     Public Sub Escritorio_EliminarApunteImportadoConLogs_QuedaEliminadoConSuLog()
@@ -126,7 +127,7 @@ Public Class EscritorioPruebas
         SoporteEmpresas.EditarEmpresa(objEmpresa)
         ' Un apunte que ya existe pasa a importado, como lo guarda frmImportarGenerel.ImportarApuntes.
         Dim trans As New CysaTo.HelperClasses.Transaction(Data.IsolationLevel.ReadCommitted, "ImportarApuntes")
-        Dim objApunte As ApunteEntity = SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, Today, Today).Cast(Of ApunteEntity).First()
+        Dim objApunte As ApunteEntity = SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, Today, Today).Cast(Of ApunteEntity).First(Function(a) a.SaldoApunte = 120.5)
         objApunte.IdImpExt = SoporteApunteImportacion.AgregarImportacion(objEmpresa.Idempresa, New ImportacionEntity With {.IdimportacionAplicacion = 1, .Idusuario = 1, .FechaImportacion = Today, .NombreArchivoImportacion = "apuntes.csv"}, trans)
         SoporteApunte.EditarApunte(objApunte, trans)
         trans.Commit()
@@ -150,6 +151,11 @@ Public Class EscritorioPruebas
                                          End Sub
             tmrMensajes.Start()
             PlugInsVentana.ContestarSi()
+
+            ' Pagos solo los 40 de caja; banco 1000 + 500.
+            Dim filaTotal As UltraGridRow = CType(Campo(frm.Panel.Controls.OfType(Of GTPlugIn.ctrlPlugInMiTesoreriaEscritorio)().Single(), "_grdTesoreriaDiariaTotal"), UltraGrid).Rows(0)
+            Assert.Equal({PresentacionNumeros.GetDoubleAsMoneyString(-40), PresentacionNumeros.GetDoubleAsMoneyString(1500)},
+                         {CStr(filaTotal.Cells("colTDTPagosDiarios").Value), CStr(filaTotal.Cells("colTDTBanco").Value)})
         End Using
 
         Assert.Empty(lsMensajes)
