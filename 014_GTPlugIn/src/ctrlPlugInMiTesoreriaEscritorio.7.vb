@@ -49,6 +49,9 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
             bTieneNotificacion = PeriodoInfo.ApunteTieneNotificacion(apunteActualizar)
 
             Try
+                ' The date is taken before removal because the balance and remainder are
+                ' recalculated from that date once the entry is gone.
+                dtFechaApunte = apunteActualizar.FechaApunte
                 ' An entry with an import id is never physically removed. It is switched to the
                 ' Eliminado status and saved. Only entries without an import id are deleted below.
                 If Not apunteActualizar.TestCurrentFieldValueForNull(ApunteFieldIndex.Idimportacion) Then
@@ -71,7 +74,6 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
                     apunteActualizar.IdapunteEstatus = enDBApunteEstatus.Eliminado
                     SistemaPreferencias.ActualPeriodo.EditarExisteApunte(apunteActualizar, apunteActualizar.FechaApunte)
                     SoporteApunte.EditarApunte(apunteActualizar, Nothing)
-                    SistemaPreferencias.ActualPeriodo.LlevarEmpresaSaldoYRemanente(apunteActualizar.FechaApunte)
                 Else
                     ' The reason given in the 37608 box is not asked again. Otherwise a confirmation
                     ' with reason is asked only when logging is on and logs of deleted items are
@@ -87,14 +89,12 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
                         End If
                     End If
 
-                    ' The date is taken before removal because the balance and remainder are
-                    ' recalculated from that date once the entry is gone.
-                    dtFechaApunte = apunteActualizar.FechaApunte
                     SistemaPreferencias.ActualPeriodo.EliminarExisteApunte(apunteActualizar)
                     ' The second argument is True when deleted-item logs are not kept.
                     SoporteApunte.EliminarApunte(apunteActualizar, Not empresaActual.ParametroLogsMantenerLogParaItemEliminados, Nothing)
-                    SistemaPreferencias.ActualPeriodo.LlevarEmpresaSaldoYRemanente(dtFechaApunte)
                 End If
+                ' Both paths recalculate the balance and remainder from the entry's date.
+                SistemaPreferencias.ActualPeriodo.LlevarEmpresaSaldoYRemanente(dtFechaApunte)
 
                 ' The period caption is rebuilt after the change so it reflects the new state of
                 ' the period.

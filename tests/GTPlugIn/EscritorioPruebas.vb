@@ -137,7 +137,8 @@ Public Class EscritorioPruebas
             frm.Abrir("mnuMiTesoreriaEscritorio")
             ' Tras el login frmAplicacion enfoca el menu actual.
             frm.Administrador.FocusActualMenu()
-            Dim grdDiaria As UltraGrid = CType(Campo(frm.Panel.Controls.OfType(Of GTPlugIn.ctrlPlugInMiTesoreriaEscritorio)().Single(), "_grdTesoreriaDiaria"), UltraGrid)
+            Dim escritorio As GTPlugIn.ctrlPlugInMiTesoreriaEscritorio = frm.Panel.Controls.OfType(Of GTPlugIn.ctrlPlugInMiTesoreriaEscritorio)().Single()
+            Dim grdDiaria As UltraGrid = CType(Campo(escritorio, "_grdTesoreriaDiaria"), UltraGrid)
             grdDiaria.ActiveRow = grdDiaria.Rows.Cast(Of UltraGridRow).Single(Function(f) CType(f.Tag, ApunteEntity).Idapunte = objApunte.Idapunte)
             GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grdDiaria, New Object() {New KeyEventArgs(Keys.Delete)})
             Application.DoEvents()
@@ -153,7 +154,7 @@ Public Class EscritorioPruebas
             PlugInsVentana.ContestarSi()
 
             ' Pagos solo los 40 de caja; banco 1000 + 500.
-            Dim filaTotal As UltraGridRow = CType(Campo(frm.Panel.Controls.OfType(Of GTPlugIn.ctrlPlugInMiTesoreriaEscritorio)().Single(), "_grdTesoreriaDiariaTotal"), UltraGrid).Rows(0)
+            Dim filaTotal As UltraGridRow = CType(Campo(escritorio, "_grdTesoreriaDiariaTotal"), UltraGrid).Rows(0)
             Assert.Equal({PresentacionNumeros.GetDoubleAsMoneyString(-40), PresentacionNumeros.GetDoubleAsMoneyString(1500)},
                          {CStr(filaTotal.Cells("colTDTPagosDiarios").Value), CStr(filaTotal.Cells("colTDTBanco").Value)})
         End Using
