@@ -195,8 +195,8 @@ Public Class DALNENIAServicios
                             While (servicio.Status = System.ServiceProcess.ServiceControllerStatus.StartPending)
                                 ' Elapsed time is counted from dtDesde, set before the pending
                                 ' wait, so both waits share one starting point.
-                                If DateDiff(DateInterval.Minute, dtDesde, Now) > iTimeoutSegundos Then
-                                    'es mas de X minuto que servicio esta iniciando
+                                If DateDiff(DateInterval.Second, dtDesde, Now) > iTimeoutSegundos Then
+                                    'es mas de X segundos que servicio esta iniciando
                                     strMsjErr = _strGeneralServicioErrorTimeoutEsperaIniciar.Replace("#*#", strServicioNombre)
                                     bContinuar = False
                                     Exit While
@@ -295,8 +295,8 @@ Public Class DALNENIAServicios
                             'preguntar si el servicio esta en proceso de detener 
                             While (servicio.Status = System.ServiceProcess.ServiceControllerStatus.StopPending)
                                 ' Also measured from dtDesde, shared with the pending wait above.
-                                If DateDiff(DateInterval.Minute, dtDesde, Now) > iTimeoutSegundos Then
-                                    'es mas de X minuto que servicio esta detenendo
+                                If DateDiff(DateInterval.Second, dtDesde, Now) > iTimeoutSegundos Then
+                                    'es mas de X segundos que servicio esta detenendo
                                     strMsjErr = _strGeneralServicioErrorEsperaDetener.Replace("#*#", strServicioNombre)
                                     bContinuar = False
                                     Exit While
