@@ -27,7 +27,7 @@ Public Class frmDetenerParaEntrarMainThread
 
     Private Delegate Sub delOnDetenerParaEntrarMainThread(ByVal data As Object)
     Public Sub OnDetenerParaEntrarMainThread(ByVal data As Object)
-        ' Failures while posting the call are swallowed, so the caller gets no error.
+        ' Failures while posting the call are logged, not rethrown, so the calling worker thread goes on.
         Try
             If Me.InvokeRequired Then
                 Dim d As New delOnDetenerParaEntrarMainThread(AddressOf DetenerParaEntrarMainThread)
@@ -38,6 +38,7 @@ Public Class frmDetenerParaEntrarMainThread
                 DetenerParaEntrarMainThread(data)
             End If
         Catch ex As Exception
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         End Try
     End Sub
 
