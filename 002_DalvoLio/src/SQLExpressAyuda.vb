@@ -286,13 +286,13 @@ Public Class SQLExpressAyuda
             db = srv.Databases(ObtenerNombreProductoCorto())
             ' 10 is the percentage of free space to leave in the database files after the
             ' shrink.
-            db.Shrink(10, ShrinkMethod.NoTruncate)
+            db.Shrink(10, ShrinkMethod.Default)
             db.TruncateLog()
         Catch
         Finally
             Try
                 db = Nothing
-                srv.ConnectionContext.Cancel()
+                srv.ConnectionContext.Disconnect()
                 srv = Nothing
             Catch
             End Try
@@ -367,7 +367,7 @@ Public Class SQLExpressAyuda
             bSigo = False
         Finally
             Try
-                srv.ConnectionContext.Cancel()
+                srv.ConnectionContext.Disconnect()
                 srv = Nothing
             Catch
             End Try
@@ -396,7 +396,7 @@ Public Class SQLExpressAyuda
             bSigo = False
         Finally
             Try
-                srv.ConnectionContext.Cancel()
+                srv.ConnectionContext.Disconnect()
                 srv = Nothing
             Catch
             End Try
