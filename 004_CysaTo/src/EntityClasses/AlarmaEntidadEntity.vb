@@ -720,7 +720,7 @@ Namespace EntityClasses
 												CType(Nothing, IPredicateExpression), _
 												CType(Nothing, IRelationCollection), _
 												"Alarma", _
-												SD.LLBLGen.Pro.ORMSupportClasses.RelationType.OneToOne)
+												SD.LLBLGen.Pro.ORMSupportClasses.RelationType.ManyToOne)
 			End Get
 		End Property
 		''' <summary>Returns a prefetch path element which can be used by a LLBLGen Pro runtime framework client to specify the prefetch path for this element in a fetch query.</summary>
