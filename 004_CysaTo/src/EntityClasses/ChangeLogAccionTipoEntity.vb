@@ -353,12 +353,12 @@ Namespace EntityClasses
 
 		''' <summary>Retrieves all related entities having a 1:n relation with the current entity, using the relation specified. </summary>
 		Public Overridable Function GetMultiChangeLog(forceFetch As Boolean, entityFactoryToUse As IEntityFactory,  Filter As IPredicateExpression ) As ChangeLogCollection
-			' And binds tighter than Or, so this reads as (Not fetched) Or forceFetch Or
-			' (alwaysFetch AndAlso not serializing, deserializing or in design mode). The
-			' serializing and design-mode checks only hold back the always-fetch case; an
-			' unfetched or forced collection is loaded regardless. Or does not short-circuit, so
-			' every operand is evaluated.
-			If Not _alreadyFetchedChangeLog Or forceFetch Or _alwaysFetchChangeLog AndAlso Not IsSerializing AndAlso Not IsDeserializing AndAlso Not InDesignMode Then
+			' The parentheses make this read as ((Not fetched) Or forceFetch Or alwaysFetch)
+			' AndAlso not serializing, deserializing or in design mode. The serializing and
+			' design-mode checks hold back every case; no collection is loaded while
+			' serializing, deserializing or in design mode. Or does not short-circuit, so
+			' every operand inside the parentheses is evaluated.
+			If (Not _alreadyFetchedChangeLog Or forceFetch Or _alwaysFetchChangeLog) AndAlso Not IsSerializing AndAlso Not IsDeserializing AndAlso Not InDesignMode Then
 			
 				' Enlists the collection in this entity's transaction so the read runs on the same
 				' connection as any pending writes.
@@ -401,7 +401,7 @@ Namespace EntityClasses
 		''' <summary>Retrieves all related entities of type 'ChangeLogAreaEntity' using a relation of type 'm:n'.</summary>
 		''' <returns>A collection of 'ChangeLogAreaEntity'</returns>
 		Public Overridable Function GetMultiChangeLogAreaCollectionViaChangeLog(forceFetch As Boolean, entityFactoryToUse As IEntityFactory) As ChangeLogAreaCollection
-			If Not _alreadyFetchedChangeLogAreaCollectionViaChangeLog Or forceFetch Or _alwaysFetchChangeLogAreaCollectionViaChangeLog AndAlso Not IsSerializing AndAlso Not IsDeserializing AndAlso Not InDesignMode Then
+			If (Not _alreadyFetchedChangeLogAreaCollectionViaChangeLog Or forceFetch Or _alwaysFetchChangeLogAreaCollectionViaChangeLog) AndAlso Not IsSerializing AndAlso Not IsDeserializing AndAlso Not InDesignMode Then
 				If Me.ParticipatesInTransaction AndAlso Not _changeLogAreaCollectionViaChangeLog.ParticipatesInTransaction Then
 					Transaction.Add(_changeLogAreaCollectionViaChangeLog)
 				End If
@@ -436,7 +436,7 @@ Namespace EntityClasses
 		''' <summary>Retrieves all related entities of type 'EmpresaEntity' using a relation of type 'm:n'.</summary>
 		''' <returns>A collection of 'EmpresaEntity'</returns>
 		Public Overridable Function GetMultiEmpresaCollectionViaChangeLog(forceFetch As Boolean, entityFactoryToUse As IEntityFactory) As EmpresaCollection
-			If Not _alreadyFetchedEmpresaCollectionViaChangeLog Or forceFetch Or _alwaysFetchEmpresaCollectionViaChangeLog AndAlso Not IsSerializing AndAlso Not IsDeserializing AndAlso Not InDesignMode Then
+			If (Not _alreadyFetchedEmpresaCollectionViaChangeLog Or forceFetch Or _alwaysFetchEmpresaCollectionViaChangeLog) AndAlso Not IsSerializing AndAlso Not IsDeserializing AndAlso Not InDesignMode Then
 				If Me.ParticipatesInTransaction AndAlso Not _empresaCollectionViaChangeLog.ParticipatesInTransaction Then
 					Transaction.Add(_empresaCollectionViaChangeLog)
 				End If
@@ -469,7 +469,7 @@ Namespace EntityClasses
 		''' <summary>Retrieves all related entities of type 'UsuarioEntity' using a relation of type 'm:n'.</summary>
 		''' <returns>A collection of 'UsuarioEntity'</returns>
 		Public Overridable Function GetMultiUsuarioCollectionViaChangeLog(forceFetch As Boolean, entityFactoryToUse As IEntityFactory) As UsuarioCollection
-			If Not _alreadyFetchedUsuarioCollectionViaChangeLog Or forceFetch Or _alwaysFetchUsuarioCollectionViaChangeLog AndAlso Not IsSerializing AndAlso Not IsDeserializing AndAlso Not InDesignMode Then
+			If (Not _alreadyFetchedUsuarioCollectionViaChangeLog Or forceFetch Or _alwaysFetchUsuarioCollectionViaChangeLog) AndAlso Not IsSerializing AndAlso Not IsDeserializing AndAlso Not InDesignMode Then
 				If Me.ParticipatesInTransaction AndAlso Not _usuarioCollectionViaChangeLog.ParticipatesInTransaction Then
 					Transaction.Add(_usuarioCollectionViaChangeLog)
 				End If
