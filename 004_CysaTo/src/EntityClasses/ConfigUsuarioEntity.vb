@@ -253,7 +253,7 @@ Namespace EntityClasses
                 ' Turning the flag off drops the cached user, so the next read of Usuario goes to
                 ' the database again. Turning it on keeps whatever is attached.
                 If _alreadyFetchedUsuario AndAlso Not value Then
-                    Me._usuario = Nothing
+                    DesetupSyncUsuario(True, False)
                 End If
                 _alreadyFetchedUsuario = Value
             End Set
