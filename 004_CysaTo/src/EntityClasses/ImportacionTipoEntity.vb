@@ -962,10 +962,10 @@ Namespace EntityClasses
 				Return _alreadyFetchedImportacionAplicacion
 			End Get
 			Set(value As Boolean)
-				' Turning the flag off drops the reference directly, without detaching sync or
-				' touching the foreign key.
+				' Turning the flag off detaches sync and drops the reference, without touching
+				' the foreign key.
 				If _alreadyFetchedImportacionAplicacion AndAlso Not value Then
-					_importacionAplicacion = Nothing
+					DesetupSyncImportacionAplicacion(True, False)
 				End If
 				_alreadyFetchedImportacionAplicacion = value
 			End Set
