@@ -1011,7 +1011,7 @@ Namespace EntityClasses
 				' Turning the flag off drops the held company, so the next Empresa access fetches
 				' it again.
 				If Me._alreadyFetchedEmpresa AndAlso Not value Then
-					Me._empresa = Nothing
+					DesetupSyncEmpresa(True, False)
 				End If
 				Me._alreadyFetchedEmpresa = value
 			End Set
