@@ -1020,7 +1020,7 @@ Namespace EntityClasses
 				' True to False drops the held Empresa reference, so the next read of Empresa
 				' fetches by Idempresa.
 				If _alreadyFetchedEmpresa AndAlso Not value Then
-					_empresa = Nothing
+					DesetupSyncEmpresa(true, False)
 				End If
 				_alreadyFetchedEmpresa = value
 			End Set
