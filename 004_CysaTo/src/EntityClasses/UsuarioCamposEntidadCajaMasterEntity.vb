@@ -928,7 +928,7 @@ Namespace EntityClasses
 			End Get
 			Set
 				If _alreadyFetchedEmpresa AndAlso Not value Then
-					Me._empresa = Nothing
+					Me.DesetupSyncEmpresa(True, False)
 				End If
 				Me._alreadyFetchedEmpresa = value
 			End Set
