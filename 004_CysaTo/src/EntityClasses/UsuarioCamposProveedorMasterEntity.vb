@@ -1193,10 +1193,10 @@ Namespace EntityClasses
 				Return Me._alreadyFetchedEmpresa
 			End Get
 			Set
-				' Turning the flag off drops the reference without unlinking, so the next read of
+				' Turning the flag off unlinks the company but keeps Idempresa, so the next read of
 				' Empresa loads it again by Idempresa.
 				If Me._alreadyFetchedEmpresa AndAlso Not value Then
-					Me._empresa = Nothing
+					Me.DesetupSyncEmpresa(True, False)
 				End If
 				Me._alreadyFetchedEmpresa = value
 			End Set
