@@ -321,6 +321,9 @@ Public Class SoporteApunte
         End If
 
         If Not lsEntidad Is Nothing Then
+            If lsEntidad.Count = 0 Then
+                Return New ApunteCollection
+            End If
             oFilterAux = New PredicateExpression
             Dim oEntidadID As Integer
             ' An entry matches when any listed entity is its origin or its destination.
@@ -372,6 +375,7 @@ Public Class SoporteApunte
 
         Filtro = New PredicateExpression
         Filtro.Add(New FieldCompareValuePredicate(ApunteFields.Idempresa, ComparisonOperator.Equal, iIDEmpresa))
+        Filtro.AddWithAnd(New FieldCompareValuePredicate(ApunteFields.IdapunteTipo, ComparisonOperator.Equal, iIdApunteTipo))
 
         If iIdCliente > 0 Then
             ' Add joins with AND, as AddWithAnd does.
