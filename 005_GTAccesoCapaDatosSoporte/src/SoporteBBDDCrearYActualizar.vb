@@ -30,7 +30,7 @@ Public Class SoporteBBDDCrearYActualizar
             ' Embedded resources are named assembly name plus file name, e.g.
             ' "Lib.GestionTesoreria.sql" for an assembly called Lib.
             stream = assembly.GetManifestResourceStream(strAssemblyName.Name & "." & strName)
-            strData = New IO.StreamReader(stream, System.Text.Encoding.UTF7)
+            strData = New IO.StreamReader(stream, System.Text.Encoding.UTF8)
             strSqlTmp = strData.ReadToEnd
         Catch ex As Exception
             Throw New Exception(ex.Message, ex.InnerException)
