@@ -1,4 +1,5 @@
 Imports System.Collections.Generic
+Imports System.ComponentModel
 Imports CysaTo.CollectionClasses
 Imports CysaTo.EntityClasses
 Imports CysaTo.HelperClasses
@@ -199,6 +200,7 @@ Public Class SoporteGrupodeUsuarios
 
         usuarios = grupoUsuario.GetMultiUsuarioCollectionViaUsuarioUsuarioGrupo(False)
         usuarios.SortClauses = sort
+        usuarios.Sort(CInt(UsuarioFieldIndex.NombreUsuario), ListSortDirection.Ascending)
 
         If usuarios.Count > 0 Then
             strUsuariosParaGrupo = String.Empty
