@@ -256,10 +256,9 @@ Public Class SoportePlanificaciones
         'para el criterio frequencia usamos directamente el NroApuntesPlan, pues en la tabla frequencia guarda el número de repeticiones aconsejadas;
         'evaluamos que hay criterios de frequencia y que no hay seleccionada ninguna frequencia concreta
         If dicCriterioBusqueda.ContainsKey(enDBCriterioBusquedaPlanificacion.Frequencia) And bIncluirFrequencia Then
-            ' The threshold is read from the NroApuntesPlan entry, not from the Frequencia entry.
-            ' That key must therefore be present whenever Frequencia is used with
-            ' bIncluirFrequencia set, or the dictionary lookup throws.
-            oPredicate.AddWithAnd(HelperClasses.PlanFields.NroApuntesPlan >= dicCriterioBusqueda(enDBCriterioBusquedaPlanificacion.NroApuntesPlan))
+            ' The threshold is read from the Frequencia entry and compared with NroApuntesPlan.
+            ' That key is checked above, so the lookup only runs when it is present.
+            oPredicate.AddWithAnd(HelperClasses.PlanFields.NroApuntesPlan >= dicCriterioBusqueda(enDBCriterioBusquedaPlanificacion.Frequencia))
         End If
 
         'ordenamos
