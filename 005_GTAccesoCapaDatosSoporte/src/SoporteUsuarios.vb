@@ -164,8 +164,8 @@ Public Class SoporteUsuarios
             'Iteramos los usuarios obtenidos
             For Each usuario In colUsuarios
 
-                bWhereEmpresaNoEstaAgregado = False
-                bWhereGrupoNoEstaAgregado = False
+                bWhereEmpresaNoEstaAgregado = Not dicCriterioBusqueda.ContainsKey(enDBCriterioBusquedaUsuario.Empresas)
+                bWhereGrupoNoEstaAgregado = Not dicCriterioBusqueda.ContainsKey(enDBCriterioBusquedaUsuario.GrupoUsuario)
 
                 'Componemos la condición de empresa 
                 If (dicCriterioBusqueda.ContainsKey(enDBCriterioBusquedaUsuario.Empresas)) Then
@@ -208,8 +208,8 @@ Public Class SoporteUsuarios
                     End If
                 End If
 
-                ' A user is kept only when both flags are set. A flag becomes true only when its
-                ' key is present and either holds -1 or matches one of the user's links.
+                ' A user is kept only when both flags are set. A flag starts true when its key is
+                ' absent; otherwise it becomes true when the key holds -1 or matches one of the user's links.
                 If (bWhereEmpresaNoEstaAgregado And bWhereGrupoNoEstaAgregado) Then
                     colUsuarioAIncluir.Add(usuario)
                 End If
@@ -217,7 +217,7 @@ Public Class SoporteUsuarios
             Next
 
         Else
-            colUsuarioAIncluir = New UsuarioCollection
+            colUsuarioAIncluir = colUsuarios
         End If
 
         Return colUsuarioAIncluir
@@ -269,7 +269,7 @@ Public Class SoporteUsuarios
             pe.Add(UsuarioFields.EsBorradoUsuario = False)
         End If
 
-        pe.AddWithOr(New FieldCompareNullPredicate(UsuarioFields.EmailUsuario))
+        pe.AddWithAnd(New FieldCompareNullPredicate(UsuarioFields.EmailUsuario, True))
 
 
         so = New SortExpression
