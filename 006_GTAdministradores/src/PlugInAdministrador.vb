@@ -270,9 +270,9 @@ Public Class PlugInAdministrador
         Dim firstVisibleMenu As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = Nothing
         Dim actualVisibleMenu As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = Nothing
 
-        If bKeepActualMenu Then
-            ' True requires a current module whose Tag holds its menu item. False forces the reset
-            ' below to the first visible entry.
+        If bKeepActualMenu AndAlso Not _plugInCurrent Is Nothing Then
+            ' True keeps the current module's menu item, read from its Tag. False, or no current
+            ' module, forces the reset below to the first visible entry.
             actualVisibleMenu = CType(_plugInCurrent.Tag, Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem)
         End If
 
