@@ -471,6 +471,9 @@ Partial Public Class RibbonAdministrador
 
             If lstAlarmaExpiradaPorFecha.Count > 1 Then
                 iPosDropDownList = iPosDropDownList + 1
+                If _utmRibbon.Tools.Exists(CC_AlarmaNombreDropDownList & iPosDropDownList.ToString) = False Then
+                    Continue For
+                End If
 
                 ctlAlarmaContainer = _utmRibbon.Tools.Item(CC_AlarmaNombreDropDownList & iPosDropDownList.ToString)
                 ccAlarmaDropDownList = ctlAlarmaContainer.Control
@@ -568,6 +571,9 @@ Partial Public Class RibbonAdministrador
                 ccAlarmaDropDownList.EndUpdate()
             Else
                 iPosButton = iPosButton + 1
+                If _utmRibbon.Tools.Exists(CC_AlarmaNombreButton & iPosButton.ToString) = False Then
+                    Continue For
+                End If
 
                 ctlAlarmaContainer = _utmRibbon.Tools.Item(CC_AlarmaNombreButton & iPosButton.ToString)
                 ccAlarma = ctlAlarmaContainer.Control
@@ -592,6 +598,7 @@ Partial Public Class RibbonAdministrador
                                                  SoporteDeIdiomas.TomarTextoConArgs(5604, _
                                                                                     New String() {RalvoNia.CalendarioInfo.ObtenerFechaLargo(AlarmaExpirada.FechaAlarmaExpirada.Value)})
                 Else
+                    lDiasExpirada = -1
                     ccAlarma.ButtonText = SoporteDeIdiomas.TomarTexto(5502)
                     ccAlarma.ButtonToolTipText = ccAlarma.ButtonToolTipText & _
                                                  SoporteDeIdiomas.TomarTexto(5603)
