@@ -297,11 +297,11 @@ Public Class TiempoAdministrador
       dtEmpresaControlEsteAno = New Date(dtEmpresaUltimoControl.Year, dtEmpresaFechaPeriodoInicial.Month, dtEmpresaFechaPeriodoInicial.Day)
 
       'hay un año entre alfa y omega?
-      If dtEmpresaUltimoControl.CompareTo(dtEmpresaFechaPeriodoInicial) > 0 Then dtEmpresaControlEsteAno = dtEmpresaControlEsteAno.AddYears(1)
+      If dtEmpresaUltimoControl.CompareTo(dtEmpresaControlEsteAno) >= 0 Then dtEmpresaControlEsteAno = dtEmpresaControlEsteAno.AddYears(1)
 
       ' The yearly date uses the last check's year with the initial period's month and day. It
-      ' moves one year on when the last check is after the initial period date. For example,
-      ' initial 1 Mar 2020 and last check 10 Jan 2024 give 1 Mar 2025.
+      ' moves one year on when the last check is on or after that yearly date. For example,
+      ' initial 1 Mar 2020 and last check 10 Jan 2024 give 1 Mar 2024.
       If dtNow.CompareTo(dtEmpresaControlEsteAno) >= 0 Then
 
         'Ha habido un cambio de año(o se va alguien pues hay que ascender de categoria....)
@@ -322,7 +322,7 @@ Public Class TiempoAdministrador
             'llevamos la empresa
             bSeguir = LlevarEmpresaPeriodos(oEmpresaSelecionada, dtNow)
             ' On the first check after start no PeriodosLlevados event is raised.
-            If Not bPrimerControl Then
+            If bSeguir AndAlso Not bPrimerControl Then
               RaiseEvent OnCDS(enCDS.PeriodosLlevados, Nothing)
             End If
           End If
