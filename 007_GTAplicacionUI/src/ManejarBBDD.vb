@@ -267,6 +267,9 @@ Public Class ManejarBBDD
                         ' After a new version is added, this Case must point to the next constant
                         ' instead.
                         strDBActual = BBDD_VersionesActual
+                    Case Else
+                        strMesajeError = TomarTextoConArgs(79609, strDBActual, BBDD_VersionesActual, String.Empty)
+                        blnOk = False
                 End Select
             End While
         End If
@@ -545,8 +548,9 @@ Public Class ManejarBBDD
         Try
             Dim thisExe As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
             Dim strm As System.IO.Stream = thisExe.GetManifestResourceStream(thisExe.GetName().Name & "." & strName)
-            Dim reader As New System.IO.StreamReader(strm, System.Text.Encoding.UTF7)
-            GetSql = reader.ReadToEnd()
+            Using reader As New System.IO.StreamReader(strm, System.Text.Encoding.UTF7)
+                GetSql = reader.ReadToEnd()
+            End Using
         Catch ex As Exception
             ' Only the message and the inner exception are carried over. The caller's catch reads
             ' the innermost message.
@@ -606,6 +610,7 @@ Public Class ManejarBBDD
                 strMesajeError = TomarTexto(79629)
                 blnOk = False
             End If
+            frmBBDDRes.Dispose()
         End If
 
         ManejarRespaldo = blnOk
