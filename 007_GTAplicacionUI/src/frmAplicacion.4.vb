@@ -180,13 +180,9 @@ Partial Public Class frmAplicacion
 
         If Not IsNothing(SistemaPreferencias.ActualPeriodo) Then
 
-            If SistemaPreferencias.ActualPeriodo.FechaPeriodoInicialDia.Year > Date.Today.Year Then
-                ' The day must exist in the target year: a 29 February start throws in a
-                ' non-leap year.
-                dAuxDefault = New Date(SistemaPreferencias.ActualPeriodo.FechaPeriodoUltimoDia.Year, dAuxDefault.Month, dAuxDefault.Day)
-            Else
-                dAuxDefault = New Date(SistemaPreferencias.ActualPeriodo.FechaPeriodoInicialDia.Year, dAuxDefault.Month, dAuxDefault.Day)
-            End If
+            ' The day must exist in the target year: a 29 February start throws in a
+            ' non-leap year.
+            dAuxDefault = New Date(SistemaPreferencias.ActualPeriodo.FechaPeriodoInicialDia.Year, dAuxDefault.Month, dAuxDefault.Day)
 
         Else
 
