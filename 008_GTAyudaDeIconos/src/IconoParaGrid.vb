@@ -117,10 +117,13 @@ Public Class IconoParaGrid
 
                 'Obtenemos la imagen del digito
                 'Clonar la imagen, para obtener una copia y no la del objeto en si (ya que el objeto en si dibuja la imagen nesesita clonarla) y cuando la manipula, queda cambiada para siempre
-                iconoDigitoParaSecuencia = DirectCast(ObtenerIconoDigito(alturaDeLaFile, iDigitotemp).Clone, System.Drawing.Bitmap)
+                Dim iconoDigitoOrigen As System.Drawing.Bitmap = ObtenerIconoDigito(alturaDeLaFile, iDigitotemp)
+                iconoDigitoParaSecuencia = DirectCast(iconoDigitoOrigen.Clone, System.Drawing.Bitmap)
 
                 'Asegurarse que el numero se acomode opcionalmente el numero a la derecha de la seception
                 iconoGraphics.DrawImage(iconoDigitoParaSecuencia, iX - iconoDigitoParaSecuencia.Width, ObtenerIconoParaEntidad.Height - iconoDigitoParaSecuencia.Height)
+                iconoDigitoParaSecuencia.Dispose()
+                iconoDigitoOrigen.Dispose()
 
                 'Hacer el nuevo valor de X, a descontar, de tal manera que quede un espacion de 1 de diferencia entre los anchos de los números de la secuencia
                 iX = iX - (iDigitoAnchotemp + 1)
@@ -139,6 +142,7 @@ Public Class IconoParaGrid
 
         'Grabar los cambios realizados
         iconoGraphics.Save()
+        iconoGraphics.Dispose()
 
         'Y retornar la imagen
 
@@ -685,6 +689,7 @@ Public Class IconoParaGrid
 
             'Asegurarse que el numero se acomode opcionalmente el numero a la derecha de la seception
             iconoGraphics.DrawImage(iconoDigitoParaSecuencia, iX - iconoDigitoParaSecuencia.Width, ObtenerIconoParaAlarmaGrupo.Height - iconoDigitoParaSecuencia.Height)
+            iconoDigitoParaSecuencia.Dispose()
 
             'Hacer el nuevo valor de X, a descontar, de tal manera que quede un espacion de 1 de diferencia entre los anchos de los números de la secuencia
             iX = iX - (iDigitoAnchotemp + 1)
@@ -692,6 +697,7 @@ Public Class IconoParaGrid
 
         'Grabar los cambios realizados
         iconoGraphics.Save()
+        iconoGraphics.Dispose()
 
         'Y retornar la imagen
 
