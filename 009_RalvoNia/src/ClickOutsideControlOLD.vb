@@ -15,10 +15,10 @@ Public Class ClickOutsideControlOLD
   ' para manejar el hook del mouse
   Private hMouseHook As Integer
   ''' <summary>
-  ''' Kept in a Shared field so the delegate stays reachable while the native hook holds a pointer
+  ''' Kept in a field of each instance so the delegate stays reachable while the native hook holds a pointer
   ''' to it. If the delegate were collected, the callback would fail.
   ''' </summary>
-  Private Shared MouseHookProcedure As HookProc
+  Private MouseHookProcedure As HookProc
   '
   ' para manejar los miembros
   Private _ctrlTarget As System.Windows.Forms.Control
@@ -160,7 +160,7 @@ Public Class ClickOutsideControlOLD
 
         '' Check for are under the exclude area
         If _excludeArea.X >= 0 Or _excludeArea.Y >= 0 Then
-          If (mhs.pt.x > Me._ctrlTarget.PointToScreen(ctlsPointUpperLeftCorner).X + _excludeArea.X) And (mhs.pt.x < Me._ctrlTarget.PointToScreen(ctlsPointUpperLeftCorner).X + Me._ctrlTarget.Width) And _
+          If (mhs.pt.x > Me._ctrlTarget.PointToScreen(ctlsPointUpperLeftCorner).X + _excludeArea.X) And (mhs.pt.x < Me._ctrlTarget.PointToScreen(ctlsPointUpperLeftCorner).X + _excludeArea.X + _excludeArea.Width) And _
              (mhs.pt.y > Me._ctrlTarget.PointToScreen(ctlsPointUpperLeftCorner).Y + _excludeArea.Y) And (mhs.pt.y < Me._ctrlTarget.PointToScreen(ctlsPointUpperLeftCorner).Y + _excludeArea.Y + _excludeArea.Height) Then
             '' Enter in Exception area
             bClickOutOfBounds = True
@@ -192,11 +192,11 @@ Public Class ClickOutsideControlOLD
           End If
         End If
       End If
-      ' Passes the message on so that other hooks in the system still receive it.
-      iReturnvalue = CallNextHookEx(hMouseHook, iCode, wParam, lParam)
     Catch ex As Exception
       ' por el momento no efectuamos nada
     End Try
+    ' Passes the message on so that other hooks in the system still receive it.
+    iReturnvalue = CallNextHookEx(hMouseHook, iCode, wParam, lParam)
     Return iReturnvalue
   End Function
 End Class ' de ClickOutsideControlOLD
