@@ -19,7 +19,7 @@ Public Class ExplorerSkinNormal
       Dim Map As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarKeyActionMapping = uebTarget.KeyActionMappings(i)
 
       'If Key is Tab clear the Mapping
-      If (Map.KeyCode And Keys.Tab) = Keys.Tab Then
+      If Map.KeyCode = Keys.Tab Then
         uebTarget.KeyActionMappings.Remove(Map)
       End If
     Next
