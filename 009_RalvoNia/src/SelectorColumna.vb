@@ -36,7 +36,7 @@ Public Class SelectorColumna
         '_cmGridColumnSelector
         ' 
         _cmGridColumnSelector = New Global.System.Windows.Forms.ContextMenuStrip
-        _cmGridColumnSelector.Font = New Global.System.Drawing.Font("Arial", CType(9.75, Single), Global.System.Drawing.FontStyle.Regular, Global.System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        _cmGridColumnSelector.Font = font
         _cmGridColumnSelector.Name = "cmGridColumnSelector"
         ' The check margin is what shows whether each column item is checked.
         _cmGridColumnSelector.ShowCheckMargin = True
@@ -56,6 +56,10 @@ Public Class SelectorColumna
             Me._grdTarget = Nothing
         End If
         If Me._dicColumSelector IsNot Nothing Then Me._dicColumSelector.Clear()
+        If Me._cmGridColumnSelector IsNot Nothing Then
+            Me._cmGridColumnSelector.Dispose()
+            Me._cmGridColumnSelector = Nothing
+        End If
     End Sub
 
 
