@@ -360,7 +360,7 @@ Public Class CalendarioInfo
   End Function
 
   ''' <summary>
-  ''' Starts at midnight and adds 23 h, 59 min, 59 s and 99 ms, giving 23:59:59.099 of the same
+  ''' Starts at midnight and adds 23 h, 59 min, 59 s and 999 ms, giving 23:59:59.999 of the same
   ''' day.
   ''' </summary>
   Public Shared Function ObtenerUltimoDelDia(ByVal dtFecha As Date) As Date
@@ -372,7 +372,7 @@ Public Class CalendarioInfo
     dtUltimoDelDia = dtUltimoDelDia.AddHours(23)
     dtUltimoDelDia = dtUltimoDelDia.AddMinutes(59)
     dtUltimoDelDia = dtUltimoDelDia.AddSeconds(59)
-    dtUltimoDelDia = dtUltimoDelDia.AddMilliseconds(99)
+    dtUltimoDelDia = dtUltimoDelDia.AddMilliseconds(999)
     Return dtUltimoDelDia
   End Function
 
