@@ -34,7 +34,7 @@ Public MustInherit Class BackgroundSkinBase
         Dim strTexto As String = String.Empty
         ' A control with no stored caption is left untouched. This overload only toggles the
         ' marker on an existing entry.
-        If Me._dicBackgroundSkinTexts.ContainsKey(control.Name) Then
+        If Me._dicBackgroundSkinTexts IsNot Nothing AndAlso Me._dicBackgroundSkinTexts.ContainsKey(control.Name) Then
             strTexto = Me._dicBackgroundSkinTexts(control.Name).Texto
 
             If bEsRequerido Then
@@ -62,7 +62,7 @@ Public MustInherit Class BackgroundSkinBase
     Public Sub LlevarTextoTituloTamano(ByVal control As Control) Implements IBackgroundSkinBase.LlevarTextoTituloTamano
 
         Dim rectangleText As RectangleF = New RectangleF
-        If Me._dicBackgroundSkinTexts.ContainsKey(control.Name) Then
+        If Me._dicBackgroundSkinTexts IsNot Nothing AndAlso Me._dicBackgroundSkinTexts.ContainsKey(control.Name) Then
             If Me._dicBackgroundSkinTexts(control.Name).TextoTipo = BackgroundSkinText.enTextoTipo.Titulo Then
                 ' The caption sits 1 px right of and 17 px above the control, as wide as the
                 ' control. Height 0 gives top line alignment when painted. When the entry
@@ -133,7 +133,7 @@ Public MustInherit Class BackgroundSkinBase
     Public Sub LlevarTexto(ByVal strKey As String, ByVal fuente As System.Drawing.Font) Implements IBackgroundSkinBase.LlevarTexto
         ' An unknown key is ignored. The brush stays as stored, so font and brush are paired
         ' only when set together through the full overloads.
-        If Me._dicBackgroundSkinTexts.ContainsKey(strKey) Then
+        If Me._dicBackgroundSkinTexts IsNot Nothing AndAlso Me._dicBackgroundSkinTexts.ContainsKey(strKey) Then
             Me._dicBackgroundSkinTexts(strKey).TextoFuente = fuente
         End If
     End Sub
@@ -142,7 +142,7 @@ Public MustInherit Class BackgroundSkinBase
     '''<param name="strKey">Key de Identificación del Texto libre.</param>
     '''<param name="strTexto">Texto a mostrar al Control.</param>
     Public Sub LlevarTexto(ByVal strKey As String, ByVal strTexto As String) Implements IBackgroundSkinBase.LlevarTexto
-        If Me._dicBackgroundSkinTexts.ContainsKey(strKey) Then
+        If Me._dicBackgroundSkinTexts IsNot Nothing AndAlso Me._dicBackgroundSkinTexts.ContainsKey(strKey) Then
             ' Free text is stored trimmed and unchanged. Titles get a trailing colon but no
             ' asterisk, so the required marker must already be in strTexto.
             If Me._dicBackgroundSkinTexts(strKey).TextoTipo = BackgroundSkinText.enTextoTipo.Libre Then
@@ -162,7 +162,7 @@ Public MustInherit Class BackgroundSkinBase
     ''' Coordenadas del Rectangle, sus Puntos X e Y (Izquierda, Arriba), el Tamaño de Ancho y Alto (que servirá para tipo de LineAlignment del Texto, si es igual 0 será Arriba,Near, el resto Centrado,Center).
     ''' </param>
     Public Sub LlevarTexto(ByVal strKey As String, ByVal baseRectangle As RectangleF) Implements IBackgroundSkinBase.LlevarTexto
-        If Me._dicBackgroundSkinTexts.ContainsKey(strKey) Then
+        If Me._dicBackgroundSkinTexts IsNot Nothing AndAlso Me._dicBackgroundSkinTexts.ContainsKey(strKey) Then
             If Me._dicBackgroundSkinTexts(strKey).TextoTipo = BackgroundSkinText.enTextoTipo.Libre Then
                 Me._dicBackgroundSkinTexts(strKey).BaseRectangle = baseRectangle
             Else
@@ -186,7 +186,7 @@ Public MustInherit Class BackgroundSkinBase
     ''' Coordenadas del Rectangle, sus Puntos X e Y (Izquierda, Arriba), el Tamaño de Ancho y Alto (que servirá para tipo de LineAlignment del Texto, si es igual 0 será Arriba,Near, el resto Centrado,Center).
     ''' </param>
     Public Sub LlevarTexto(ByVal strKey As String, ByVal strTexto As String, ByVal baseRectangle As RectangleF) Implements IBackgroundSkinBase.LlevarTexto
-        If Me._dicBackgroundSkinTexts.ContainsKey(strKey) Then
+        If Me._dicBackgroundSkinTexts IsNot Nothing AndAlso Me._dicBackgroundSkinTexts.ContainsKey(strKey) Then
             ' Unlike the other setters, the text is stored as given, with no trim and no
             ' colon.
             Me._dicBackgroundSkinTexts(strKey).Texto = strTexto
@@ -338,6 +338,7 @@ Public MustInherit Class BackgroundSkinBase
             End If
         End If
         graphics.DrawString(strTexto, fuente, pencil, backgroundText.BaseRectangle, stringformat)
+        stringformat.Dispose()
 
     End Sub
 
