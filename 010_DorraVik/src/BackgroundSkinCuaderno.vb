@@ -160,10 +160,12 @@ Public Class BackgroundSkinCuaderno
         HandleNotebookBackground(graphics, controlSize)
 
         'dibuja las espirales
+        Dim imageSpiral As Image = My.Resources.NotebookSpiral
         While positionSpiral < controlSize.Height - (50 + Me._iNotebookLowerMargin)
-            graphics.DrawImage(My.Resources.NotebookSpiral, 11, positionSpiral, 34, 15)
+            graphics.DrawImage(imageSpiral, 11, positionSpiral, 34, 15)
             positionSpiral += 30
         End While
+        imageSpiral.Dispose()
 
         'dibuja la primera linea horizontal
         graphics.DrawLine(penGrayLine1, 55, positionTop + 1, controlSize.Width - (Me._iNotebookNavegacionWidth + Me._iMargin + 45), positionTop + 1)
@@ -194,11 +196,17 @@ Public Class BackgroundSkinCuaderno
             Dim rectangleNaveArea As New System.Drawing.Rectangle(System.Convert.ToInt32(controlSize.Width - Me._iNotebookNavegacionWidth), -1, 2, controlSize.Height + 2)
             linearGradientToPaint = New LinearGradientBrush(rectangleNaveArea, ColorYFuenteSchemaAntes.ColorBordeBasicoDegrado1, ColorYFuenteSchemaAntes.ColorBordeBasicoDegrado2, LinearGradientMode.Vertical)
             graphics.FillRectangle(linearGradientToPaint, linearGradientToPaint.Rectangle)
+            linearGradientToPaint.Dispose()
         End If
 
         If Me._iNotebookLowerMargin > 0 Then
             BackgroundNotebookDrawLowerBox(graphics, controlSize)
         End If
+
+        penRedLine.Dispose()
+        penRedLineWhite.Dispose()
+        penGrayLine1.Dispose()
+        penGrayLine2.Dispose()
 
     End Sub
 
