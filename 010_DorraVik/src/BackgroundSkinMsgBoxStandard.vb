@@ -76,9 +76,8 @@ Public Class BackgroundSkinMsgBoxStandard
       iLineaTopeCabecera = ColorYFuenteSchemaAntes.AnchoFondoPantallasBasicoCapaInterna
       iPosicionCabecera = ColorYFuenteSchemaAntes.AnchoFondoPantallasBasicoCapaExternaBorde
       If Not _imgHeader Is Nothing Then
-         ' The icon height is scaled by CabaceraIconoFactor. Convert.ToInt32 rounds halves to
-         ' even, so 49.5 becomes 50 and 48.5 becomes 48.
-         iHeightHeaderImage = Convert.ToInt32(_imgHeader.Height * SchemaFuente.CabaceraIconoFactor)
+         ' The icon is painted at its own height, so the separator follows that height.
+         iHeightHeaderImage = _imgHeader.Height
       End If
 
       If Me._strHeader.Length > 0 Then
@@ -136,17 +135,20 @@ Public Class BackgroundSkinMsgBoxStandard
       ' A one-pixel pen covers width + 1 pixels, so subtracting 1 keeps the frame on the last
       ' client column and row.
       graphics.DrawRectangle(pen, 0, 0, clientRectangle.Width - 1, clientRectangle.Height - 1)
+      pen.Dispose()
 
       ' This is the same colour at alpha 127, about half opacity, one pixel further in. Width −
       ' 3 keeps its right and bottom sides inside the first frame.
       pen = New Pen(Color.FromArgb(127, ColorYFuenteSchemaAntes.ColorFondoPantallasBasicoCapaInternalBorde), 1)
       graphics.DrawRectangle(pen, 1, 1, clientRectangle.Width - 3, clientRectangle.Height - 3)
+      pen.Dispose()
 
       ' Only Gainsboro skips this tint frame. Every other tint, Transparent included, is drawn
       ' over the half-opacity frame.
       If tientColor <> Color.Gainsboro Then
          pen = New Pen(tientColor, 1)
          graphics.DrawRectangle(pen, 1, 1, clientRectangle.Width - 3, clientRectangle.Height - 3)
+         pen.Dispose()
       End If
 
       ' Pintamos el texto con parentesis a la derecha (cerrar)
@@ -236,15 +238,19 @@ Public Class BackgroundSkinMsgBoxStandard
       End If
 
       ' Linea horizontal en la cabecera
-      graphics.DrawLine(New Pen(ColorYFuenteSchemaAntes.ColorFondoPantallasBasicoCapaExternaBorde, iFondoCapaExternaBorde), _
+      pen = New Pen(ColorYFuenteSchemaAntes.ColorFondoPantallasBasicoCapaExternaBorde, iFondoCapaExternaBorde)
+      graphics.DrawLine(pen, _
                         iFondoCapaExternaBorde + iFondoCapaInterna + 3, iLineaCabecera, _
                         clientRectangle.Width - (iFondoCapaExternaBorde + iFondoCapaInterna + 3), iLineaCabecera)
+      pen.Dispose()
 
       ' The tinted line covers the themed one at the tint's own opacity.
       If (tientColor <> Color.Transparent) Then
-         graphics.DrawLine(New Pen(tientColor, iFondoCapaExternaBorde), _
+         pen = New Pen(tientColor, iFondoCapaExternaBorde)
+         graphics.DrawLine(pen, _
                            iFondoCapaExternaBorde + iFondoCapaInterna + 3, iLineaCabecera, _
                            clientRectangle.Width - (iFondoCapaExternaBorde + iFondoCapaInterna + 3), iLineaCabecera)
+         pen.Dispose()
       End If
 
       ' Derecho abajo
@@ -281,6 +287,9 @@ Public Class BackgroundSkinMsgBoxStandard
 
          graphics.DrawRectangle(penLightGrey, clientRectangle.Width - 6, clientRectangle.Height - 6, 1, 1)
          graphics.DrawRectangle(penDarkGrey, clientRectangle.Width - 7, clientRectangle.Height - 7, 1, 1)
+
+         penDarkGrey.Dispose()
+         penLightGrey.Dispose()
       End If
    End Sub
 
