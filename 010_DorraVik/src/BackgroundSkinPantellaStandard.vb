@@ -143,11 +143,13 @@ Public Class BackgroundSkinPantellaStandard
       ' Interior
       pen = New Pen(ColorYFuenteSchemaAntes.ColorFondoPantallasBasicoCapaInternalBorde, 1)
       graphics.DrawRectangle(pen, 0, 0, clientRectangle.Width - 1, clientRectangle.Height - 1)
+      pen.Dispose()
 
       ' This is the same colour at alpha 127, one pixel further in, so the edge reads as two
       ' steps.
       pen = New Pen(Color.FromArgb(127, ColorYFuenteSchemaAntes.ColorFondoPantallasBasicoCapaInternalBorde), 1)
       graphics.DrawRectangle(pen, 1, 1, clientRectangle.Width - 3, clientRectangle.Height - 3)
+      pen.Dispose()
 
       ' It is drawn before the fill, which paints over whatever part lies inside the outline.
       ' Moving it after the fill changes what shows.
@@ -256,9 +258,11 @@ Public Class BackgroundSkinPantellaStandard
       ' header the value is 0 or less and no line is drawn, for example border 3 gives 2 − 1.5
       ' = 0.5, rounded to 0.
       If (iVariableAux > 0) Then
-         graphics.DrawLine(New Pen(ColorYFuenteSchemaAntes.ColorFondoPantallasBasicoCapaExternaBorde, iFondoCapaExternaBorde), _
+         pen = New Pen(ColorYFuenteSchemaAntes.ColorFondoPantallasBasicoCapaExternaBorde, iFondoCapaExternaBorde)
+         graphics.DrawLine(pen, _
                   iFondoCapaExternaBorde + iFondoCapaInterna + 3, iVariableAux, _
                   clientRectangle.Width - (iFondoCapaExternaBorde + iFondoCapaInterna + 4), iVariableAux)
+         pen.Dispose()
       End If
 
       ' Derecho abajo
@@ -295,6 +299,9 @@ Public Class BackgroundSkinPantellaStandard
 
          graphics.DrawRectangle(penLightGrey, clientRectangle.Width - 6, clientRectangle.Height - 6, 1, 1)
          graphics.DrawRectangle(penDarkGrey, clientRectangle.Width - 7, clientRectangle.Height - 7, 1, 1)
+
+         penDarkGrey.Dispose()
+         penLightGrey.Dispose()
       End If
    End Sub
 
