@@ -87,8 +87,10 @@ Public Class BackgroundSkinToolTip
         ' Width-1 and Height-1 keep the 1-pixel pen inside the client area. The second line is at
         ' half alpha (127) and inset by one pixel.
         graphics.DrawRectangle(linePen, 0, 0, clientRectangle.Width - 1, clientRectangle.Height - 1)
+        linePen.Dispose()
         linePen = New Pen(Color.FromArgb(127, ColorYFuenteSchemaAntes.ColorFondoPantallasBasicoCapaInternalBorde), 1)
         graphics.DrawRectangle(linePen, 1, 1, clientRectangle.Width - 3, clientRectangle.Height - 3)
+        linePen.Dispose()
         If _bPermiteCerrar Then
             sizeCerrar = graphics.MeasureString("X", ColorYFuenteSchemaAntes.FuenteToolTipCerrar)
             ' The "X" is placed bordes pixels in from the right edge and bordes pixels down from
