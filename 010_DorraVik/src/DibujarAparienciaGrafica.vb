@@ -31,7 +31,7 @@ Public Class SchemaFuente
     Private Shared _iCampoTamanoItem As Integer = 16
     Private Shared _iCampoTamanoItemTextBox As Integer = 13
     Private Shared _iCampoIncrementoVerticalConCabecera As Integer = 48
-    Private Shared _iCampoIncrementoVerticalSinCabecera As Integer = 21
+    Private Shared _iCampoIncrementoVerticalSinCabecera As Integer = 39
     Private Shared _iCamposTitulosFuenteTamano As Integer = 9
     Private Shared _iCamposContenidoFuenteTamano As Integer = 8
     Private Shared _iCamposContenidoTextoTamano As Integer = 14
