@@ -254,6 +254,7 @@ Public Class RoundedCornersDrawing
         Dim linearGradientBrush As LinearGradientBrush = Nothing
         Dim pen As Pen = Nothing
 
+        Try
         ' The list is rebuilt on every draw, so items from an earlier shape never carry over.
         _lsCorners = New List(Of RoundedCornersItem)()
 
@@ -280,8 +281,11 @@ Public Class RoundedCornersDrawing
             _graphics.DrawPath(pen, path)
             pen.Dispose()
         End If
-
-        path.Dispose()
+        Finally
+            If linearGradientBrush IsNot Nothing Then linearGradientBrush.Dispose()
+            If pen IsNot Nothing Then pen.Dispose()
+            path.Dispose()
+        End Try
     End Sub
 
 
@@ -431,11 +435,12 @@ Public Class RoundedCornersDrawing
         _tan = dRadius
 
         ' Each edge is trimmed by at most half its length, so two rounded corners on one edge meet
-        ' in the middle instead of crossing. Only the positive branch shrinks the radius to fit:
+        ' in the middle instead of crossing. Both branches shrink the radius to fit:
         ' edges of 100 and 30 at a right angle with r = 20 give tan = 15 and radius 15.
         If Math.Abs(tan) > length1 / 2 Or Math.Abs(tan) > length2 / 2 Then
             If (tan < 0) Then
                 tan = -Math.Min(length1 / 2, length2 / 2)
+                _tan = tan * Math.Tan(alfa / 2)
             Else
                 tan = Math.Min(length1 / 2, length2 / 2)
                 _tan = tan * Math.Tan(alfa / 2)
