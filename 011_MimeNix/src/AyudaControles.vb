@@ -83,7 +83,7 @@ Public Class AyudaControles
 
 					Try
 
-						sdOrdenados(iUltimoTabIActual).Focus()
+						FocusControleUltimo(sdOrdenados(iUltimoTabIActual))
 
 					Catch
 
@@ -113,7 +113,8 @@ Public Class AyudaControles
 		sdOrdenados = New Generic.SortedDictionary(Of Integer, Windows.Forms.Control)
 
 		For Each Ctrl As Windows.Forms.Control In ctrlTarget.Controls
-			If Ctrl.CanFocus = True And Ctrl.TabStop = True Then
+			If Ctrl.CanFocus = True And Ctrl.TabStop = True Or _
+			ControleTieneSubControlesCanFocusYTabStop(Ctrl) = True Then
 				sdOrdenados.Add(Ctrl.TabIndex, Ctrl)
 				If Ctrl.TabIndex > iUltimoTabIActual Then
 					iUltimoTabIActual = Ctrl.TabIndex
