@@ -242,7 +242,7 @@ Public Class AyudaGridScrollBar
 			bIsLastVisibleRow = _grdTarget.ActiveRow.VisibleIndex = _grdTarget.Rows.VisibleRowCount - 1
 			If bIsLastVisibleRow Then
 				If _bPermiteAbajoOverflow Then
-					RaiseEvent OnAbajoOverflow(Me, True)
+					RaiseEvent OnAbajoOverflow(Me, False)
 				End If
 			Else
 				If _grdTarget.ActiveRow.VisibleIndex < _grdTarget.Rows.VisibleRowCount - 1 Then
