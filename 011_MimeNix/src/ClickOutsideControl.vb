@@ -117,7 +117,7 @@ Public Class ClickOutsideControl
 	''' Kept in a field so the delegate stays reachable while the hook is installed; native code
 	''' holds only a function pointer to it, which the garbage collector does not track.
 	''' </summary>
-	Private Shared MouseHookProcedure As HookProc
+	Private MouseHookProcedure As HookProc
 	Private _ctrlTarget As Control = Nothing
 	''' <summary>
 	''' Size of the watched area measured from the target's client origin in screen coordinates;
@@ -230,9 +230,10 @@ Public Class ClickOutsideControl
 			' result value (If the hook was successfully handled)
 			result = CallNextHookEx(hMouseHook, iCode, wParam, lParam)
 		Catch e As Exception
+			result = CallNextHookEx(hMouseHook, iCode, wParam, lParam)
 		End Try
 
-		' If an exception was swallowed above, result is still 0.
+		' If an exception was swallowed above, the event is still passed to the next hook.
 		Return result
 	End Function
 
