@@ -115,7 +115,7 @@ Public Class ClickOutsideControlOLD
 	''' Kept in a field so the delegate stays reachable while installed; native code holds only
 	''' a function pointer, which the garbage collector does not track.
 	''' </summary>
-	Private Shared MouseHookProcedure As HookProc
+	Private MouseHookProcedure As HookProc
 	Private _ctrlTarget As Control
 	Private _excludeArea As Rectangle
 
@@ -199,6 +199,7 @@ Public Class ClickOutsideControlOLD
 		Dim btn As MouseButtons = MouseButtons.None
 		Dim pt As New System.Drawing.Point(0, 0)
 		Dim bEncontrado As Boolean = False
+		Dim bExcluido As Boolean = False
 
 		'Marshall the data from callback.
 		Try
@@ -212,11 +213,11 @@ Public Class ClickOutsideControlOLD
 				If _excludeArea.X >= 0 Or _excludeArea.Y >= 0 Then
 					' The outer test holds for the default ExcludeArea (0,0,0,0), but a zero
 					' height leaves an empty y range, so nothing matches; only negative X and
-					' Y together skip it. A click strictly inside the band also counts as
-					' found. Example: origin (100,200), Width 300, ExcludeArea (10,20,50,30)
+					' Y together skip it. A click strictly inside the band is excluded and
+					' never raises the event. Example: origin (100,200), Width 300, ExcludeArea (10,20,50,30)
 					' gives x between 110 and 400, y between 220 and 250.
 					If lParamStruct.pt.x > _ctrlTarget.PointToScreen(pt).X + _excludeArea.X And lParamStruct.pt.x < _ctrlTarget.PointToScreen(pt).X + _ctrlTarget.Width And lParamStruct.pt.y > _ctrlTarget.PointToScreen(pt).Y + _excludeArea.Y And lParamStruct.pt.y < (_ctrlTarget.PointToScreen(pt).Y + _excludeArea.Y + _excludeArea.Height) Then
-						bEncontrado = True
+						bExcluido = True
 					End If
 				End If
 
@@ -227,7 +228,7 @@ Public Class ClickOutsideControlOLD
 					bEncontrado = True
 				End If
 
-				If bEncontrado Then
+				If bEncontrado And Not bExcluido Then
 					Select Case wParam.ToInt32()
 						Case WM_LBUTTONDOWN
 							' Button was the left mouse button.
@@ -252,9 +253,10 @@ Public Class ClickOutsideControlOLD
 			' result value (If the hook was successfully handled)
 			result = CallNextHookEx(hMouseHook, iCode, wParam, lParam)
 		Catch e As Exception
+			result = CallNextHookEx(hMouseHook, iCode, wParam, lParam)
 		End Try
 
-		' If an exception was swallowed above, result is still 0.
+		' If an exception was swallowed above, the event is still passed to the next hook.
 		Return result
 	End Function
 
