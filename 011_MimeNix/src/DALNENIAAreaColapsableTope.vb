@@ -188,16 +188,22 @@ Public Class DALNENIAAreaColapsableTope
 
 
             g.FillRectangle(brc, fullRect)
+            brc.Dispose()
 
             If _bDrawBottomLine = True Then
                 g.DrawLine(p, -1, Me.ClientSize.Height - 1, Me.ClientRectangle.Width + 1, Me.ClientSize.Height - 1)
+                p.Dispose()
             End If
 
             ' The focus frame is hidden while pressed. It is drawn as two inset rectangles with
             ' alpha 100 outside and 200 inside.
             If _bTieneFocus = True And _bIsMouseDown = False And _bIsKeyClicking = False Then
-                g.DrawRectangle(New Pen(Color.FromArgb(100, ColorYFuenteSchemaAntes.ColorFondoPanelFocusedDegradado1), 1.0!), 0, 0, Me.ClientRectangle.Width - 1, Me.ClientSize.Height - 1)
-                g.DrawRectangle(New Pen(Color.FromArgb(200, ColorYFuenteSchemaAntes.ColorFondoPanelFocusedDegradado1), 1.0!), 1, 1, Me.ClientRectangle.Width - 3, Me.ClientSize.Height - 3)
+                Using pFocoExterior As New Pen(Color.FromArgb(100, ColorYFuenteSchemaAntes.ColorFondoPanelFocusedDegradado1), 1.0!)
+                    g.DrawRectangle(pFocoExterior, 0, 0, Me.ClientRectangle.Width - 1, Me.ClientSize.Height - 1)
+                End Using
+                Using pFocoInterior As New Pen(Color.FromArgb(200, ColorYFuenteSchemaAntes.ColorFondoPanelFocusedDegradado1), 1.0!)
+                    g.DrawRectangle(pFocoInterior, 1, 1, Me.ClientRectangle.Width - 3, Me.ClientSize.Height - 3)
+                End Using
 
             End If
 
@@ -237,18 +243,22 @@ Public Class DALNENIAAreaColapsableTope
             ' The arrow is right-aligned, with a right margin equal to its vertical centring gap.
             ' The down arrow is shown when collapsed.
             If _bEsMinimizado = True Then
-                g.DrawImage(My.Resources.ExpandirAbajo_16x16, _
-                            Me.ClientRectangle.Width - My.Resources.ExpandirAbajo_16x16.Width - Convert.ToInt32((Me.ClientSize.Height / 2) - (My.Resources.ExpandirAbajo_16x16.Height / 2)), _
-                            Convert.ToInt32((Me.ClientSize.Height / 2) - (My.Resources.ExpandirAbajo_16x16.Height / 2)), _
-                            My.Resources.ExpandirAbajo_16x16.Width, _
-                            My.Resources.ExpandirAbajo_16x16.Height)
+                Using imgExpandir As Image = My.Resources.ExpandirAbajo_16x16
+                    g.DrawImage(imgExpandir, _
+                                Me.ClientRectangle.Width - imgExpandir.Width - Convert.ToInt32((Me.ClientSize.Height / 2) - (imgExpandir.Height / 2)), _
+                                Convert.ToInt32((Me.ClientSize.Height / 2) - (imgExpandir.Height / 2)), _
+                                imgExpandir.Width, _
+                                imgExpandir.Height)
+                End Using
 
             Else
-                g.DrawImage(My.Resources.ExpandirArriba_16x16, _
-                            Me.ClientRectangle.Width - My.Resources.ExpandirArriba_16x16.Width - Convert.ToInt32((Me.ClientSize.Height / 2) - (My.Resources.ExpandirArriba_16x16.Height / 2)), _
-                            Convert.ToInt32((Me.ClientSize.Height / 2) - (My.Resources.ExpandirArriba_16x16.Height / 2)), _
-                            My.Resources.ExpandirArriba_16x16.Width, _
-                            My.Resources.ExpandirArriba_16x16.Height)
+                Using imgExpandir As Image = My.Resources.ExpandirArriba_16x16
+                    g.DrawImage(imgExpandir, _
+                                Me.ClientRectangle.Width - imgExpandir.Width - Convert.ToInt32((Me.ClientSize.Height / 2) - (imgExpandir.Height / 2)), _
+                                Convert.ToInt32((Me.ClientSize.Height / 2) - (imgExpandir.Height / 2)), _
+                                imgExpandir.Width, _
+                                imgExpandir.Height)
+                End Using
             End If
         End If
     End Sub
