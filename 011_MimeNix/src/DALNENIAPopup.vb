@@ -15,6 +15,11 @@ Partial Public Class DALNENIAPopup
     ''' current size. The position is in owner client coordinates.
     ''' </summary>
     Public Sub PopupShow(ByVal ctrlTarget As Control, ByVal owner As Control, ByVal position As Point)
+        ' A previous show that was not ended with PopupClose (e.g. auto-closed) is ended here first.
+        If _host IsNot Nothing Then
+            PopupClose()
+        End If
+
         _ctrlTarget = ctrlTarget
         ' The target is placed at 0,0 inside the host.
         _ctrlTarget.Location = Point.Empty
@@ -22,8 +27,8 @@ Partial Public Class DALNENIAPopup
         MinimumSize = _ctrlTarget.Size
         MaximumSize = _ctrlTarget.Size
 
-        ' The original limits are saved before pinning them. Call PopupClose before showing again,
-        ' or a second call saves the pinned size as the original.
+        ' The original limits are saved before pinning them. A previous show is ended above,
+        ' so a second call does not save the pinned size as the original.
         _targetMinSizeOriginal = _ctrlTarget.MinimumSize
         _targetMaxSizeOriginal = _ctrlTarget.MaximumSize
         _ctrlTarget.MinimumSize = _ctrlTarget.Size
