@@ -161,16 +161,22 @@ Public Class GTAreaHorizontalMinimizeMaximize
                 degradado = New LinearGradientBrush(rectanguloGeneral, ColorYFuenteSchemaAntes.ColorFondoPanelDegradado1, ColorYFuenteSchemaAntes.ColorFondoPanelDegradado2, ColorYFuenteSchemaAntes.TipoDeDegradadoFondoPanel)
             End If
             grafico.FillRectangle(degradado, rectanguloGeneral)
+            degradado.Dispose()
             If Me._bDrawBottomLine Then
                 grafico.DrawLine(lapizLineaInferior, -1, Me.ClientRectangle.Height - 1, Me.ClientRectangle.Width + 1, Me.ClientRectangle.Height - 1)
+                lapizLineaInferior.Dispose()
             End If
 
             'Now if Focused Draw a highligh Rectangle to show that it is focused
             If Me._bIsFcoused And Not Me._bIsMouseDown And Not Me._bIsKeyClicking Then
                 ' The focus frame is two 1-pixel rings, alpha 100 outside and 200 inside,
                 ' hidden while pressed.
-                grafico.DrawRectangle(New Pen(Color.FromArgb(100, ColorYFuenteSchemaAntes.ColorFondoPanelFocusedDegradado1), 1), 0, 0, Me.ClientRectangle.Width - 1, Me.ClientRectangle.Height - 1)
-                grafico.DrawRectangle(New Pen(Color.FromArgb(200, ColorYFuenteSchemaAntes.ColorFondoPanelFocusedDegradado1), 1), 1, 1, Me.ClientRectangle.Width - 3, Me.ClientRectangle.Height - 3)
+                Using lapizFocoExterior As New Pen(Color.FromArgb(100, ColorYFuenteSchemaAntes.ColorFondoPanelFocusedDegradado1), 1)
+                    grafico.DrawRectangle(lapizFocoExterior, 0, 0, Me.ClientRectangle.Width - 1, Me.ClientRectangle.Height - 1)
+                End Using
+                Using lapizFocoInterior As New Pen(Color.FromArgb(200, ColorYFuenteSchemaAntes.ColorFondoPanelFocusedDegradado1), 1)
+                    grafico.DrawRectangle(lapizFocoInterior, 1, 1, Me.ClientRectangle.Width - 3, Me.ClientRectangle.Height - 3)
+                End Using
             End If
 
             'Dibujamos el simbolo de una flecha a la derecha o izquierda segun si está colapsado o maximizado
@@ -178,17 +184,25 @@ Public Class GTAreaHorizontalMinimizeMaximize
                 If Me._bIsMinimized Then
                     ' Minimized arrow is centered. Example: Width 200 and client height 30
                     ' place the 16x16 image at (92,7).
-                    grafico.DrawImage(My.Resources.ExpandirDerecha_16x16, Convert.ToInt32(Me.Width / 2 - 8), Convert.ToInt32(Me.ClientRectangle.Height / 2 - 8), My.Resources.ExpandirDerecha_16x16.Width, My.Resources.ExpandirDerecha_16x16.Height)
+                    Using imgExpandir As Image = My.Resources.ExpandirDerecha_16x16
+                        grafico.DrawImage(imgExpandir, Convert.ToInt32(Me.Width / 2 - 8), Convert.ToInt32(Me.ClientRectangle.Height / 2 - 8), imgExpandir.Width, imgExpandir.Height)
+                    End Using
                 Else
                     ' Expanded arrow sits 27 pixels in from the right, so with Width 200 it
                     ' spans x 173 to 188.
-                    grafico.DrawImage(My.Resources.ExpandirIzquierda_16x16, Me.Width - 27, Convert.ToInt32(Me.ClientRectangle.Height / 2 - 8), My.Resources.ExpandirIzquierda_16x16.Width, My.Resources.ExpandirIzquierda_16x16.Height)
+                    Using imgExpandir As Image = My.Resources.ExpandirIzquierda_16x16
+                        grafico.DrawImage(imgExpandir, Me.Width - 27, Convert.ToInt32(Me.ClientRectangle.Height / 2 - 8), imgExpandir.Width, imgExpandir.Height)
+                    End Using
                 End If
             Else
                 If Me._bIsMinimized Then
-                    grafico.DrawImage(My.Resources.ExpandirIzquierda_16x16, Convert.ToInt32(Me.Width / 2 - 8), Convert.ToInt32(Me.ClientRectangle.Height / 2 - 8), My.Resources.ExpandirIzquierda_16x16.Width, My.Resources.ExpandirIzquierda_16x16.Height)
+                    Using imgExpandir As Image = My.Resources.ExpandirIzquierda_16x16
+                        grafico.DrawImage(imgExpandir, Convert.ToInt32(Me.Width / 2 - 8), Convert.ToInt32(Me.ClientRectangle.Height / 2 - 8), imgExpandir.Width, imgExpandir.Height)
+                    End Using
                 Else
-                    grafico.DrawImage(My.Resources.ExpandirDerecha_16x16, 11, Convert.ToInt32(Me.ClientRectangle.Height / 2 - 8), My.Resources.ExpandirDerecha_16x16.Width, My.Resources.ExpandirDerecha_16x16.Height)
+                    Using imgExpandir As Image = My.Resources.ExpandirDerecha_16x16
+                        grafico.DrawImage(imgExpandir, 11, Convert.ToInt32(Me.ClientRectangle.Height / 2 - 8), imgExpandir.Width, imgExpandir.Height)
+                    End Using
                 End If
             End If
 
@@ -258,6 +272,7 @@ Public Class GTAreaHorizontalMinimizeMaximize
         'Si se estaba pulsando el control de teclado que hace LoClic , entrores ahora han hecho el loclic para que se colapse.
         If _bIsKeyClicking Then
             _bIsKeyClicking = False
+            Me.Invalidate()
             Me.HandleInvertIsMinimized()
         End If
     End Sub
