@@ -533,12 +533,18 @@ Public Class GTBoton
                     graphics.DrawRectangle(pen, 0, 0, Me.ClientRectangle.Width + iRightMenuSide - 1, Me.ClientRectangle.Height - 1)
 
                 End If
+                pen.Dispose()
+                linearGradientBrush.Dispose()
 
                 If _bShowFocusedRectangle And _bIsFcoused And Not _bIsMouseDown And Not _bIsKeyClicking Then
                     ' The square focus ring ignores BorderWidth and is drawn over the border's
                     ' outer pixels.
-                    graphics.DrawRectangle(New Pen(Color.FromArgb(100, _focusedRectangleColor), 1), 0, 0, Me.ClientRectangle.Width - 1, Me.ClientRectangle.Height - 1)
-                    graphics.DrawRectangle(New Pen(Color.FromArgb(200, _focusedRectangleColor), 1), 1, 1, Me.ClientRectangle.Width - 3, Me.ClientRectangle.Height - 3)
+                    Using focusPenOuter As New Pen(Color.FromArgb(100, _focusedRectangleColor), 1)
+                        graphics.DrawRectangle(focusPenOuter, 0, 0, Me.ClientRectangle.Width - 1, Me.ClientRectangle.Height - 1)
+                    End Using
+                    Using focusPenInner As New Pen(Color.FromArgb(200, _focusedRectangleColor), 1)
+                        graphics.DrawRectangle(focusPenInner, 1, 1, Me.ClientRectangle.Width - 3, Me.ClientRectangle.Height - 3)
+                    End Using
                 End If
 
 
