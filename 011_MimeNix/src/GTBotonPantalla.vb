@@ -279,7 +279,7 @@ Public Overrides Property FocusedRectangleColor() As Color
     ''' </summary>
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
 
-        Me.Size = _fixedSize
+        If Not _fixedSize.IsEmpty Then Me.Size = _fixedSize
 
         MyBase.OnResize(e)
 
