@@ -489,6 +489,7 @@ Public Class GTCalendarioBox
                 ' The label starts at 1.5 times the button's Left plus its width and is centred on
                 ' the button vertically. Example: Left 9 and width 24 give x = 37.5, stored as 38.
                 e.Graphics.DrawString(strCalendarioFechaHoyText, fuente, Brushes.Black, CType(btnNacigacionHoy.Left * 1.5 + btnNacigacionHoy.Width, Integer), CType(btnNacigacionHoy.Top + ((btnNacigacionHoy.Height / 2) - (iLine / 2)), Integer))
+                fuente.Dispose()
             End If
         End If
     End Sub
@@ -503,6 +504,7 @@ Public Class GTCalendarioBox
             Case enTipoDeCalendario.Grande
                 Me.Invalidate()
             Case enTipoDeCalendario.Medio, enTipoDeCalendario.MesYDia
+                Me.Invalidate()
                 tmrCalendarioHack.Start()
         End Select
     End Sub
@@ -1188,9 +1190,9 @@ Public Class GTCalendarioBox
                 iCuantosMeses = 2
             End If
 
-            If umvCalendario.FirstMonth <= uciCalendario.GetMonth(_dtFechaMin) Then
+            If Not (umvCalendario.FirstMonth >= uciCalendario.GetMonth(_dtFechaMin)) Then
                 monthAfter = uciCalendario.GetMonth(_dtFechaMin)
-            ElseIf umvCalendario.FirstMonth >= uciCalendario.GetMonth(_dtFechaMax.AddMonths(-(itotalCuantosMeses - 1))) Then
+            ElseIf Not (umvCalendario.FirstMonth <= uciCalendario.GetMonth(_dtFechaMax.AddMonths(-(itotalCuantosMeses - 1)))) Then
                 monthAfter = uciCalendario.GetMonth(_dtFechaMax.AddMonths(-(itotalCuantosMeses - 1)))
             Else
                 If umvCalendario.FirstMonth > uciCalendario.GetMonth(dtDia1) Then
