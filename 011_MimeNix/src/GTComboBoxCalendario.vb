@@ -275,7 +275,7 @@ Public Class GTComboBoxCalendario
     End Sub
 
     Private Sub _btnDropDownButtonMouseDown(ByVal sender As GTBoton)
-        ManejarSwitchDropDown(False)
+        If _bEsEnabled = True Then ManejarSwitchDropDown(False)
     End Sub
 
     Private Sub _ctrlCalendarioKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
@@ -663,7 +663,7 @@ Public Class GTComboBoxCalendario
 
         If _bEsDroppedDown = True Then
             ctrlCalendario.Focus()
-        Else
+        ElseIf ContainsFocus = True Then
             lblItemSelecionada.Focus()
         End If
 
