@@ -608,7 +608,11 @@ Public Class GTComboBoxDropDownList
     End Function
 
     Public Function AgregarItem(ByVal iIDIdiomaNombreItem As Integer, ByVal strNombre As String, ByVal iID As Integer, Optional ByVal tag As Object = Nothing) As Integer
-        Return AgregarItem(iIDIdiomaNombreItem, strNombre, iID, tag)
+        Dim iIndexAgregado As Integer = -1
+        iIndexAgregado = Me.lbComboBoxItems.AgregarItem(iIDIdiomaNombreItem, strNombre, iID, tag)
+        'Debemos llamar a NroItemsMostrar para que calcule si el top index estra apto
+        If Not Me.lbComboBoxItems.EsActualizado Then Me.NroItemsMostrar = _iNroItemsMostrar
+        Return iIndexAgregado
     End Function
 
     Public Function InsertarItem(ByVal iIndex As Integer, ByVal item As SimpleItem) As Integer
