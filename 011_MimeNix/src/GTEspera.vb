@@ -65,6 +65,23 @@ Public Class GTEspera
         _lsImagenes.Add(My.Resources.RelojArena_22)
         _lsImagenes.Add(My.Resources.RelojArena_23)
         _lsImagenes.Add(My.Resources.RelojArena_24)
+        ' The designer background is replaced by the first frame of the list so it can be released.
+        Dim imgDisenador As Image = Me.BackgroundImage
+        Me.BackgroundImage = _lsImagenes(0)
+        If imgDisenador IsNot Nothing Then imgDisenador.Dispose()
+    End Sub
+
+    ''' -----------------------------------------------------------------------------
+    ''' <summary>
+    ''' Liberamos los Bitmaps al destruir el control
+    ''' </summary>
+    ''' -----------------------------------------------------------------------------
+    Private Sub GTEspera_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        If _lsImagenes IsNot Nothing Then
+            For Each bmp As Bitmap In _lsImagenes
+                bmp.Dispose()
+            Next
+        End If
     End Sub
 
     ''' -----------------------------------------------------------------------------
