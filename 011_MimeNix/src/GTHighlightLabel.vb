@@ -240,7 +240,9 @@ Public Class GTHighlightLabel
 			Dim szTextoSize As New SizeF
 			' Measures on a throwaway 1x1 bitmap so the width is known outside painting. It uses
 			' the same icon offset as OnPaint but adds no right padding.
-			szTextoSize = Graphics.FromImage(New Bitmap(1, 1)).MeasureString(_strText, Me.Font)
+			Using bmpMedida As New Bitmap(1, 1), grMedida As Graphics = Graphics.FromImage(bmpMedida)
+				szTextoSize = grMedida.MeasureString(_strText, Me.Font)
+			End Using
 
 			'Icono
 			If _imgIcono IsNot Nothing Then
