@@ -694,6 +694,7 @@ Public Class GTListBox
         Next
 
         _lsItems.Clear()
+        Me.LlevarSelectedItemChanged(-1)
 
         'Ocultamos items
         For Each objItemUI In _lsUIItems
@@ -747,6 +748,7 @@ Public Class GTListBox
         'agregamos el item
         AddHandler item.OnItemChanged, AddressOf _OnItemChanged
         _lsItems.Insert(iIndex, item)
+        If iIndex <= Me._iIndexItemSeleccionado Then Me._iIndexItemSeleccionado += 1
 
         If Me._bEsActualizado = False Then
             Me.LlevarUIItems()
@@ -813,9 +815,14 @@ Public Class GTListBox
         'Ordenamos los items
         For Each objItem In _lsItems
             ' Names are sorted with the default string comparer. A repeated name is stored with
-            ' the current key count appended: a second "Ana" after 3 keys becomes "Ana3".
+            ' the current key count appended: a second "Ana" after 3 keys becomes "Ana3". If that
+            ' key is taken, the number counts up until the key is free.
             If lsOrdenAlfabetico.ContainsKey(objItem.NombreItem) Then
-                lsOrdenAlfabetico.Add(objItem.NombreItem & lsOrdenAlfabetico.Count.ToString, objItem)
+                Dim iSufijo As Integer = lsOrdenAlfabetico.Count
+                Do While lsOrdenAlfabetico.ContainsKey(objItem.NombreItem & iSufijo.ToString)
+                    iSufijo += 1
+                Loop
+                lsOrdenAlfabetico.Add(objItem.NombreItem & iSufijo.ToString, objItem)
             Else
                 lsOrdenAlfabetico.Add(objItem.NombreItem, objItem)
             End If
