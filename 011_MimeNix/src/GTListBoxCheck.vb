@@ -477,9 +477,11 @@ Public Class GTListBoxCheck
 
                 e.Cancel = True
 
-                Item = _lsItems(_iIndexItemSeleccionado)
-                Item.ItemChecked = Not Item.ItemChecked
-                LlevarItemChecked(Item)
+                If _iIndexItemSeleccionado >= 0 Then
+                    Item = _lsItems(_iIndexItemSeleccionado)
+                    Item.ItemChecked = Not Item.ItemChecked
+                    LlevarItemChecked(Item)
+                End If
             End If
 
         End If
@@ -819,6 +821,7 @@ Public Class GTListBoxCheck
             RemoveHandler Item.OnItemChanged, AddressOf _OnItemChanged
         Next
         _lsItems.Clear()
+        _iIndexItemSeleccionado = -1
         For Each CB In _lsUIItems
             'SIN COLOR PARA QUE TOME EL DEL CONTROL CONTENEDOR EN EL PINTADO
             CB.Appearance.BackColorAlpha = Alpha.Transparent
@@ -956,10 +959,14 @@ Public Class GTListBoxCheck
         'GUARDAR TODOS LOS ITEMS EN UNA SORTED LIST PARA ORDENARLOS
         For Each Itemp In _lsItems
             ' SortedList rejects duplicate keys, so a repeated name gets the current entry count
-            ' appended. For example, "A" seen again with one entry stored becomes "A1", and it
-            ' sorts under that key.
+            ' appended, or the next number not already in use. For example, "A" seen again with
+            ' one entry stored becomes "A1", and it sorts under that key.
             If SLALL.ContainsKey(Itemp.NombreItem) Then
-                SLALL.Add(Itemp.NombreItem & SLALL.Count.ToString, Itemp)
+                Dim iSufijo As Integer = SLALL.Count
+                Do While SLALL.ContainsKey(Itemp.NombreItem & iSufijo.ToString)
+                    iSufijo += 1
+                Loop
+                SLALL.Add(Itemp.NombreItem & iSufijo.ToString, Itemp)
             Else
                 SLALL.Add(Itemp.NombreItem, Itemp)
             End If
