@@ -43,6 +43,7 @@ Public Class GTPanelSplitter
         ColorYFuenteSchemaAntes.ColorBordeBasicoDegrado1, ColorYFuenteSchemaAntes.ColorBordeBasicoDegrado2, Drawing2D.LinearGradientMode.Vertical)
 
         e.Graphics.FillRectangle(lgb, lgb.Rectangle)
+        lgb.Dispose()
 
     End Sub
 #End Region
