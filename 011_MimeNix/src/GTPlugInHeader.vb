@@ -165,15 +165,21 @@ Public Class GTPlugInHeader
             ' paint focusect border
             If _bIsFcoused And Not _bIsMouseDown And Not _bIsKeyClicking Then
                 ' Draw focused rectangle.
-                grGraphics.DrawRectangle(
-                New Pen(System.Drawing.Color.FromArgb(100, ColorYFuenteSchemaAntes.ColorFondoPanelFocusedDegradado1), 1), 0, 0, Me.ClientRectangle.Width - 1, Me.ClientRectangle.Height - 1)
-                grGraphics.DrawRectangle(
-                New Pen(System.Drawing.Color.FromArgb(200, ColorYFuenteSchemaAntes.ColorFondoPanelFocusedDegradado1), 1), 1, 1, Me.ClientRectangle.Width - 3, Me.ClientRectangle.Height - 3)
+                Using penFoco1 As New Pen(System.Drawing.Color.FromArgb(100, ColorYFuenteSchemaAntes.ColorFondoPanelFocusedDegradado1), 1)
+                    grGraphics.DrawRectangle(
+                    penFoco1, 0, 0, Me.ClientRectangle.Width - 1, Me.ClientRectangle.Height - 1)
+                End Using
+                Using penFoco2 As New Pen(System.Drawing.Color.FromArgb(200, ColorYFuenteSchemaAntes.ColorFondoPanelFocusedDegradado1), 1)
+                    grGraphics.DrawRectangle(
+                    penFoco2, 1, 1, Me.ClientRectangle.Width - 3, Me.ClientRectangle.Height - 3)
+                End Using
             End If
 
             If _bIsMinimized Then
                 ' enseña arrow-down icon
-                grGraphics.DrawImage(My.Resources.ExpandirAbajo_16x16, Me.Width - 27, 7, My.Resources.ExpandirAbajo_16x16.Width, My.Resources.ExpandirAbajo_16x16.Height)
+                Using imgExpandir As Image = My.Resources.ExpandirAbajo_16x16
+                    grGraphics.DrawImage(imgExpandir, Me.Width - 27, 7, imgExpandir.Width, imgExpandir.Height)
+                End Using
 
                 fontTitulo = New Font(ColorYFuenteSchemaAntes.FuenteNombre, ColorYFuenteSchemaAntes.FuenteCamposTitulos.Size, FontStyle.Bold, ColorYFuenteSchemaAntes.FuenteCamposTitulos.Unit)
 
@@ -200,7 +206,9 @@ Public Class GTPlugInHeader
 
             Else
                 ' enseña arrow-up icon
-                grGraphics.DrawImage(My.Resources.ExpandirArriba_16x16, Me.Width - 27, Me.Height - 27, My.Resources.ExpandirArriba_16x16.Width, My.Resources.ExpandirArriba_16x16.Height)
+                Using imgExpandir As Image = My.Resources.ExpandirArriba_16x16
+                    grGraphics.DrawImage(imgExpandir, Me.Width - 27, Me.Height - 27, imgExpandir.Width, imgExpandir.Height)
+                End Using
 
                 ' pon el titulo
                 fontTitulo = New Font(ColorYFuenteSchemaAntes.FuenteNombre, ColorYFuenteSchemaAntes.FuentePantallasCabeceraGrande.Size, FontStyle.Bold, ColorYFuenteSchemaAntes.FuentePantallasCabeceraGrande.Unit)
@@ -233,6 +241,10 @@ Public Class GTPlugInHeader
                 grGraphics.DrawString(_strNombreDeUsuarioConectado, ColorYFuenteSchemaAntes.FuenteCamposTitulos, ColorYFuenteSchemaAntes.FuenteCamposTitulosPincel, rfloatFechas, stringFormat)
             End If
 
+            If Not lgbBackground Is Nothing Then lgbBackground.Dispose()
+            If Not penLineasBordes Is Nothing Then penLineasBordes.Dispose()
+            If Not fontTitulo Is Nothing Then fontTitulo.Dispose()
+            If Not stringFormat Is Nothing Then stringFormat.Dispose()
 
         End If
     End Sub
