@@ -81,7 +81,7 @@ Public Class GTRibbonQuickAccessMenuButton
 
     Public Property ButtonImage() As Image
         Get
-            Return utmQuickAccessToolbarButton.Tools.Item(MENU_QuickAccessToolbar).SharedProps.AppearancesSmall.Appearance.Image
+            Return utmQuickAccessToolbarButton.Toolbars.Item(0).Tools.Item(MENU_QuickAccessToolbar).InstanceProps.AppearancesSmall.Appearance.Image
         End Get
         Set(ByVal Value As Image)
             utmQuickAccessToolbarButton.Toolbars.Item(0).Tools.Item(MENU_QuickAccessToolbar).InstanceProps.AppearancesSmall.Appearance.Image = Value
