@@ -162,7 +162,7 @@ Public Class GTRibbonQuickAccessMenuDropDownList
     ''' -----------------------------------------------------------------------------
     Public Property ButtonImage() As Image
         Get
-            Return utmQuickAccessToolbarButton.Tools(MENU_QuickAccessToolbar).SharedProps.AppearancesSmall.Appearance.Image
+            Return utmQuickAccessToolbarButton.Toolbars(0).Tools(MENU_QuickAccessToolbar).InstanceProps.AppearancesSmall.Appearance.Image
         End Get
         Set(ByVal value As Image)
             utmQuickAccessToolbarButton.Toolbars(0).Tools(MENU_QuickAccessToolbar).InstanceProps.AppearancesSmall.Appearance.Image = value
