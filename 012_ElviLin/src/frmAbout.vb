@@ -121,7 +121,8 @@ Public Class frmAbout
         iPantallaMinimoDelAncho = 450
 
         '' Iniciamos el Canva
-        grCanva = Graphics.FromImage(New Bitmap(1, 1))
+        Dim bmpCanva As New Bitmap(1, 1)
+        grCanva = Graphics.FromImage(bmpCanva)
 
         '' Utilizaremos pixel para la dimensiones
         grCanva.PageUnit = GraphicsUnit.Pixel
@@ -238,6 +239,9 @@ Public Class frmAbout
         '' Finalmente, determina el tamaño de la pantalla
         Me.Height = iCabeceraAreaTextoHeight + iLineItems + BOTONEsHeight + (iBordeAncho * 3)
 
+        grCanva.Dispose()
+        bmpCanva.Dispose()
+
     End Sub
 
     Private Sub InicializarCamposTitulos()
@@ -331,6 +335,7 @@ Public Class frmAbout
             AyudaPantalla.MostrarMensajeModal(Me, Header, TomarTextoConArgs(77600, strMsjError), _
                                                 frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.OK, "", "", "")
         End Try
+        oProcess.Dispose()
 
     End Sub
     Private Sub ManejarLicencia()
