@@ -896,6 +896,7 @@ Public Class frmApunteAgregarEditarVisualizar
             ' Nadamas para saber afuera de la pantalla se agrego un Concepto.
             Me._bEsAgregadoConceptos = True
         End If
+        frmAgregar.Dispose()
 
     End Sub
     ''' <summary>
@@ -959,6 +960,7 @@ Public Class frmApunteAgregarEditarVisualizar
             Me._bEsAgregadoClientes = True
             Me._iAgregadoClienteID = frmCliente.Cliente.Idcliente
         End If
+        frmCliente.Dispose()
 
 
     End Sub
@@ -981,6 +983,7 @@ Public Class frmApunteAgregarEditarVisualizar
             Me._bEsAgregadoProveedores = True
             Me._iAgregadoProveedorID = frmProveedor.Proveedor.Idproveedor
         End If
+        frmProveedor.Dispose()
 
 
     End Sub
