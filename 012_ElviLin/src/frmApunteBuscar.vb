@@ -439,7 +439,7 @@ Public Class frmApunteBuscar
             Me.CampoValidacionAgregar(New QuameDor.CampoValidacionTextBox(Me, Me.errProveedor, CampoValidacionBase.enValidacionTipo.STANDARD, txtConcepto, 12056, False, 100), True)
 
             'ListaConcepto
-            Me.CampoValidacionAgregar(New QuameDor.CampoValidacionComboBoxCheck(Me, Me.errProveedor, Me.cbcConcepto, 12056, False), True)
+            Me.CampoValidacionAgregar(New QuameDor.CampoValidacionComboBoxCheck(Me, Me.errProveedor, Me.cbcConcepto, 12057, False), True)
 
             'Cliente
             Me.CampoValidacionAgregar(New QuameDor.CampoValidacionComboBoxCheck(Me, Me.errProveedor, Me.cbcCliente, 12019, _bCobroSeleccionado), True)
@@ -1515,7 +1515,7 @@ Public Class frmApunteBuscar
 
             'Titulos
             Me.PantallaBackgroundPaint.LlevarTextoTitulo(Me.cbcEntidadOrigen, String.Empty, False)
-            Me.PantallaBackgroundPaint.LlevarTextoTitulo(Me.cbcEntidadDestino, MitaVo.SoporteDeIdiomas.TomarTexto(12018), True)
+            Me.PantallaBackgroundPaint.LlevarTextoTitulo(Me.cbcEntidadDestino, MitaVo.SoporteDeIdiomas.TomarTexto(12050), True)
 
             Me.cbcEntidadDestino.Top = iTop + (iVerticalIncrement * 4)
             Me.cbcEntidadDestino.Left = Me.cbcEntidadTipo.Left + Me.cbcEntidadTipo.Width + iIntervalo
