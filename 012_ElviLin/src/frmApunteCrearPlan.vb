@@ -271,9 +271,10 @@ Public Class frmApunteCrearPlan
 
         If Me.EsInitializado Then
 
-            ' AndAlso keeps Convert from running on empty text, and a count of zero never reaches
+            ' Text that is not a whole number is ignored, and a count of zero never reaches
             ' the division.
-            If Me.txtNroApuntes.Text.Trim.Length > 0 AndAlso Convert.ToInt32(Me.txtNroApuntes.Text.Trim) > 0 Then
+            Dim nroApuntes As Integer = 0
+            If Integer.TryParse(Me.txtNroApuntes.Text.Trim, nroApuntes) AndAlso nroApuntes > 0 Then
 
                 Me.ManejarCalcularSaldoApunte()
 
