@@ -1191,13 +1191,18 @@ Public Class frmBBDDRespaldo
             ' En ESPERA
             ' -------------------------------
             Dim strMsjErrorContenidoPdf As String = String.Empty
+            Dim strArchivoDestino As String = Me._strNombreArchivo
 
             Try
 
-                ' With overwrite chosen, the existing file is deleted before writing. Otherwise
-                ' the new set is appended after the sets already in the file.
+                ' With overwrite chosen and an existing file, the backup is written to a
+                ' temporary file that replaces the existing one only after it succeeds.
+                ' Otherwise the new set is appended after the sets already in the file.
                 If Me._bSobreescribir And File.Exists(Me._strNombreArchivo) Then
-                    File.Delete(Me._strNombreArchivo)
+                    strArchivoDestino = Me._strNombreArchivo + ".tmp"
+                    If File.Exists(strArchivoDestino) Then
+                        File.Delete(strArchivoDestino)
+                    End If
                 End If
 
                 server = New Microsoft.SqlServer.Management.Smo.Server(".\DALNENIA")
@@ -1212,7 +1217,7 @@ Public Class frmBBDDRespaldo
                 backup.BackupSetName = SoporteDeIdiomas.TomarTextoConArgs(78002, CalendarioInfo.ObtenerFechaCortoYTiempo(Now))
                 backup.Database = "GestiónTesoreria"
 
-                ' True starts new media and False appends, matching the delete above.
+                ' True starts new media and False appends.
                 backup.Initialize = Me._bSobreescribir
                 ' Always a full backup, never a differential one.
                 backup.Incremental = False
@@ -1220,12 +1225,17 @@ Public Class frmBBDDRespaldo
                 backup.LogTruncation = Microsoft.SqlServer.Management.Smo.BackupTruncateLogType.TruncateOnly
 
                 'declare a BackupDeviceItem by supplying the backup device file name in the constructor, and the type of device is a file
-                backupDeviceItem = New Microsoft.SqlServer.Management.Smo.BackupDeviceItem(Me._strNombreArchivo, Microsoft.SqlServer.Management.Smo.DeviceType.File)
+                backupDeviceItem = New Microsoft.SqlServer.Management.Smo.BackupDeviceItem(strArchivoDestino, Microsoft.SqlServer.Management.Smo.DeviceType.File)
 
                 ' Add the device to the Backup object.
                 backup.Devices.Add(backupDeviceItem)
 
                 backup.SqlBackup(server)
+
+                If Not strArchivoDestino.Equals(Me._strNombreArchivo) Then
+                    File.Delete(Me._strNombreArchivo)
+                    File.Move(strArchivoDestino, Me._strNombreArchivo)
+                End If
 
                 MyBase.BaseThreadExitoso = True
 
