@@ -320,6 +320,7 @@ Public Class frmBBDDRespaldoVisualizar
         lHeightMinimo = 2 + Me._grdArchivosRespaldo.Top + lAlturaCabecera + lAlturaRenglon + lHeightBoton + lHeightPantallaAuxRellenoBd * 3
         Me.Height = lHeight
         Me.Width = 800
+        Me._grdArchivosRespaldo.Width = Me.Width - (SchemaFuente.PantallaBorde * 4)
         ' The form cannot shrink below 550 pixels wide or below the one-row height.
         Me.MinimumSize = New System.Drawing.Size(550, lHeightMinimo)
 
@@ -408,7 +409,7 @@ Public Class frmBBDDRespaldoVisualizar
             vs.Appearance.BackColor2 = Color.LightBlue
             vs.Appearance.BackGradientStyle = Infragistics.Win.GradientStyle.Vertical
 
-            vs.Appearance.ForegroundAlpha = Infragistics.Win.Alpha.Transparent
+            vs.Appearance.ForegroundAlpha = Infragistics.Win.Alpha.Opaque
 
             vs.Appearance.FontData.Bold = Infragistics.Win.DefaultableBoolean.True
 
