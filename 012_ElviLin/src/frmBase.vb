@@ -599,7 +599,7 @@ Public Class frmBase
     ''' every mouse move calls this.
     ''' </summary>
     Private Function IsInCerrarArea(ByVal location As Point) As Boolean
-        If (location.X < ClientRectangle.Width - 2 And location.X >= ClientRectangle.Width - (_pantallaBackgroundPaint.CerrarWidth - 2) And location.Y > 2 And location.Y <= _pantallaBackgroundPaint.CerrarHeight - 2) Then
+        If (_bPermiteCerrar And location.X < ClientRectangle.Width - 2 And location.X >= ClientRectangle.Width - (_pantallaBackgroundPaint.CerrarWidth - 2) And location.Y > 2 And location.Y <= _pantallaBackgroundPaint.CerrarHeight - 2) Then
             Return True
         Else
             Return False
@@ -826,7 +826,7 @@ Public Class frmBase
             imgButtonImageDisabledResized = New Bitmap(imgButtonImageDisabled, Convert.ToInt32(imgButtonImageDisabled.Width * SchemaFuente.CabaceraIconoFactor), Convert.ToInt32(imgButtonImageDisabled.Height * SchemaFuente.CabaceraIconoFactor))
         End If
 
-        btnOpcion3.OverrideButtonImage(imgButtonImage, imgButtonImageDisabled)
+        btnOpcion3.OverrideButtonImage(imgButtonImageResized, imgButtonImageDisabledResized)
         btnOpcion3.OverrideRadius(3)
         btnOpcion3.ShortKey = shortKey
 
@@ -861,7 +861,7 @@ Public Class frmBase
             imgButtonImageDisabledResized = New Bitmap(imgButtonImageDisabled, Convert.ToInt32(imgButtonImageDisabled.Width * SchemaFuente.CabaceraIconoFactor), Convert.ToInt32(imgButtonImageDisabled.Height * SchemaFuente.CabaceraIconoFactor))
         End If
 
-        btnOpcion4.OverrideButtonImage(imgButtonImage, imgButtonImageDisabled)
+        btnOpcion4.OverrideButtonImage(imgButtonImageResized, imgButtonImageDisabledResized)
         btnOpcion4.OverrideRadius(3)
         btnOpcion4.ShortKey = shortKey
 
@@ -1064,8 +1064,8 @@ Public Class frmBase
                 If campoValidacion.TargetControl.Name = ctrlTarget.Name Then
                     campoValidacion.SetError(String.Empty)
                     'para a ver mas rapidamente los errores:
-                    If iCount < _iPrimoValidacionError Or _iPrimoValidacionError < 0 Then
-                        _iPrimoValidacionError = iCount
+                    If iCount = _iPrimoValidacionError Then
+                        _iPrimoValidacionError = -1
                     End If
                     Exit Sub
                 End If
