@@ -39,9 +39,9 @@ Public Class frmClienteBuscar
         ' InicializarControlesPosicion creates one text box per field. The later steps find those
         ' boxes by name, so they must run after both.
         InicializarPantalla()
+        InicializarControlesPresentacionVisual()
         InicializarControlesPosicion()
         InicializarEventosDePantalla()
-        InicializarControlesPresentacionVisual()
         InicializarControles()
         InicializarCamposTitulos()
         InicializarValidacion()
