@@ -327,8 +327,8 @@ Public Class frmConceptoAgregarEditarVisualizar
     End Sub
 
     ''' <summary>
-    ''' Passing -1 means no group was requested. Items matching the requested id, or the concept's
-    ''' own group, record their index for selection.
+    ''' Passing -1 means no group was requested. Items matching the requested id, or without one the
+    ''' concept's own group, record their index for selection.
     ''' </summary>
     Private Sub InicializarConceptosGrupos(Optional ByVal iIDConceptosGrupo As Integer = -1)
         Dim oConceptoGrupoColeccion As ConceptoGrupoCollection = Nothing
@@ -346,7 +346,7 @@ Public Class frmConceptoAgregarEditarVisualizar
                 iIndexSelected = cboConceptoGrupo.AgregarItem(New SimpleItem(-1, oConceptoGrupo.NombreConceptoGrupo, oConceptoGrupo.IdconceptoGrupo))
             Else
                 If _concepto IsNot Nothing Then
-                    If oConceptoGrupo.IdconceptoGrupo = _concepto.IdconceptoGrupo Then
+                    If oConceptoGrupo.IdconceptoGrupo = _concepto.IdconceptoGrupo AndAlso iIDConceptosGrupo < 0 Then
                         iIndexSelected = cboConceptoGrupo.AgregarItem(New SimpleItem(-1, oConceptoGrupo.NombreConceptoGrupo, oConceptoGrupo.IdconceptoGrupo))
                     Else
                         cboConceptoGrupo.AgregarItem(New SimpleItem(-1, oConceptoGrupo.NombreConceptoGrupo, oConceptoGrupo.IdconceptoGrupo))
