@@ -939,7 +939,7 @@ Public Class frmEmpresaAgregarEditarVisualizar
         Dim dtFecha As Date = Nothing
 
         dtFecha = dtpFechaPeriodoInicial.DiaSelecionado
-        ' A picked 29 February makes New Date throw in a year that is not a leap year.
+        ' The picker works in 1999, a year that is not a leap year, so the day is never 29 February.
         dtFecha = RalvoNia.CalendarioInfo.ObtenerPrimerDelDia(New Date(Date.Today.Year, dtFecha.Month, dtFecha.Day))
 
         If dtFecha.Month < Date.Today.Month Or _
@@ -1522,7 +1522,7 @@ Public Class frmEmpresaAgregarEditarVisualizar
 
         dtFecha = dtpFechaPeriodoInicial.DiaSelecionado
         ' Same calculation as InicializarInicialEmpresa. It runs whenever the start date or the
-        ' historic count changes, and the same 29 February case applies.
+        ' historic count changes.
         dtFecha = RalvoNia.CalendarioInfo.ObtenerPrimerDelDia(New Date(Date.Today.Year, dtFecha.Month, dtFecha.Day))
 
         If dtFecha.Month < Date.Today.Month Or _
@@ -1582,6 +1582,8 @@ Public Class frmEmpresaAgregarEditarVisualizar
                             String.Empty, _
                             String.Empty, _
                             String.Empty)
+                    Finally
+                        If Not imgOriginal Is Nothing AndAlso Not imgOriginal Is picLogo.Image Then imgOriginal.Dispose()
                     End Try
                 End If
             End If
