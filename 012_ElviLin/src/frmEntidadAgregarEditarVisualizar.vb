@@ -228,10 +228,12 @@ Public Class frmEntidadAgregarEditarVisualizar
 		'======================================================
 		' Fecha Inicial
 		Me.dtpFechaInicial.Width = campoWidth
+		Me.dtpFechaInicial.Enabled = campoModoAgregarEditar
 
 		'======================================================
 		'Saldo Inicial
 		Me.txtSaldoInicial.Width = campoWidth
+		Me.txtSaldoInicial.Enabled = campoModoAgregarEditar
 
 		' An existing account is laid out by its type's field grid. A new one uses this two-column
 		' layout until a type is chosen.
