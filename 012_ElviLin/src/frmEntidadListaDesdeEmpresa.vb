@@ -64,8 +64,8 @@ Public Class frmEntidadListaDesdeEmpresa
     Private _frmActualPantalla As Form = Nothing
     ''' <summary>
     ''' Only one child screen is tracked at a time. Each Manejar method overwrites
-    ''' _frmActualPantalla and _actualPantallaAccion, and _FormClosed reads both to decide which
-    ''' refresh to run.
+    ''' _frmActualPantalla and _actualPantallaAccion, and _FormClosed resets both from the closed
+    ''' screen before deciding which refresh to run.
     ''' </summary>
     Private _actualPantallaAccion As enActualPantallaAccion = enActualPantallaAccion.Nada
 
@@ -189,6 +189,11 @@ Public Class frmEntidadListaDesdeEmpresa
         AddHandler _grdBancos.BeforeRowActivate, AddressOf Me._gridBeforeRowActivate
         AddHandler _grdBancos.BeforeRowDeactivate, AddressOf Me._gridBeforeRowDeactivate
         AddHandler _grdBancos.DoubleClickRow, AddressOf Me._gridDoubleClickRow
+
+        AddHandler _grdCajas.KeyDown, AddressOf Me._gridKeyDown
+        AddHandler _grdCajas.BeforeRowActivate, AddressOf Me._gridBeforeRowActivate
+        AddHandler _grdCajas.BeforeRowDeactivate, AddressOf Me._gridBeforeRowDeactivate
+        AddHandler _grdCajas.DoubleClickRow, AddressOf Me._gridDoubleClickRow
 
     End Sub
 
@@ -535,12 +540,12 @@ Public Class frmEntidadListaDesdeEmpresa
         End If
 
         If Not oRowActivo Is Nothing Then
-
+            _grdBancos.ActiveRow = oRowActivo
         Else
             If _grdBancos.Rows.Count > 0 And _grdCajas.ActiveRow Is Nothing Then
-
+                _grdBancos.ActiveRow = _grdBancos.Rows(0)
             ElseIf _grdBancos.Rows.Count > 0 And Not _grdCajas.ActiveRow Is Nothing Then
-                ' la de Bancos la ponemos en Activo.
+                ' la de Bancos pasa por activa y la de Cajas queda como estaba.
                 oRowActivo = _grdCajas.ActiveRow
 
                 _grdBancos.ActiveRow = _grdBancos.Rows(0)
@@ -827,8 +832,8 @@ Public Class frmEntidadListaDesdeEmpresa
             End With
         End If
 
-        ' The remembered row is made active. Otherwise the first row is activated while any active
-        ' bank row is kept.
+        ' The remembered row is made active. Otherwise the first row is activated, unless a bank
+        ' row is active: that one is kept.
         If Not oRowActivo Is Nothing Then
             _grdCajas.ActiveRow = oRowActivo
 
@@ -949,6 +954,13 @@ Public Class frmEntidadListaDesdeEmpresa
                 .Appearance.ForegroundAlpha = Infragistics.Win.Alpha.UseAlphaLevel
                 .Appearance.FontData.Bold = Infragistics.Win.DefaultableBoolean.True
             End With
+
+            ' Only one grid keeps an active row, so edit and delete act on the row just chosen.
+            If sender Is _grdBancos Then
+                _grdCajas.ActiveRow = Nothing
+            Else
+                _grdBancos.ActiveRow = Nothing
+            End If
 
         End If
 
@@ -1111,7 +1123,14 @@ Public Class frmEntidadListaDesdeEmpresa
 
         ' The handler is removed before dispatch, and the child is disposed only afterwards, once
         ' its ResultadoDePantalla, Entidad and Tag have been read.
+        _frmActualPantalla = DirectCast(sender, Form)
         RemoveHandler _frmActualPantalla.FormClosed, AddressOf Me._FormClosed
+
+        If TypeOf _frmActualPantalla Is frmMsgBox Then
+            _actualPantallaAccion = enActualPantallaAccion.Eliminar
+        ElseIf _actualPantallaAccion = enActualPantallaAccion.Eliminar Then
+            _actualPantallaAccion = enActualPantallaAccion.Editar
+        End If
 
         Select Case _actualPantallaAccion
             Case enActualPantallaAccion.Agregar
