@@ -188,7 +188,7 @@ Public Class frmGrupoDeUsuarioAgregarEditarVisualizar
         Me.txtNombre.Left = baseInicioX * 2
         Me.txtNombre.Width = controlesTotalWidth
         Me.txtNombre.Enabled = camposHabilitados
-        Me.txtNombre.MaxLength = 3
+        Me.txtNombre.MaxLength = 49
 
         '
         'txtNotas
