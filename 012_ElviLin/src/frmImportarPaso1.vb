@@ -120,11 +120,14 @@ Public Class frmImportarPaso1
 
 
         '  Sali espacio en blanco a la derecha combo para quitar framento de posciones
-        graphicsMeasure = Graphics.FromImage(New Bitmap(1, 1))
-        ' The check editor is sized to its text plus 18 px for the glyph. The combo gives up that
-        ' width, so both fit in two component widths. Example: text 120 px gives 138, and the
-        ' combo is 350 - 138 = 212.
-        anchoApparienciaNoVisible = 18 + Convert.ToInt32(graphicsMeasure.MeasureString(TomarTextoConArgs(44401), Me.uceInicialRowTitulos.Font).Width)
+        Using bmpMeasure As New Bitmap(1, 1)
+            graphicsMeasure = Graphics.FromImage(bmpMeasure)
+            ' The check editor is sized to its text plus 18 px for the glyph. The combo gives up that
+            ' width, so both fit in two component widths. Example: text 120 px gives 138, and the
+            ' combo is 350 - 138 = 212.
+            anchoApparienciaNoVisible = 18 + Convert.ToInt32(graphicsMeasure.MeasureString(TomarTextoConArgs(44401), Me.uceInicialRowTitulos.Font).Width)
+            graphicsMeasure.Dispose()
+        End Using
 
 
         Me.cboSeperator.Top = top
@@ -254,6 +257,7 @@ Public Class frmImportarPaso1
         Catch
             'no hacer nada
         End Try
+        openFileDialog.Dispose()
     End Sub
 #End Region
 
@@ -358,7 +362,7 @@ Public Class frmImportarPaso1
                 fileInfoRows = File.ReadAllLines(pathFile, Encoding.Default)
             Catch ex As Exception
                 textoError = Environment.NewLine & Environment.NewLine & TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-                AyudaPantalla.MostrarMensajeModal(Me, Me.Header, TomarTextoConArgs(45602, TomarTextoConArgs(45602, pathFile, textoError)), frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.OK, "", "", "")
+                AyudaPantalla.MostrarMensajeModal(Me, Me.Header, TomarTextoConArgs(45602, pathFile, textoError), frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.OK, "", "", "")
                 Me.btnFiloSelecionado.Focus()
                 esOK = False
             End Try
