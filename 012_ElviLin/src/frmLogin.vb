@@ -168,8 +168,12 @@ Public Class frmLogin
             ColorYFuenteSchemaAntes.ColorFondoLoginBasicoCapaExternaBorde, ColorYFuenteSchemaAntes.AnchoFondoLoginBasicoCapaExternaBorde, _
             ColorYFuenteSchemaAntes.DiametroFondoLoginBasicoExterna)
 
-        e.Graphics.DrawImage(My.Resources.UsuarioLogin_48x48, 35, 35, My.Resources.UsuarioLogin_48x48.Width, My.Resources.UsuarioLogin_48x48.Height)
-        e.Graphics.DrawImage(My.Resources.DalneniaLogoLogin, Me.ClientRectangle.Width - My.Resources.DalneniaLogoLogin.Width, 0, My.Resources.DalneniaLogoLogin.Width, My.Resources.DalneniaLogoLogin.Height)
+        Using imgUsuario As Image = My.Resources.UsuarioLogin_48x48
+            e.Graphics.DrawImage(imgUsuario, 35, 35, imgUsuario.Width, imgUsuario.Height)
+        End Using
+        Using imgLogo As Image = My.Resources.DalneniaLogoLogin
+            e.Graphics.DrawImage(imgLogo, Me.ClientRectangle.Width - imgLogo.Width, 0, imgLogo.Width, imgLogo.Height)
+        End Using
 
         e.Graphics.DrawString(_strTituloLogin, ColorYFuenteSchemaAntes.FuenteLoginCabecera, ColorYFuenteSchemaAntes.FuenteLoginCabeceraPincel, 93, 48)
 
