@@ -794,6 +794,7 @@ Public Class frmMisPreferenciasEditar
         o_drawing_rects.DrawRectangle(graphics, New System.Drawing.Rectangle(1, 3, 25, 13), up_color, down_color, Drawing2D.LinearGradientMode.Vertical, border_color, 1, 4.0)
 
 
+        graphics.Dispose()
         Return bmp
     End Function
 
