@@ -232,7 +232,7 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
             ' The new concept is selected only if it is active and linked to the current entry
             ' type. The text passed is the group name, a colon and a space, then the concept name,
             ' which is how the concept appears in the list.
-            If frmConceptoAgregarEditarVisualizar.Concepto.EsActivoConcepto Then
+            If frmConceptoAgregarEditarVisualizar.Concepto.EsActivoConcepto AndAlso Not cboTipoDeApunte.SelectedItem Is Nothing Then
                 enTipo = cboTipoDeApunte.SelectedItem.ItemID
                 For Each recConceptoApunteTipo As ConceptoApunteTipoEntity In frmConceptoAgregarEditarVisualizar.Concepto.GetMultiConceptoApunteTipo(True)
                     If recConceptoApunteTipo.IdapunteTipo = enTipo Then
@@ -247,6 +247,7 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
             ' Set on every OK, even when the new concept was not selected here.
             _bEsAgregadoConceptos = True
         End If
+        frmConceptoAgregarEditarVisualizar.Dispose()
 
     End Sub
     Private Sub _btnAgregarClienteProveedorOnButtonClicked(ByVal sender As MimeNix.GTBoton)
@@ -626,6 +627,7 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
             _bEsAgregadoClientes = True
             _iAgregadoClienteID = frmClienteAgregarEditarVisualizar.Cliente.Idcliente
         End If
+        frmClienteAgregarEditarVisualizar.Dispose()
     End Sub
     Private Sub ManejarAgregarProveedor()
         Dim frmProveedorAgregarEditarVisualizar As frmProveedorAgregarEditarVisualizar = Nothing
@@ -642,6 +644,7 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
             _bEsAgregadoProveedores = True
             _iAgregadoProveedorID = frmProveedorAgregarEditarVisualizar.Proveedor.Idproveedor
         End If
+        frmProveedorAgregarEditarVisualizar.Dispose()
     End Sub
 #End Region
 
