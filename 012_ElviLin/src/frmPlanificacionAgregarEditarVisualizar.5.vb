@@ -577,10 +577,10 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
                  FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) * 2)
         End If
 
-        ' Removes the fortnight that would fall after the end day. In the example, 10 <= 1 + 15,
+        ' Removes the fortnight that would fall after the end day. In the example, 10 < 1 + 15,
         ' so the count becomes 5: 1 Jan, 16 Jan, 1 Feb, 16 Feb, 1 Mar.
         If dInicial.Day <= 15 Then 'Primer Quincena del Mes
-            If dUltima.Day <= (dInicial.Day + 15) Then
+            If dUltima.Day < (dInicial.Day + 15) Then
                 iQuincenasEnDiferenciaDeMeses -= 1
             End If
         Else 'Segunda Quincena del Mes
