@@ -126,10 +126,10 @@ Partial Public Class frmPlanificacionAgregarEditarVisualizar
                 entidadIDNoActual = _apunteInicial.IdentidadDestino
                 saldoApunteNoActual = _apunteInicial.SaldoApunte
                 facturaApunteNoActual = _apunteInicial.FacturaApunte
-                conceptoApunteNoActual = apunteInicioActualizado.ConceptoApunte
+                conceptoApunteNoActual = _apunteInicial.ConceptoApunte
 
-                clienteIDNoActual = apunteInicioActualizado.Idcliente
-                provvedorIDNoActual = apunteInicioActualizado.Idproveedor
+                clienteIDNoActual = _apunteInicial.Idcliente
+                provvedorIDNoActual = _apunteInicial.Idproveedor
 
                 _apunteInicial.FechaApunte = apunteInicioActualizado.FechaApunte
                 _apunteInicial.IdapunteTipo = apunteInicioActualizado.IdapunteTipo
