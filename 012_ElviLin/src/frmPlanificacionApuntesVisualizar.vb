@@ -649,10 +649,10 @@ Public Class frmPlanificacionApuntesVisualizar
         If Not ugrRow Is Nothing Then
             unApunte = CType(Me._grdApuntes.ActiveRow.Tag, ApunteEntity)
 
-            ' Paid or not-valid entries cannot be opened, unless an earlier edit on this screen
+            ' Approved or not-valid entries cannot be opened, unless an earlier edit on this screen
             ' already put them in _dicApunteCambiar. Those are kept editable so the user can undo
             ' an earlier edit.
-            If (unApunte.IdapunteEstatus = enDBApunteEstatus.Pagado Or unApunte.IdapunteEstatus = enDBApunteEstatus.NoValido) And
+            If (unApunte.IdapunteEstatus = enDBApunteEstatus.Aprobado Or unApunte.IdapunteEstatus = enDBApunteEstatus.NoValido) And
                 Not Me._dicApunteCambiar.ContainsKey(unApunte.NroVezPlanApunte) Then
                 'Apunte no posible de Cambiar y 
                 'Nada que tocar
