@@ -429,6 +429,11 @@ Public Class frmPlanificacionBuscar
         Else
             txtApuntesEnPlan.Text = String.Empty
         End If
+        If _dicCriterioBusqueda.ContainsKey(enDBCriterioBusquedaPlanificacion.FrequencyRange) = True Then
+            txtFrequencia.Text = CStr(_dicCriterioBusqueda.Item(enDBCriterioBusquedaPlanificacion.FrequencyRange))
+        Else
+            txtFrequencia.Text = String.Empty
+        End If
         If _dicCriterioBusqueda.ContainsKey(enDBCriterioBusquedaPlanificacion.FacturaReferencia) = True Then
             txtFactura.Text = CStr(_dicCriterioBusqueda.Item(enDBCriterioBusquedaPlanificacion.FacturaReferencia))
         Else
