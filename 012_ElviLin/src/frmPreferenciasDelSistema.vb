@@ -150,9 +150,9 @@ Public Class frmPreferenciasDelSistema
         Me.PantallaBackgroundPaint.LlevarTextoTitulo(Me.txtSMTPServer, MitaVo.SoporteDeIdiomas.TomarTexto(60400), True)
         Me.PantallaBackgroundPaint.LlevarTextoTitulo(Me.txtSMTPPuerto, MitaVo.SoporteDeIdiomas.TomarTexto(60401), True)
         Me.PantallaBackgroundPaint.LlevarTextoTitulo(Me.cboAutentificacion, MitaVo.SoporteDeIdiomas.TomarTexto(60404), True)
-        ' Account and password start as optional. LlevarAutentificacion later redraws the account
-        ' title as required when an authenticating mode is selected.
-        Me.PantallaBackgroundPaint.LlevarTextoTitulo(Me.txtSMTPCuenta, MitaVo.SoporteDeIdiomas.TomarTexto(60402), False)
+        ' Account starts as required when the loaded mode enabled it, password as optional.
+        ' LlevarAutentificacion redraws the account title with the selected mode.
+        Me.PantallaBackgroundPaint.LlevarTextoTitulo(Me.txtSMTPCuenta, MitaVo.SoporteDeIdiomas.TomarTexto(60402), Me.txtSMTPCuenta.Enabled)
         Me.PantallaBackgroundPaint.LlevarTextoTitulo(Me.txtSMTPContrasena, MitaVo.SoporteDeIdiomas.TomarTexto(60403), False)
     End Sub
 
@@ -179,11 +179,11 @@ Public Class frmPreferenciasDelSistema
                                                      Me.cboAutentificacion, 60404, _
                                                      Me.cboAutentificacion.SelectedItem Is Nothing, True), True)
 
-        ' Account starts as not required. LlevarAutentificacion switches that flag with the
-        ' selected mode.
+        ' Account starts as required when the loaded mode enabled it. LlevarAutentificacion
+        ' switches that flag with the selected mode.
         Me.CampoValidacionAgregar(New CampoValidacionTextBox(Me, Me.errProveedor, _
                                                      CampoValidacionBase.enValidacionTipo.Texto, _
-                                                     Me.txtSMTPCuenta, 60402, False, _
+                                                     Me.txtSMTPCuenta, 60402, Me.txtSMTPCuenta.Enabled, _
                                                      49), True)
         Me.CampoValidacionAgregar(New CampoValidacionTextBox(Me, Me.errProveedor, _
                                                      CampoValidacionBase.enValidacionTipo.Texto, _
