@@ -464,6 +464,7 @@ Public Class frmReporteEntidades
         dtpEntidadesDetalladoFechaInicial.Left = 0
         dtpEntidadesDetalladoFechaInicial.Width = anchoCampo
         dtpEntidadesDetalladoFechaInicial.Enabled = habilitado
+        dtpEntidadesDetalladoFechaInicial.Visible = False
 
         dtpEntidadesDetalladoFechaUltimo.Visible = False
         dtpEntidadesDetalladoFechaUltimo.Top = altoCampo + espacioEntreControlesSmall
