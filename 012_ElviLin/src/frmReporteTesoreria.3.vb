@@ -449,6 +449,7 @@ Partial Public Class frmReporteTesoreria
             .Left = 0
             .Width = ControlWidth
             .Enabled = ControlEnabled
+            .Visible = False
         End With
         ' The second date picker in this panel also shares the customer row and starts hidden.
         With dtpEntidadesDetalladoFechaUltimo
