@@ -684,7 +684,7 @@ Public Class frmReporteVistaPrevia
                 End If
 
                 ' Verificando tipo de archivo a ser exportado PDF, RTF, excel o HTML
-                Select Case System.IO.Path.GetExtension(strNombreDeArchivoCompleto)
+                Select Case System.IO.Path.GetExtension(strNombreDeArchivoCompleto).ToLowerInvariant()
                     Case ".pdf"
                         Me.ManejarReporteExportarPDF(strNombreDeArchivoCompleto)
 
