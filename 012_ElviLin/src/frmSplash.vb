@@ -8,7 +8,7 @@ Public NotInheritable Class frmSplash
     Private Const MOUSEEVENT_LeftDown As UInteger = &H2
     Private Const MOUSEEVENT_LeftUp As UInteger = &H4
 
-    Private Declare Function mouse_event Lib "user32.dll" (ByVal dwFlags As Long, ByVal dx As Long, ByVal dy As Long, ByVal cButtons As Long, ByVal dwExtraInfo As Long) As Long
+    Private Declare Function mouse_event Lib "user32.dll" (ByVal dwFlags As UInteger, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As IntPtr) As Integer
 
     Private _bEsInicializado As Boolean = False
     Private _iActionActualNroDePuntos As Integer = 0
@@ -44,8 +44,8 @@ Public NotInheritable Class frmSplash
         Try
             ' Sends a left button down and up at the current cursor position, since dx and dy are
             ' 0. Any failure of the call is ignored.
-            mouse_event(MOUSEEVENT_LeftDown, Nothing, Nothing, Nothing, 0)
-            mouse_event(MOUSEEVENT_LeftUp, Nothing, Nothing, Nothing, 0)
+            mouse_event(MOUSEEVENT_LeftDown, Nothing, Nothing, Nothing, IntPtr.Zero)
+            mouse_event(MOUSEEVENT_LeftUp, Nothing, Nothing, Nothing, IntPtr.Zero)
         Catch
         End Try
     End Sub
@@ -85,29 +85,37 @@ Public NotInheritable Class frmSplash
         rdrwRoundedCornerAreaDrawing = New RoundedCornersDrawing()
         rdrwRoundedCornerAreaDrawing.DrawRectangle(e.Graphics, rect, ColorFondoLoginBasicoCapaExternaDegradado1, ColorFondoLoginBasicoCapaExternaDegradado2, TipoDeDegradadoFondoLoginBasicoCapaExterna, ColorFondoLoginBasicoCapaExternaBorde, AnchoFondoLoginBasicoCapaExternaBorde, DiametroFondoLoginBasicoExterna)
 
-        e.Graphics.DrawImage(My.Resources.GestionTesoreriaSplash_56x56, 35, 35, 56, 56)
+        Using bmpIcono As Bitmap = My.Resources.GestionTesoreriaSplash_56x56
+            e.Graphics.DrawImage(bmpIcono, 35, 35, 56, 56)
+        End Using
         ' The logo is drawn at y = -15, so its top 15 px are cut off.
-        e.Graphics.DrawImage(My.Resources.DalneniaLogoSplash, 15, -15, My.Resources.DalneniaLogoSplash.Width, My.Resources.DalneniaLogoSplash.Height)
+        Using bmpLogo As Bitmap = My.Resources.DalneniaLogoSplash
+            e.Graphics.DrawImage(bmpLogo, 15, -15, bmpLogo.Width, bmpLogo.Height)
+        End Using
 
         font = New Font(ColorYFuenteSchemaAntes.FuenteNombre, 16, FontStyle.Regular, GraphicsUnit.Point)
         sizeFLabel = e.Graphics.MeasureString(_strTituloAplicacion, font)
         ' Centred text: x = 248 - width/2 at width 496.
         e.Graphics.DrawString(_strTituloAplicacion, font, ColorYFuenteSchemaAntes.FuenteCamposTitulosPincel, Convert.ToInt32((Me.ClientRectangle.Width / 2) - (sizeFLabel.Width / 2)), 127)
 
+        font.Dispose()
         font = New Font(ColorYFuenteSchemaAntes.FuenteNombre, 9, FontStyle.Italic, GraphicsUnit.Point)
         sizeFLabel = e.Graphics.MeasureString(_strVersion, font)
         e.Graphics.DrawString(_strVersion, font, ColorYFuenteSchemaAntes.FuenteCamposTitulosPincel, Convert.ToInt32((Me.ClientRectangle.Width / 2) - (sizeFLabel.Width / 2)), 161)
 
+        font.Dispose()
         font = New Font(ColorYFuenteSchemaAntes.FuenteNombre, 6.75, FontStyle.Italic, GraphicsUnit.Point)
         sizeFLabel = e.Graphics.MeasureString(_strCopyright, font)
         e.Graphics.DrawString(_strCopyright, font, ColorYFuenteSchemaAntes.FuenteCamposTitulosPincel, Convert.ToInt32((Me.ClientRectangle.Width / 2) - (sizeFLabel.Width / 2)), 184)
 
+        font.Dispose()
         font = New Font(ColorYFuenteSchemaAntes.FuenteNombre, 9, FontStyle.Bold Or FontStyle.Italic, GraphicsUnit.Point)
         sizeFLabel = e.Graphics.MeasureString(_strActividadActual, font)
         ' The activity text ends 46 px from the right edge (x = 450 at width 496), and the dots
         ' start at x = 449, right after it.
         e.Graphics.DrawString(_strActividadActual, font, ColorYFuenteSchemaAntes.FuenteCamposTitulosPincel, Convert.ToInt32(Me.ClientRectangle.Width - (46 + sizeFLabel.Width)), 262)
         e.Graphics.DrawString(_strActionActualPuntos, font, ColorYFuenteSchemaAntes.FuenteCamposTitulosPincel, Convert.ToInt32(Me.ClientRectangle.Width - 47), 262)
+        font.Dispose()
    End Sub
     ''' <summary>
     ''' Only stores the text; it appears at the next timer tick's Refresh, at most about 200 ms
