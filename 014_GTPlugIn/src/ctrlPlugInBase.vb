@@ -541,7 +541,9 @@ Public Class ctrlPlugInBase
             If _bEsVisible And _controlBackgroundPaint IsNot Nothing Then
                 ' A fixed 473x383 logo placed 10 px from the top and right edges: x = Width - 473
                 ' - 10. With Width 726, x = 243.
-                e.Graphics.DrawImage(My.Resources.DalneniaLogoTransparent, Me.Width - 483, 10, 473, 383)
+                Using imgLogo As System.Drawing.Image = My.Resources.DalneniaLogoTransparent
+                    e.Graphics.DrawImage(imgLogo, Me.Width - 483, 10, 473, 383)
+                End Using
 
                 _controlBackgroundPaint.OnControlBackgroundPaint(e.Graphics, Size)
 
@@ -569,6 +571,7 @@ Public Class ctrlPlugInBase
             tamaño = graphics.MeasureString(str, fuente)
 
             graphics.DrawString(str, fuente, System.Drawing.Brushes.Black, CInt(Me.ClientRectangle.Width / 2 - tamaño.Width / 2), CInt((Me.ClientRectangle.Height / 2 - tamaño.Height / 2)))
+            fuente.Dispose()
         End If
     End Sub
 
@@ -585,6 +588,7 @@ Public Class ctrlPlugInBase
 
             _rectModoBuscarTexto = New RectangleF(Me.ClientRectangle.Width - tamaño.Width - 10, 10, tamaño.Width, tamaño.Height)
             graphics.DrawString(str, fuente, System.Drawing.Brushes.DarkRed, _rectModoBuscarTexto.Location)
+            fuente.Dispose()
         Else
             _rectModoBuscarTexto = RectangleF.Empty
         End If
@@ -610,6 +614,7 @@ Public Class ctrlPlugInBase
                         tamaño = graphics.MeasureString(str, fuente)
 
                         graphics.DrawString(str, fuente, System.Drawing.Brushes.Black, CInt(.Left + (.Width / 2 - tamaño.Width / 2)), CInt(.Top + DorraVik.SchemaFuente.GridAlturaCabecera + ((.Height - DorraVik.SchemaFuente.GridAlturaCabecera) / 2 - tamaño.Height / 2)))
+                        fuente.Dispose()
                     End If
                 End With
             Next
