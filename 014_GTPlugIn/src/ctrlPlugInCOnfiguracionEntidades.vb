@@ -1035,7 +1035,7 @@ Partial Public Class ctrlPlugInConfiguracionEntidades
 
     ''' <summary>
     ''' Reads the toggle state from the toolbar button. The same flag filters both entity queries
-    ''' and picks the tooltip. Errors are swallowed, and the cursor is always restored.
+    ''' and picks the tooltip. Errors are reported, and the cursor is always restored.
     ''' </summary>
     Private Sub ManejarEntidadMostrarActivos()
         Dim iActivoItemID As Int32 = -1
@@ -1064,6 +1064,12 @@ Partial Public Class ctrlPlugInConfiguracionEntidades
 
             LlevarTexto()
         Catch ex As Exception
+            IsLoading = False
+            ActualizarHabilitacionYTooltipsParaHerramientas()
+            DN.AyudaPantalla.MostrarMensajeModal( _
+               Me, _
+               HeaderName, "Error: " & TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex), _
+               DN.frmMsgBox.enMsgBoxTipo.Critico, DN.frmMsgBox.enMsgBoxBotones.OK, "", "", "")
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -1184,14 +1190,23 @@ Partial Public Class ctrlPlugInConfiguracionEntidades
                     End If
                 End If
             Catch ex As Exception
-                ' Any failure during delete or reload shows a critical message and leaves the
-                ' grids as they were.
+                ' Any failure during delete or reload shows a critical message and then
+                ' reloads the grid so a completed delete is shown.
                 MsgPantalla = System.Environment.NewLine & System.Environment.NewLine & _
                     TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
                 DN.AyudaPantalla.MostrarMensajeModal( _
                    Me, _
-                   "Eliminar Entidad", "No es posible eliminar la entidad. Error: " & entidadBorrar.NombreEntidad, _
+                   "Eliminar Entidad", "No es posible eliminar la entidad. Error: " & entidadBorrar.NombreEntidad & MsgPantalla, _
                    DN.frmMsgBox.enMsgBoxTipo.Critico, DN.frmMsgBox.enMsgBoxBotones.OK, "", "", "")
+                Try
+                    If bBorrarBanco Then
+                        ActualizarDataDelGridBancos(False)
+                    Else
+                        ActualizarDataDelGridCajas(False)
+                    End If
+                Catch
+                    IsLoading = False
+                End Try
             End Try
         End If
     End Sub
@@ -1746,6 +1761,7 @@ Partial Public Class ctrlPlugInConfiguracionEntidades
             dataRow(5) = AA.ObtenerBooleanComoString(entidad.EsPrimariaEntidad)
 
             'llenando datos para los campos de usuario
+            Array.Clear(dataRow, 6, iColNro - 7)
             For Each editorEntidadUsuarioCamposEntidadMaster In entidad.GetMultiUsuarioCamposEntidadBancoMasterEntidad(False)
                 If Not editorEntidadUsuarioCamposEntidadMaster.GetSingleUsuarioCamposEntidadBancoMaster.EsBorradoUsuarioCamposEntidadBancoMaster Then
                     If editorEntidadUsuarioCamposEntidadMaster.ValorUsuarioCamposEntidadBancoMasterEntidad.Length = 0 Then
@@ -1896,6 +1912,7 @@ Partial Public Class ctrlPlugInConfiguracionEntidades
             dataRow(5) = AA.ObtenerBooleanComoString(entidad.EsPrimariaEntidad)
 
             'llenando datos para los campos de usuario
+            Array.Clear(dataRow, 6, iColNro - 7)
             For Each editorEntidadUsuarioCamposEntidadMaster In entidad.GetMultiUsuarioCamposEntidadCajaMasterEntidad(False)
                 If Not editorEntidadUsuarioCamposEntidadMaster.GetSingleUsuarioCamposEntidadCajaMaster.EsBorradoUsuarioCamposEntidadCajaMaster Then
                     If editorEntidadUsuarioCamposEntidadMaster.ValorUsuarioCamposEntidadCajaMasterEntidad.Length = 0 Then
