@@ -825,11 +825,16 @@ Public Class ctrlPlugInConfiguracionAlarmas
 
                 row = _rowUltimoActivo
 
-                ' Desactivar la fila marcada y limpiar los posibles colores de sus celdas
-                row.Cells(COL_Nombre).Appearance.ForeColor = Color.Black
-                row.Cells(COL_Notas).Appearance.ForeColor = Color.Black
-                row.Cells(COL_Entidades).Appearance.ForeColor = Color.Black
-                row.Cells(COL_Nivel).Appearance.ForeColor = CType(IIf(CType(row.Cells(COL_Nivel).Tag, Double) >= 0, Color.Black, usActual.ColorParaRemanentesNegativos), System.Drawing.Color)
+                ' The remembered row may no longer belong to the grid after a reload; a failure
+                ' here must not stop the new row from being marked.
+                Try
+                    ' Desactivar la fila marcada y limpiar los posibles colores de sus celdas
+                    row.Cells(COL_Nombre).Appearance.ForeColor = Color.Black
+                    row.Cells(COL_Notas).Appearance.ForeColor = Color.Black
+                    row.Cells(COL_Entidades).Appearance.ForeColor = Color.Black
+                    row.Cells(COL_Nivel).Appearance.ForeColor = CType(IIf(CType(row.Cells(COL_Nivel).Tag, Double) >= 0, Color.Black, usActual.ColorParaRemanentesNegativos), System.Drawing.Color)
+                Catch ex As Exception
+                End Try
 
             End If
 
@@ -838,14 +843,14 @@ Public Class ctrlPlugInConfiguracionAlarmas
 
                 row = e.Row
 
+                ' LLevar en Memoria la Fila Activa.
+                _rowUltimoActivo = row
+
                 ' Activar la fila marcada y limpiar los posibles colores de sus celdas
                 row.Cells(COL_Nombre).Appearance.ForeColor = Color.White
                 row.Cells(COL_Notas).Appearance.ForeColor = Color.White
                 row.Cells(COL_Entidades).Appearance.ForeColor = Color.White
                 row.Cells(COL_Nivel).Appearance.ForeColor = CType(IIf(CType(row.Cells(COL_Nivel).Tag, Double) >= 0, Color.White, usActual.ColorParaRemanentesNegativos), System.Drawing.Color)
-
-                ' LLevar en Memoria la Fila Activa.
-                _rowUltimoActivo = row
 
             Else
 
