@@ -220,6 +220,9 @@ Public Class ctrlPlugInConfiguracionCamposDeUsuarios
         ' data must convert to Boolean; this control sends True when a secondary screen opens and
         ' False when it closes.
         MyBase.PlugInPantallaAbierta = CBool(data)
+        ' The area cannot change while a secondary screen is open, so _FormClosed dispatches on
+        ' the area the screen was opened for.
+        Me.cboArea.Enabled = Not MyBase.PlugInPantallaAbierta
         Call Me.ActualizarHabilitacionYTooltipsParaHerramientas()
     End Sub
     Private Sub _CDS_ModUsuarioActPermisos(ByVal data As Object)
@@ -721,6 +724,10 @@ Public Class ctrlPlugInConfiguracionCamposDeUsuarios
             ' The deleted column is shown only while deleted entries are listed.
             Me._grdCamposUsuarios.DisplayLayout.Bands(0).Columns(COL_EsBorrado).Hidden = Not Me._bMostrarEliminadosChecked
         Catch ex As System.Exception
+            Me.IsLoading = False
+            Me._grdCamposUsuarios.DisplayLayout.Bands(0).Columns(COL_EsBorrado).Hidden = Not Me._bMostrarEliminadosChecked
+            Call Me.ActualizarHabilitacionYTooltipsParaHerramientas()
+            ElviLin.AyudaPantalla.MostrarMensajeModal(Me, MitaVo.SoporteDeIdiomas.TomarTexto(CInt(enIdioma.GT_CAMPOS_USUARIOS_HEADER)), TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex), frmMsgBox.enMsgBoxTipo.OK, frmMsgBox.enMsgBoxBotones.Cerrar, String.Empty, String.Empty, String.Empty)
         Finally
             ' The cursor is restored in Finally, whatever happens inside the Try.
             Me.Cursor = Cursors.Default
@@ -962,13 +969,13 @@ Public Class ctrlPlugInConfiguracionCamposDeUsuarios
 
                         ' E.O.F.
                         Call Me._CDSEnviar(enCDS.ChangeLogActualizar, enDBChangeLogArea.Cliente_CampoUsuario, True)
-                    End If
-                Else
-                    ' Se elimina de esta lista
-                    SoporteChangeLog.EliminarChangeLogsParaItem(enDBChangeLogArea.Cliente_CampoUsuario, iActivoItemID, Nothing)
+                    Else
+                        ' Se elimina de esta lista
+                        SoporteChangeLog.EliminarChangeLogsParaItem(enDBChangeLogArea.Cliente_CampoUsuario, iActivoItemID, Nothing)
 
-                    ' (llamar si hay cambios)
-                    Call Me._CDSEnviar(enCDS.ChangeLogActualizar, enDBChangeLogArea.Cliente_CampoUsuario, True)
+                        ' (llamar si hay cambios)
+                        Call Me._CDSEnviar(enCDS.ChangeLogActualizar, enDBChangeLogArea.Cliente_CampoUsuario, True)
+                    End If
                 End If
             Catch ex As System.Exception
                 ' The error text is built from the innermost exception and starts after a blank
@@ -996,8 +1003,15 @@ Public Class ctrlPlugInConfiguracionCamposDeUsuarios
                 Call Me._CDSEnviar(enCDS.ModCamposDeUsuariosEmpresaActualizar, Nothing, True)
 
                 ' Actualiza Logs (y Notifica si fue Grabado)
-                SoporteChangeLog.AgregarChangeLog(oSistemaPreferencias.Empresa.Idempresa, AlroVio.SistemaPreferencias.UsuarioConectado.Usuario.Idusuario, iActivoItemID, enDBChangeLogArea.Empresa_CampoUsuario, enDBChangeLogAccionTipo.Eliminado_es, "##**n**##".Replace("n", CInt(enIdioma.HELPER_CHANGE_LOG_CAMPO_DE_USUARIO_EMPRESA_ELIMINADO_es).ToString) & " [" & oUsuarioCampos.NombreUsuarioCamposEmpresaMaster.Trim & "].", Nothing)
-                Call Me._CDSEnviar(enCDS.ChangeLogActualizar, enDBChangeLogArea.Empresa_CampoUsuario, True)
+                If (oSistemaPreferencias.ParametroLogsDeCamposDeUsuario = True) Then
+                    If (oSistemaPreferencias.ParametroLogsMantenerLogParaItemEliminados = True) Then
+                        SoporteChangeLog.AgregarChangeLog(oSistemaPreferencias.Empresa.Idempresa, AlroVio.SistemaPreferencias.UsuarioConectado.Usuario.Idusuario, iActivoItemID, enDBChangeLogArea.Empresa_CampoUsuario, enDBChangeLogAccionTipo.Eliminado_es, "##**n**##".Replace("n", CInt(enIdioma.HELPER_CHANGE_LOG_CAMPO_DE_USUARIO_EMPRESA_ELIMINADO_es).ToString) & " [" & oUsuarioCampos.NombreUsuarioCamposEmpresaMaster.Trim & "].", Nothing)
+                        Call Me._CDSEnviar(enCDS.ChangeLogActualizar, enDBChangeLogArea.Empresa_CampoUsuario, True)
+                    Else
+                        SoporteChangeLog.EliminarChangeLogsParaItem(enDBChangeLogArea.Empresa_CampoUsuario, iActivoItemID, Nothing)
+                        Call Me._CDSEnviar(enCDS.ChangeLogActualizar, enDBChangeLogArea.Empresa_CampoUsuario, True)
+                    End If
+                End If
             Catch ex As System.Exception
                 sError = System.Environment.NewLine & System.Environment.NewLine & TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
                 ElviLin.AyudaPantalla.MostrarMensajeModal(Me, MitaVo.SoporteDeIdiomas.TomarTexto(CInt(enIdioma.HER_CAMPOS_USUARIOS_ELIMINAR)), MitaVo.SoporteDeIdiomas.TomarTextoConArgs(enIdioma.MSG_ERROR_ELIMINAR_CAMPOS_USUARIOS_1, sError), frmMsgBox.enMsgBoxTipo.OK, frmMsgBox.enMsgBoxBotones.Cerrar, String.Empty, String.Empty, String.Empty)
