@@ -817,7 +817,7 @@ Public Class ctrlPlugInConfiguracionConceptos
                 Me._CDSEnviar(AlroVio.enCDS.cdsModConceptoTagsLimpiar, Nothing, True)
 
                 'Envia mensaje CDS para actualizar el Log:
-                Me._CDSEnviar(AlroVio.enCDS.cdsModLog, enDBChangeLogArea.ConceptoGrupoEntity, True)
+                Me._CDSEnviar(AlroVio.enCDS.cdsModLog, enDBChangeLogArea.ConceptoEntity, True)
             Catch ex As Exception
                 sExceptionMsj = Environment.NewLine & Environment.NewLine & TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
 
