@@ -1054,10 +1054,10 @@ Public Class ctrlPlugInConfiguracionDiasNoLaborables
             lIddiaNoLaborableMaster = dndlm.IddiaNoLaborableMaster
 
             Try
-                uEmpresaSeleccionada.EliminarDiaNoLaborable(dndlm)
                 ' The second argument is True when the company does not keep logs for deleted
                 ' items.
                 GTAccesoCapaDatosSoporte.SoporteDiaNoLaborable.EliminarDiaNoLaborable(dndlm, Not uEmpresaSeleccionada.ParametroLogsMantenerLogParaItemEliminados)
+                uEmpresaSeleccionada.EliminarDiaNoLaborable(dndlm)
 
                 nroDias = 1 + CType(DateDiff(DateInterval.Day, CalendarioInfo.ObtenerPrimerDelDia(dia.StartDate), CalendarioInfo.ObtenerPrimerDelDia(dia.StartDate.AddDays(dia.NumberOfDays))), Integer)
                 For i = 0 To nroDias - 1
