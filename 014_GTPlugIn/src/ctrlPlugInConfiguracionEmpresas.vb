@@ -1388,6 +1388,7 @@ Public Class ctrlPlugInConfiguracionEmpresas
 
         For Each empresa In empresas
 
+            Array.Clear(elem, 0, elem.Length)
             elem(0) = empresa.NombreEmpresa
 
             ' A blank or whitespace-only NIF is shown as "-".
