@@ -235,6 +235,7 @@ Public Class ctrlPlugInConfiguracionGruposUsuarios
         Dim bValorPermiteAccionRealizar As Boolean = False
         Dim bValorEsBorrado As Boolean = False
         Dim bRowActivo As Boolean = False
+        Dim bPermiteMostrarEliminados As Boolean = False
         Dim strTooltip As String = String.Empty
         Dim strTooltipDisable As String = String.Empty
 
@@ -344,7 +345,7 @@ Public Class ctrlPlugInConfiguracionGruposUsuarios
 
         If ucUsuario.UsuarioTienePermisos(enDBUsuarioPermiso.AbmGrupoDeUsuarios_Cambiar) Or ucUsuario.UsuarioTienePermisos(enDBUsuarioPermiso.AppGrupoDeUsuarios_Admin) Then
             bValorHabilitado = True
-            Me.PermiteEliminar = True
+            bPermiteMostrarEliminados = True
             strTooltipDisable = String.Empty
             If Me._bMostrarEliminadosChecked Then
                 strTooltip = MitaVo.SoporteDeIdiomas.TomarTexto(38204)
@@ -353,11 +354,11 @@ Public Class ctrlPlugInConfiguracionGruposUsuarios
             End If
         Else
             bValorHabilitado = False
-            Me.PermiteEliminar = False
+            bPermiteMostrarEliminados = False
             strTooltip = String.Empty
             strTooltipDisable = String.Empty
         End If
-        Me.ActualizarHabilitacionYTooltipsParaHerramientas(HER_GruposUsuariosMostrarEliminados, bValorHabilitado, Me.PermiteEliminar, _
+        Me.ActualizarHabilitacionYTooltipsParaHerramientas(HER_GruposUsuariosMostrarEliminados, bValorHabilitado, bPermiteMostrarEliminados, _
                                                       strTooltip, strTooltipDisable, Shortcut.F12)
     End Sub
 
@@ -499,6 +500,12 @@ Public Class ctrlPlugInConfiguracionGruposUsuarios
             Me._grdGruposUsuarios.DisplayLayout.Bands(0).Columns(COL_EsBorrado).Hidden = Not Me._bMostrarEliminadosChecked
 
         Catch ex As Exception
+            Me.IsLoading = False
+            Me.ActualizarHabilitacionYTooltipsParaHerramientas()
+            AyudaPantalla.MostrarMensajeModal(Me, _
+                Me.HeaderName, _
+                TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex), _
+                frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.Nada, "", "", "")
 
         Finally
             ' The cursor is restored even if reading the tool or reloading throws.
