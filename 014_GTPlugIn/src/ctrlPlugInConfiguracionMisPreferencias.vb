@@ -2239,6 +2239,7 @@ Public Class ctrlPlugInConfiguracionMisPreferencias
 
         'Dibujo el RunDown
         rcd.DrawRectangle(gfxWork, New Rectangle(2, 6, 35, 17), clrColor1, clrColor2, Drawing2D.LinearGradientMode.Vertical, clrbordercolor, 1, 7)
+        Call gfxWork.Dispose()
 
         Return btmColorImage
 
