@@ -742,7 +742,7 @@ Public Class ctrlPlugInConfiguracionPreferenciasDelSistema
             'En este caso 14000 = No se puede realizar esta acción cuando hay otra pantalla abierta
         End If
         ActualizarHabilitacionYTooltipsParaHerramientas( _
-                    HER_PreferenciasDeSistemaHacerPruebaEmail, bHabilitada, PermiteEditar, strTooltipText, strMotivoNoHabilitada, Shortcut.F2)
+                    HER_PreferenciasDeSistemaHacerPruebaEmail, bHabilitada, PermiteEditar, strTooltipText, strMotivoNoHabilitada, Shortcut.None)
 
     End Sub
 
@@ -840,6 +840,7 @@ Public Class ctrlPlugInConfiguracionPreferenciasDelSistema
         ' ShowDialog blocks this screen until the wait form closes. BaseThreadExitoso and MsjError
         ' are read only after that.
         fEspera.ShowDialog(Me)
+        fEspera.Dispose()
 
         If thread.BaseThreadExitoso Then
             AyudaPantalla.MostrarMensajeModal(Me, Me.HeaderName, _
