@@ -700,6 +700,7 @@ Public Class ctrlPlugInMiTesoreriaClientes
 
 
     Private Sub ManejarClientesMostrarEliminados()
+        Dim bAnterior As Boolean = _bMostrarEliminadosChecked
         Me.Cursor = Cursors.WaitCursor
 
         Try
@@ -714,6 +715,10 @@ Public Class ctrlPlugInMiTesoreriaClientes
 
         Catch
             'trago la excepcion, me mantengo como estaba.
+            _bMostrarEliminadosChecked = bAnterior
+            CType(Me.ToolBar.Toolbars(0).Tools.Item(HER_ClientesMostrarEliminados), Infragistics.Win.UltraWinToolbars.StateButtonTool).InitializeChecked(bAnterior)
+            Me.IsLoading = False
+            Me.ActualizarHabilitacionYTooltipsParaHerramientas()
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -1205,6 +1210,10 @@ Public Class ctrlPlugInMiTesoreriaClientes
 
             'cuenta 3
             If cliente.CuentaCliente.Trim().Length = 0 Then arValores(3) = "-" Else arValores(3) = cliente.CuentaCliente.Trim()
+
+            For i As Integer = 4 To iColCant - 3
+                arValores(i) = "-"
+            Next
 
             'los campos extras comolen 1 a tres
             For Each valorCampo In cliente.GetMultiUsuarioCamposClienteMasterCliente(False)

@@ -232,6 +232,11 @@ Namespace Infragistics.Win.UltraWinToolbars
                 Avisar()
             End Set
         End Property
+
+        ''' <summary>Sets Checked without raising ToolClick (the stand-in's Checked raises none either).</summary>
+        Public Sub InitializeChecked(bChecked As Boolean)
+            Checked = bChecked
+        End Sub
     End Class
 
     ''' <summary>A tool that shows a control of the program.</summary>
