@@ -121,7 +121,7 @@ Public Class ctrlPlugInMiTesoreriaConsolidacionDeTesorerias
         MyBase.AgregarCDS(enCDS.cdsLlevarGrids, AddressOf Me._CDS_LlevarGrids)
         MyBase.AgregarCDS(enCDS.cdsLlevarTextoCamposContenidoDeTablas, AddressOf Me._CDS_LlevarGrids)
         MyBase.AgregarCDS(enCDS.cdsActUsuarioConectado, AddressOf Me._CDS_ActUsuarioConectado)
-        MyBase.AgregarCDS(enCDS.cdsLlevarCombosYGrids, AddressOf Me._CDS_LlevarGrids)
+        MyBase.AgregarCDS(enCDS.cdsLlevarCombosYGrids, AddressOf Me._CDS_LlevarCombosYGrids)
         MyBase.AgregarCDS(enCDS.cdsActGrupoEmpresa, AddressOf Me._CDS_LlevarCombosYGrids)
         MyBase.AgregarCDS(enCDS.cdsActEmpresa, AddressOf Me._CDS_LlevarCombosYGrids)
         MyBase.AgregarCDS(enCDS.cdsActFechaPeriodo, AddressOf Me._CDS_LlevarCombosYGrids)
