@@ -89,26 +89,34 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
         End If
         ' Fills the brush's own rectangle, (-5, 0, 82, 29), which is clipped to the bitmap.
         g.FillRectangle(FondoCelda, FondoCelda.Rectangle)
+        FondoCelda.Dispose()
 
         strFormat = New StringFormat
         strFormat.Alignment = StringAlignment.Center
         strFormat.LineAlignment = StringAlignment.Near
         ' The text rectangle starts at -1 and is one pixel taller, which moves both lines up by
         ' one pixel.
-        g.DrawString(strTexto1, _
-            New System.Drawing.Font(ColorYFuenteSchemaAntes.FuenteCamposTitulos.FontFamily, ColorYFuenteSchemaAntes.FuenteCamposTitulos.Size, _
-                                    FontStyle.Bold, GraphicsUnit.Point), ColorYFuenteSchemaAntes.FuentePantallasCabeceraPincel, _
-            New RectangleF(-5, -1, bmpReturn.Width + 10, bmpReturn.Height + 1), strFormat)
+        Using fntTexto1 As New System.Drawing.Font(ColorYFuenteSchemaAntes.FuenteCamposTitulos.FontFamily, ColorYFuenteSchemaAntes.FuenteCamposTitulos.Size, _
+                                    FontStyle.Bold, GraphicsUnit.Point)
+            g.DrawString(strTexto1, _
+                fntTexto1, ColorYFuenteSchemaAntes.FuentePantallasCabeceraPincel, _
+                New RectangleF(-5, -1, bmpReturn.Width + 10, bmpReturn.Height + 1), strFormat)
+        End Using
+        strFormat.Dispose()
 
         strFormat = New StringFormat
         strFormat.Alignment = StringAlignment.Center
         strFormat.LineAlignment = StringAlignment.Far
-        g.DrawString(strTexto2, _
-            New System.Drawing.Font(ColorYFuenteSchemaAntes.FuenteCamposTitulos.FontFamily, _
+        Using fntTexto2 As New System.Drawing.Font(ColorYFuenteSchemaAntes.FuenteCamposTitulos.FontFamily, _
                                     8.25F, _
-                        FontStyle.Regular, GraphicsUnit.Point), _
-                        ColorYFuenteSchemaAntes.FuentePantallasCabeceraPincel, _
-            New RectangleF(-5, -1, bmpReturn.Width + 10, bmpReturn.Height + 1), strFormat)
+                        FontStyle.Regular, GraphicsUnit.Point)
+            g.DrawString(strTexto2, _
+                fntTexto2, _
+                            ColorYFuenteSchemaAntes.FuentePantallasCabeceraPincel, _
+                New RectangleF(-5, -1, bmpReturn.Width + 10, bmpReturn.Height + 1), strFormat)
+        End Using
+        strFormat.Dispose()
+        g.Dispose()
 
         Return bmpReturn
 
