@@ -322,7 +322,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
                 objValores(6) = oApunte.FacturaApunte
             End If
 
-            If oApunte.TestCurrentFieldValueForNull(CysaTo.ApunteFieldIndex.NotasApunte) Or oApunte.NotasApunte.Length = 0 Then
+            If oApunte.TestCurrentFieldValueForNull(CysaTo.ApunteFieldIndex.NotasApunte) OrElse oApunte.NotasApunte.Length = 0 Then
                 objValores(7) = "-"
             Else
                 objValores(7) = oApunte.NotasApunte
