@@ -47,7 +47,6 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
                 .Header.VisiblePosition = 0
                 .Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
                 .CellAppearance.TextHAlign = Infragistics.Win.HAlign.Center
-                .CellActivation = Infragistics.Win.UltraWinGrid.Activation.Disabled
                 .Width = 100
                 .MinWidth = 20
                 .SortIndicator = Infragistics.Win.UltraWinGrid.SortIndicator.Disabled
