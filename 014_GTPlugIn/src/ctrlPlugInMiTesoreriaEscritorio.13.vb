@@ -79,8 +79,8 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
 
         ''Obtenemos la empresa del sistema
         empEmpresa = SistemaPreferencias.EmpresaSeleccionada
-        ' These four values are read once here. The period label and the previous/next flags
-        ' further down use them even if the period is replaced below.
+        ' These four values are read here. periodo and dtInicProximMes are read again below if
+        ' the period is replaced, so the period label and the previous/next flags follow it.
         periodo = SistemaPreferencias.ActualPeriodo
         dtInicProximMes = periodo.FechaPeriodoInicialDia
         dtFinProximMes = periodo.FechaPeriodoUltimoDia
@@ -139,6 +139,8 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
             SistemaPreferencias.ActualPeriodo = New TesoreriaPeriodo(ObtenerPeriodoPrimerDia(_dtActualSelecionadaDia, _
                                                                                              SistemaPreferencias.EmpresaSeleccionada.Empresa.FechaPeriodoInicialEmpresa), _
                                                                                              empEmpresa.Empresa)
+            periodo = SistemaPreferencias.ActualPeriodo
+            dtInicProximMes = periodo.FechaPeriodoInicialDia
 
         End If
 
