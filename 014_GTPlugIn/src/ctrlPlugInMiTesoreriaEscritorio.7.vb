@@ -73,7 +73,13 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
                     ' status once EditarApunte succeeds.
                     apunteActualizar.IdapunteEstatus = enDBApunteEstatus.Eliminado
                     SistemaPreferencias.ActualPeriodo.EditarExisteApunte(apunteActualizar, apunteActualizar.FechaApunte)
-                    SoporteApunte.EditarApunte(apunteActualizar, Nothing)
+                    Try
+                        SoporteApunte.EditarApunte(apunteActualizar, Nothing)
+                    Catch
+                        apunteActualizar.IdapunteEstatus = apunteEstatusAnterior
+                        SistemaPreferencias.ActualPeriodo.EditarExisteApunte(apunteActualizar, apunteActualizar.FechaApunte)
+                        Throw
+                    End Try
                 Else
                     ' The reason given in the 37608 box is not asked again. Otherwise a confirmation
                     ' with reason is asked only when logging is on and logs of deleted items are
@@ -135,7 +141,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
                 End If
 
             Catch ex As Exception
-                ' Only the innermost exception message is shown. The catch does not undo steps
+                ' Only the innermost exception message is shown. This catch does not undo steps
                 ' that already ran.
                 strMensajeError = Environment.NewLine & Environment.NewLine & DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
                 AyudaPantalla.MostrarMensajeModal(Me, SoporteDeIdiomas.TomarTexto(36202), SoporteDeIdiomas.TomarTextoConArgs(37600, New String() {strMensajeError}), frmMsgBox.enMsgBoxTipo.Critico, frmMsgBox.enMsgBoxBotones.Aceptar, "", "", "")
