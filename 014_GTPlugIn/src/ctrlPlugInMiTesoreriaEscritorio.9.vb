@@ -59,7 +59,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
 
         If bEvitarReseleccionarActivo Then
             'Me tiene que haber una fila activa sino es como si no existiera
-            If (_grdTesoreriaDiaria.ActiveRow IsNot Nothing) And (dtActivoItemFecha.Year < 2000) Then
+            If (_grdMensual.ActiveRow IsNot Nothing) And (dtActivoItemFecha.Year < 2000) Then
                 dtActivoItemFecha = CType(_grdMensual.ActiveRow.Tag, FechaInicialUltimo).FechaInicial
             End If
         End If
@@ -513,7 +513,7 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
 
         If bEvitarReseleccionarActivo Then
             'Me tiene que haber una fila activa sino es como si no existiera
-            If (_grdTesoreriaDiaria.ActiveRow IsNot Nothing) And (dtActivoItemFecha.Year < 2000) Then
+            If (_grdSemanal.ActiveRow IsNot Nothing) And (dtActivoItemFecha.Year < 2000) Then
                 dtActivoItemFecha = CType(_grdSemanal.ActiveRow.Tag, FechaInicialUltimo).FechaInicial
             End If
         End If
