@@ -1185,9 +1185,11 @@ Public Class ctrlPlugInMiTesoreriaNotificaciones
                 End If
 
                 Select Case apunte.IdapunteTipo
-                    ' Payments are shown negated. Other types leave this cell as it is.
+                    ' Payments and decrements are shown negated, as on the desktop. Other types show
+                    ' their amount as it is.
                     Case enDBApunteTipo.Cobros : aobjRow(6) = PresentacionNumeros.GetDoubleAsMoneyString(apunte.SaldoApunte)
-                    Case enDBApunteTipo.Pagos : aobjRow(6) = PresentacionNumeros.GetDoubleAsMoneyString(-apunte.SaldoApunte)
+                    Case enDBApunteTipo.Pagos, enDBApunteTipo.DecrementoCajaOBanco : aobjRow(6) = PresentacionNumeros.GetDoubleAsMoneyString(-apunte.SaldoApunte)
+                    Case Else : aobjRow(6) = PresentacionNumeros.GetDoubleAsMoneyString(apunte.SaldoApunte)
                 End Select
                 If apunte.TestCurrentFieldValueForNull(ApunteFieldIndex.FacturaApunte) Or apunte.FacturaApunte.Length = 0 Then
                     aobjRow(7) = "-"
@@ -1218,7 +1220,8 @@ Public Class ctrlPlugInMiTesoreriaNotificaciones
                     ' and -SaldoApunte for payments. A payment of 40 is therefore tagged -40 and
                     ' painted in the negative colour.
                     Case enDBApunteTipo.Cobros : row.Cells(COLN_Saldo).Tag = apunte.SaldoApunte : row.Cells(COLN_Saldo).Appearance.ForeColor = CType(IIf(apunte.SaldoApunte >= 0, Color.Black, usuarioC.ColorParaRemanentesNegativos), Color)
-                    Case enDBApunteTipo.Pagos : row.Cells(COLN_Saldo).Tag = -apunte.SaldoApunte : row.Cells(COLN_Saldo).Appearance.ForeColor = CType(IIf(-apunte.SaldoApunte >= 0, Color.Black, usuarioC.ColorParaRemanentesNegativos), Color)
+                    Case enDBApunteTipo.Pagos, enDBApunteTipo.DecrementoCajaOBanco : row.Cells(COLN_Saldo).Tag = -apunte.SaldoApunte : row.Cells(COLN_Saldo).Appearance.ForeColor = CType(IIf(-apunte.SaldoApunte >= 0, Color.Black, usuarioC.ColorParaRemanentesNegativos), Color)
+                    Case Else : row.Cells(COLN_Saldo).Tag = apunte.SaldoApunte : row.Cells(COLN_Saldo).Appearance.ForeColor = CType(IIf(apunte.SaldoApunte >= 0, Color.Black, usuarioC.ColorParaRemanentesNegativos), Color)
                 End Select
 
                 ' Remembers which row to reactivate. Matching is by Idapunte, so it still works
