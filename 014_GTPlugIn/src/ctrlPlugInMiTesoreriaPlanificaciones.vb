@@ -799,6 +799,7 @@ Public Class ctrlPlugInMiTesoreriaPlanificaciones
     ''' cursor is restored whatever happens.
     ''' </summary>
     Private Sub ManejarPlanificacionMostrarEliminados()
+        Dim bAnterior As Boolean = Me._bMostrarEliminadosChecked
         Me.Cursor = Cursors.WaitCursor
 
         Try
@@ -810,7 +811,10 @@ Public Class ctrlPlugInMiTesoreriaPlanificaciones
 
             Me._grdPlanificaciones.DisplayLayout.Bands(0).Columns(COL_EsBorrado).Hidden = Not (Me._bMostrarEliminadosChecked)
 
-        Catch
+        Catch ex As Exception
+            Me._bMostrarEliminadosChecked = bAnterior
+            DirectCast(Me.ToolBar.Toolbars(0).Tools(Me.HER_PlanificacionesMostrarEliminados), Infragistics.Win.UltraWinToolbars.StateButtonTool).InitializeChecked(bAnterior)
+            AyudaPantalla.MostrarMensajeModal(Me, SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtMostrarItemsEliminados), DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex), frmMsgBox.enMsgBoxTipo.Informacion, frmMsgBox.enMsgBoxBotones.BotonAceptar, "", "", "")
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -886,7 +890,11 @@ Public Class ctrlPlugInMiTesoreriaPlanificaciones
             End If
 
             Me._CDSEnviar(enCDS.ModPlanes, Nothing, True)
-            Me._CDSEnviar(enCDS.ModPlanificaciones, ag.Plan.Idplan, False)
+            If Not (ag.Plan Is Nothing) Then
+                Me._CDSEnviar(enCDS.ModPlanificaciones, ag.Plan.Idplan, False)
+            Else
+                Me._CDSEnviar(enCDS.ModPlanificaciones, -1, False)
+            End If
 
             ' Edits can add log entries for both the plan and its entries, so both log areas are
             ' refreshed.
@@ -966,6 +974,12 @@ Public Class ctrlPlugInMiTesoreriaPlanificaciones
                     strMsgError = Environment.NewLine & Environment.NewLine & threadEliminar.MsjError
 
                     AyudaPantalla.MostrarMensajeModal(Me, SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtEliminarPlanificacion), SoporteDeIdiomas.TomarTextoConArgs(enIdiomaConstantesTextosEnum.txtMsgBoxMsg0SeProdujoUnErrorEliminandoElPlan, plan.ConceptoPlan, strMsgError), frmMsgBox.enMsgBoxTipo.Informacion, frmMsgBox.enMsgBoxBotones.BotonAceptar, "", "", "")
+                    If Not (frm Is Nothing) Then
+                        Try
+                            frm.Dispose()
+                            frm = Nothing
+                        Catch : End Try
+                    End If
                     Exit Sub
                 End If
 
@@ -1109,13 +1123,13 @@ Public Class ctrlPlugInMiTesoreriaPlanificaciones
                 MyBase.BaseThreadExitoso = True
 
             Catch ex As Exception
-                transaction.Rollback()
+                If Not (transaction Is Nothing) Then transaction.Rollback()
 
                 MyBase.MsjError = DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
                 MyBase.BaseThreadExitoso = False
 
             Finally
-                transaction.Dispose()
+                If Not (transaction Is Nothing) Then transaction.Dispose()
             End Try
 
         End Sub
