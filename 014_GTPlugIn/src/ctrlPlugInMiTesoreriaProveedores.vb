@@ -1056,7 +1056,7 @@ Public Class ctrlPlugInMiTesoreriaProveedores
         ugColumna.Width = 70
         ugColumna.MaxWidth = 70
         ugColumna.MinWidth = 20
-        ugColumna.Hidden = True
+        ugColumna.Hidden = Not _bMostrarEliminadosChecked
         ugBand.Columns.AddRange(New Object() {ugColumna})
 
         CType(udsProveedores, System.ComponentModel.ISupportInitialize).EndInit()
@@ -1125,6 +1125,8 @@ Public Class ctrlPlugInMiTesoreriaProveedores
         CType(_grdProveedores.DataSource, Infragistics.Win.UltraWinDataSource.UltraDataSource).Rows.Clear()
 
         For Each proveedor In colProveedores
+
+            Array.Clear(oDatos, 0, iColumnCount)
 
             ' Blank names, codes, NIFs and accounts are shown as "-".
             If proveedor.NombreProveedor.Trim.Length = 0 Then
