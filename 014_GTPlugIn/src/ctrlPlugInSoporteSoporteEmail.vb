@@ -470,7 +470,9 @@ Public Class ctrlPlugInSoporteSoporteEmail
                 Me.LlevarArchivoAdjunto(OpenFileDialog.FileName.Trim)
             End If
         Catch ex As Exception
+            AyudaPantalla.MostrarMensajeModal(Me, Me.HeaderName, ex.Message, frmMsgBox.enMsgBoxTipo.Exclamation)
         End Try
+        OpenFileDialog.Dispose()
     End Sub
 #End Region
 
@@ -575,6 +577,7 @@ Public Class ctrlPlugInSoporteSoporteEmail
         thrBaseThread.Start()
         ' presento la pantalla de espera...
         frmEspera.ShowDialog(Me)
+        frmEspera.Dispose()
         'Tuvo exito?
         If objBaseThread.BaseThreadExitoso = True Then
             ' This runs on the UI thread after the dialog has returned. Clear followed by SetText
