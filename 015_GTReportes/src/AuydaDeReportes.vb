@@ -145,6 +145,9 @@ Public Class AuydaDeReportes
         ' actually shown. It uses no extra margin, unlike the names, which get 2 mm.
         iAnchoPaginaTexto = CalcularAnchoTexto(SoporteDeIdiomas.TomarTexto(66402), fuenteTitulo, 0)
 
+        fuenteTitulo.Dispose()
+        fuenteNormal.Dispose()
+
         AgregarReporteGeneral(dsGeneral, strNombreDeReporte, dtFechaDeReporte, bNoRegistrosEncontrados, _
                               strNombreDeEmpresa, imgEmpresaLogo, iAnchoPaginaTexto, iAnchoEncabezadoTabla)
 
@@ -208,6 +211,9 @@ Public Class AuydaDeReportes
         grApunteDeDatos.PageUnit = GraphicsUnit.Millimeter
 
         fAnchoTexto = grApunteDeDatos.MeasureString(strTexto, fuente).Width
+
+        grApunteDeDatos.Dispose()
+        img.Dispose()
 
         ' MeasureString returns fractional millimetres, so any fraction is rounded up before
         ' the margin is added. For example, 23.4 mm with iExtend 2 gives 23 + 3 = 26, while an
