@@ -31,7 +31,7 @@ Public Class PresentacionNumeros
         usuarioConectado = SistemaPreferencias.UsuarioConectado
         strNumero = ObtenerStringParaStringRegional(strTarget)
 
-        If EsDouble(strNumero) Then
+        If EsDouble(strTarget) Then
             dNumeroDouble = Convert.ToDouble(strNumero)
         Else
             dNumeroDouble = 0
