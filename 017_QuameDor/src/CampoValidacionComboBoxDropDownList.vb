@@ -104,6 +104,8 @@ Public Class CampoValidacionComboBoxDropDownList : Inherits CampoValidacionBase
 
       ' SelectedItem is captured before any placeholder text is set, so the placeholder never
       ' becomes part of the original value.
+      Dim itemOriginal As SimpleItem = Nothing
+      If cboTarget IsNot Nothing Then itemOriginal = cboTarget.SelectedItem
       Me.InitializeValidacion(owner, _
                               errProveedor, _
                               enCampoTipo.ComboBoxDropDownList, _
@@ -114,7 +116,7 @@ Public Class CampoValidacionComboBoxDropDownList : Inherits CampoValidacionBase
                               bIsRequired, _
                               -1, _
                               -1, _
-                              cboTarget.SelectedItem)
+                              itemOriginal)
 
       If cboTarget IsNot Nothing Then
          ' strSelectTargetText must not be Nothing when bUseSelectTarget is True, because its
