@@ -28,6 +28,8 @@ Public Class CampoValidacionImageView : Inherits CampoValidacionBase
                                               ByVal bIsRequired As Boolean)
 
       ' The image at construction becomes ValorOriginal.
+      Dim imgOriginal As Image = Nothing
+      If imvTarget IsNot Nothing Then imgOriginal = imvTarget.Image
       Me.InitializeValidacion(owner, _
                               errProveedor, _
                               enCampoTipo.ImageView, _
@@ -38,7 +40,7 @@ Public Class CampoValidacionImageView : Inherits CampoValidacionBase
                               bIsRequired, _
                               -1, _
                               -1, _
-                              imvTarget.Image)
+                              imgOriginal)
 
       If imvTarget IsNot Nothing Then
          AddHandler imvTarget.KeyDown, AddressOf _InternalKeyDown
