@@ -348,6 +348,24 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
+    ''' Trabajo M7: al convertir un apunte en plan el usuario escribe un signo menos en el numero de
+    ''' apuntes: la pantalla sigue abierta.
+    ''' </summary>
+    <Fact>
+    Public Sub ApunteCrearPlan_NumeroConSignoMenos_SigueAbierta()
+        Dim objEmpresa As EmpresaEntity = Sesion()
+        ApunteAgregar(objEmpresa.Idempresa, enDBApunteTipo.Cobro, SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Banco, True)(0).Identidad, 250)
+
+        Using frm As New ElviLin.frmApunteCrearPlan(SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, Today, Today)(0))
+            Mostrar(frm)
+            Campo(Of Control)(frm, "txtNroApuntes").Text = "-"
+            Application.DoEvents()
+
+            Assert.True(frm.Visible)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Trabajos M9/M10: con logs de apuntes (256), un cobro de un cliente se convierte en plan de dos
     ''' apuntes. El apunte nuevo del plan lleva su log en los apuntes, con su cliente como cliente, y
     ''' el historial del plan no lleva los logs de sus apuntes.
@@ -415,6 +433,60 @@ Public Class ElviLinFormulariosPruebas
             Assert.True(New IO.FileInfo(strCarpeta & "Respaldo.bak").Length > 0)
         Finally
             IO.Directory.Delete(strCarpeta, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' El usuario sobreescribe un archivo de respaldo que ya tiene un conjunto, contesta que si, y el
+    ''' respaldo nuevo falla porque el catalogo no esta: el archivo sigue con su conjunto anterior.
+    ''' </summary>
+    <Fact>
+    Public Sub BBDDRespaldo_SobreescribeYFalla_ConservaElArchivo()
+        Dim strCarpeta As String = IO.Path.Combine(IO.Path.GetTempPath(), "respaldo_" & Guid.NewGuid().ToString("N")) & IO.Path.DirectorySeparatorChar
+        Dim bytAnterior As Byte()
+        Dim tmrPregunta As New Timer With {.Interval = 100}
+        ' El usuario contesta Si a la pregunta de sobreescribir y cierra los demas mensajes.
+        AddHandler tmrPregunta.Tick, Sub()
+                                         For Each frmMsg As ElviLin.frmMsgBox In Application.OpenForms.OfType(Of ElviLin.frmMsgBox)().ToList()
+                                             If Campo(Of Control)(frmMsg, "btnOption2").Visible Then
+                                                 Pulsar(frmMsg, "btnOption1")
+                                             Else
+                                                 frmMsg.Close()
+                                             End If
+                                         Next
+                                     End Sub
+        IO.Directory.CreateDirectory(strCarpeta)
+        Sesion()
+
+        Try
+            Using frm As New ElviLin.frmBBDDRespaldo(False)
+                Mostrar(frm)
+                Campo(Of Control)(frm, "txtDirectorio").Text = strCarpeta
+                Campo(Of Control)(frm, "txtNombre").Text = "Respaldo"
+                Pulsar(frm, "btnAceptar")
+            End Using
+            bytAnterior = IO.File.ReadAllBytes(strCarpeta & "Respaldo.bak")
+
+            Using frm As New ElviLin.frmBBDDRespaldo(False)
+                Mostrar(frm)
+                Campo(Of Control)(frm, "txtDirectorio").Text = strCarpeta
+                Campo(Of Control)(frm, "txtNombre").Text = "Respaldo"
+                Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboSobreescribir"), 0)
+                DalvoLio.SQLExpressAyuda.ExecuteSqlNonQuery("DROP DATABASE IF EXISTS `GestiónTesoreria`", "master")
+                _tmrMensajes.Stop()
+                tmrPregunta.Start()
+                Pulsar(frm, "btnAceptar")
+                tmrPregunta.Stop()
+                _tmrMensajes.Start()
+
+                Assert.NotEqual(ElviLin.enResultadoDePantalla.OK, frm.ResultadoDePantalla)
+            End Using
+
+            Assert.Equal(bytAnterior, IO.File.ReadAllBytes(strCarpeta & "Respaldo.bak"))
+        Finally
+            tmrPregunta.Dispose()
+            IO.Directory.Delete(strCarpeta, True)
+            CatalogoNuevo()
         End Try
     End Sub
 
@@ -584,6 +656,34 @@ Public Class ElviLinFormulariosPruebas
         End Using
         Assert.Contains("Banco Beta", lsBancos)
         Assert.DoesNotContain("Banco", lsBancos)
+    End Sub
+
+    ''' <summary>
+    ''' Trabajo C6: en la lista de entidades de la empresa, con su banco y su caja, el usuario hace
+    ''' doble clic en la caja: se abre la caja para editarla.
+    ''' </summary>
+    <Fact>
+    Public Sub EntidadesDeLaEmpresa_DobleClicEnLaCaja_AbreLaCaja()
+        Dim objEmpresa As EmpresaEntity = Sesion()
+        EntidadAgregar(objEmpresa, enDBEntidadTipo.Caja, "Caja Chica", 0)
+        Dim objAbierta As EntidadEntity = Nothing
+
+        Using frm As New ElviLin.frmEntidadListaDesdeEmpresa(SoporteEmpresas.ObtenerEmpresa(objEmpresa.Idempresa))
+            Mostrar(frm)
+            ' El raton baja y hace doble clic sobre la primera fila de la caja, bajo la cabecera.
+            Dim grdCajas As Control = Campo(Of Control)(frm, "grdCajas")
+            Dim iCabecera As Integer = CInt(grdCajas.GetType().GetMethod("AltoCabecera", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grdCajas, Nothing))
+            Dim e As New MouseEventArgs(MouseButtons.Left, 2, grdCajas.Width \ 2, iCabecera + 4, 0)
+            GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grdCajas, New Object() {e})
+            GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grdCajas, New Object() {e})
+            Application.DoEvents()
+            For Each frmEntidad As ElviLin.frmEntidadAgregarEditarVisualizar In Application.OpenForms.OfType(Of ElviLin.frmEntidadAgregarEditarVisualizar)().ToList()
+                objAbierta = frmEntidad.Entidad
+                frmEntidad.Close()
+            Next
+        End Using
+        Assert.NotNull(objAbierta)
+        Assert.Equal("Caja Chica", objAbierta.NombreEntidad)
     End Sub
 
     ''' <summary>
