@@ -391,6 +391,30 @@ Public Class ElviLinFormulariosPruebas
         Assert.Empty(SoporteChangeLog.ObtenerChangeLogsParaItem(enDBChangeLogArea.Planificacion, objPlan.Idplan))
     End Sub
 
+    ''' <summary>
+    ''' Trabajos M9/M10: con logs de apuntes (256), un cobro sin cliente se convierte en plan de dos
+    ''' apuntes y el usuario le pone un cliente: el log del cambio del cobro lleva el cliente de antes
+    ''' (ninguno) y el nuevo.
+    ''' </summary>
+    <Fact>
+    Public Sub PlanDesdeApunte_ClienteNuevo_ElLogDelApunteLlevaElClienteDeAntes()
+        Dim objEmpresa As EmpresaEntity = Sesion()
+        Dim objCliente As New ClienteEntity With {.CodigoCliente = "C1", .NombreCliente = "Ana Perez", .Nifcliente = "C1X", .CuentaCliente = "430C1", .NotasCliente = String.Empty}
+        SoporteClientes.AgregarCliente(objEmpresa.Idempresa, objCliente, Nothing)
+        AlroVio.SistemaPreferencias.EmpresaSeleccionada.Empresa.ParametrizacionEmpresa = 256
+        ApunteAgregar(objEmpresa.Idempresa, enDBApunteTipo.Cobro, SoporteEntidades.ObtenerEntidades(objEmpresa.Idempresa, enDBEntidadTipo.Banco, True)(0).Identidad, 250)
+        Dim objApunte As ApunteEntity = SoporteApunte.ObtenerApuntes(objEmpresa.Idempresa, Today, Today)(0)
+
+        Using frm As New ElviLin.frmPlanificacionAgregarEditarVisualizar(objApunte, 2, 7, 250)
+            Mostrar(frm)
+            Elegir(Campo(Of MimeNix.GTComboBoxDropDownList)(frm, "cboClienteProveedor"), objCliente.Idcliente)
+            Pulsar(frm, "btnAceptar")
+        End Using
+
+        Assert.Contains(SoporteChangeLog.ObtenerChangeLogsParaItem(enDBChangeLogArea.Apuntes, objApunte.Idapunte).Cast(Of ChangeLogEntity), _
+                        Function(l) l.DetalleChangeLog.Contains("##**12019**## [ ]->[Ana Perez]"))
+    End Sub
+
     ''' <summary>El usuario agrega un cliente con su codigo, nombre y NIF.</summary>
     <Fact>
     Public Sub ClienteAgregar_RellenaYAcepta_QuedaGuardado()
@@ -488,6 +512,30 @@ Public Class ElviLinFormulariosPruebas
             IO.Directory.Delete(strCarpeta, True)
             CatalogoNuevo()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Trabajo C28: con autentificacion TLS guardada, el usuario abre las preferencias del sistema,
+    ''' borra la cuenta y acepta: se rechaza con el error junto a la cuenta.
+    ''' </summary>
+    <Fact>
+    Public Sub PreferenciasDelSistema_TlsSinCuenta_SeRechaza()
+        Sesion()
+        SoporteConfigSistema.EditarConfigSistemaItem(enDBConfigSistema.SMTPServer, "smtp.ejemplo.es")
+        SoporteConfigSistema.EditarConfigSistemaItem(enDBConfigSistema.SMTPPuerto, "25")
+        SoporteConfigSistema.EditarConfigSistemaItem(enDBConfigSistema.SMTPAutentificacion, CInt(ElviLin.enAutentificacion.AutentificacionTls).ToString())
+        SoporteConfigSistema.EditarConfigSistemaItem(enDBConfigSistema.SMTPCuenta, "tesoreria@ejemplo.es")
+        SoporteConfigSistema.EditarConfigSistemaItem(enDBConfigSistema.SMTPContrasena, "clave")
+
+        Using frm As New ElviLin.frmPreferenciasDelSistema()
+            Mostrar(frm)
+            Campo(Of Control)(frm, "txtSMTPCuenta").Text = String.Empty
+            Pulsar(frm, "btnAceptar")
+
+            Assert.True(frm.Visible)
+            Assert.NotEqual(String.Empty, ErrorDelCampo(frm, "txtSMTPCuenta"))
+        End Using
+        Assert.Equal("tesoreria@ejemplo.es", SoporteConfigSistema.ObtenerConfigSistemaItem(enDBConfigSistema.SMTPCuenta))
     End Sub
 
     ''' <summary>
