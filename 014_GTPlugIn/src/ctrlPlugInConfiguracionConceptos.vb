@@ -730,10 +730,12 @@ Public Class ctrlPlugInConfiguracionConceptos
             Me.LlevarTexto()
 
         Catch ex As Exception
-            'No tiene sentido recuperar:
+            Me.IsLoading = False
+            Me.ActualizarHabilitacionYTooltipsParaHerramientas()
+            Call AyudaPantalla.MostrarMensajeModal(Me, Me.HeaderName, TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex), frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.OK, String.Empty, String.Empty, String.Empty)
         Finally
-            ' The cursor is restored even when the reload fails. The exception itself is
-            ' swallowed, so the grid may keep its previous rows.
+            ' The cursor is restored even when the reload fails. The error is shown, and the grid
+            ' may keep its previous rows.
             Me.Cursor = Cursors.Default
         End Try
     End Sub
