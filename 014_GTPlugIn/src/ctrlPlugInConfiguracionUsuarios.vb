@@ -914,10 +914,13 @@ Public Class ctrlPlugInConfiguracionUsuarios
             'Mostrar la columna de EsBorrado
             Me._grdUsuarios.DisplayLayout.Bands(0).Columns(Me.COL_EsBorrado).Hidden = Not Me._bMostrarEliminadosChecked
 
-        Catch
+        Catch ex As Exception
+            Me.IsLoading = False
+            Me.ActualizarHabilitacionYTooltipsParaHerramientas()
+            AyudaPantalla.MostrarMensajeModal(Me, Me.HeaderName, TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex), frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.OK, "", "", "")
         Finally
             ' The cursor is restored in every case, since exceptions in the block are caught and
-            ' dropped.
+            ' shown.
             Me.Cursor = Cursors.Default
         End Try
 
