@@ -1255,7 +1255,8 @@ Partial Public Class ctrlPlugInConfiguracionEntidades
             colorRemanentesNegativos = usuario.ColorParaRemanentesNegativos
 
             Try
-                If _rowUltimoActivo IsNot Nothing Then
+                ' A row dropped by a reload belongs to neither grid and is not reset.
+                If _rowUltimoActivo IsNot Nothing AndAlso (_grdBancos.Rows.Contains(_rowUltimoActivo) Or _grdCajas.Rows.Contains(_rowUltimoActivo)) Then
                     'desactivando la ultima fila activada
                     indexRow = _rowUltimoActivo
                     ' A row that does not belong to the bank grid is treated as a cash box row.
