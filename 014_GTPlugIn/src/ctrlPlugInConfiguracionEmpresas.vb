@@ -1038,7 +1038,8 @@ Public Class ctrlPlugInConfiguracionEmpresas
             ' Any failure, such as a missing user-field column key, is swallowed and leaves
             ' _rowUltimoActivo unchanged.
             Try
-                If Not _rowUltimoActivo Is Nothing Then
+                ' A row dropped by a reload is no longer in the grid and is not reset.
+                If Not _rowUltimoActivo Is Nothing AndAlso _grdEmpresas.Rows.Contains(_rowUltimoActivo) Then
                     row = _rowUltimoActivo
                     row.Cells(COL_Nombre).Appearance.ForeColor = Color.Black
                     row.Cells(COL_NIF).Appearance.ForeColor = Color.Black
