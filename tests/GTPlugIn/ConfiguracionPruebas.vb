@@ -99,6 +99,58 @@ Public Class ConfiguracionPruebas
     End Sub
 
     ''' <summary>
+    ''' Trabajo C1-C4: Alfa tiene el valor "Banca" en el campo de usuario de empresas y Beta, creada
+    ''' despues del campo, no tiene valor: la fila de Beta no muestra el valor de Alfa.
+    ''' </summary>
+    <Fact>
+    Public Sub Empresas_CampoDeUsuarioSinValor_NoMuestraElDeOtraEmpresa()
+        Dim objAlfa As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Alfa", 1)
+        Dim objCampo As New UsuarioCamposEmpresaMasterEntity()
+        objCampo.NombreUsuarioCamposEmpresaMaster = "Sector"
+        objCampo.NotasUsuarioCamposEmpresaMaster = String.Empty
+        objCampo.EsRequeridoUsuarioCamposEmpresaMaster = False
+        SoporteCamposDeUsuarios.AgregarCampoDeUsuarionEmpresa(objCampo)
+        With New EmpresaEntity(objAlfa.Idempresa).GetMultiUsuarioCamposEmpresaMasterEmpresa(False)(0)
+            .ValorEmpresaUsuarioCamposEmpresaMaster = "Banca"
+            .Save()
+        End With
+        PlugInsVentana.EmpresaAgregar("Beta", 1)
+        PlugInsVentana.Sesion(New UsuarioEntity(1), objAlfa)
+
+        Using frm As New PlugInsVentana()
+            frm.Abrir("mnuConfiguracionEmpresas")
+            Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdEmpresas")
+
+            Assert.Equal("Banca", CStr(grid.Rows.Cast(Of UltraGridRow).Single(Function(r) CType(r.Tag, EmpresaEntity).NombreEmpresa = "Alfa").Cells("colCampoDeUsuario1").Value))
+            Assert.NotEqual("Banca", CStr(grid.Rows.Cast(Of UltraGridRow).Single(Function(r) CType(r.Tag, EmpresaEntity).NombreEmpresa = "Beta").Cells("colCampoDeUsuario1").Value))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Trabajo C24: un usuario que administra los grupos pero no puede cambiarlos elige un grupo y
+    ''' pulsa Supr: Eliminar esta deshabilitado y no se abre ninguna pregunta.
+    ''' </summary>
+    <Fact>
+    Public Sub GruposUsuarios_SuprSinPermisoDeCambiar_NoAbreLaPregunta()
+        Dim objUsuario As UsuarioEntity = UsuarioAgregar("ADM", enDBUsuarioPermiso.ConfiguracionGruposUsuariosLectura, enDBUsuarioPermiso.AppGrupoDeUsuarios_Admin)
+        PlugInsVentana.Sesion(objUsuario, PlugInsVentana.EmpresaAgregar("Alfa", objUsuario.Idusuario))
+
+        Using frm As New PlugInsVentana()
+            frm.Abrir("mnuConfiguracionGruposUsuarios")
+            ' Grupos es su primer menu: el programa le da el foco tras el login (frmAplicacion).
+            frm.Administrador.FocusActualMenu()
+            Dim grid As UltraGrid = frm.Buscar(Of UltraGrid)("grdGruposUsuarios")
+            grid.ActiveRow = grid.Rows(0)
+            GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, New Object() {New KeyEventArgs(Keys.Delete)})
+            Application.DoEvents()
+
+            Dim lsPreguntas As List(Of ElviLin.frmMsgBox) = Application.OpenForms.OfType(Of ElviLin.frmMsgBox)().ToList()
+            lsPreguntas.ForEach(Sub(f) f.Close())
+            Assert.Empty(lsPreguntas)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Trabajo C10: en Entidades el usuario elige un banco (sin apuntes, con otro banco activo), pulsa
     ''' Eliminar y contesta Si: el banco sale de la lista y del catalogo.
     ''' </summary>
