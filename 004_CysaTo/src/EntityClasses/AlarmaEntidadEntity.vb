@@ -832,7 +832,7 @@ Namespace EntityClasses
 				' Changing the flag from True to False drops the cached entity, forcing a reload
 				' on the next access. Setting True fetches nothing.
 				If _alreadyFetchedAlarma AndAlso Not value Then
-					_alarma = Nothing
+					DesetupSyncAlarma(True, False)
 				End If
 				_alreadyFetchedAlarma = value
 			End Set
@@ -906,7 +906,7 @@ Namespace EntityClasses
 				' Same rule: clearing the flag discards the cached Entidad, and setting it fetches
 				' nothing.
 				If _alreadyFetchedEntidad AndAlso Not value Then
-					_entidad = Nothing
+					DesetupSyncEntidad(True, False)
 				End If
 				_alreadyFetchedEntidad = value
 			End Set
