@@ -1267,7 +1267,7 @@ Namespace EntityClasses
 				' Turning the flag off drops the held reference, so the next read fetches it
 				' again.
 				If _alreadyFetchedAlarmaIcon AndAlso Not value Then
-					_alarmaIcon = Nothing
+					DesetupSyncAlarmaIcon(True, False)
 				End If
 				_alreadyFetchedAlarmaIcon = value
 			End Set
@@ -1328,7 +1328,7 @@ Namespace EntityClasses
 			End Get
 			Set(ByVal value As Boolean)
 				If _alreadyFetchedAlarmaTipo AndAlso Not value Then
-					_alarmaTipo = Nothing
+					DesetupSyncAlarmaTipo(True, False)
 				End If
 				_alreadyFetchedAlarmaTipo = value
 			End Set
@@ -1389,7 +1389,7 @@ Namespace EntityClasses
 			End Get
 			Set(ByVal value As Boolean)
 				If _alreadyFetchedEmpresa AndAlso Not value Then
-					_empresa = Nothing
+					DesetupSyncEmpresa(True, False)
 				End If
 				_alreadyFetchedEmpresa = value
 			End Set
