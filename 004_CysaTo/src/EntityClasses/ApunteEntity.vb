@@ -1865,7 +1865,7 @@ Namespace EntityClasses
 				' queries again. Setting it to True loads nothing; a later read then returns
 				' whatever is cached, possibly Nothing.
 				If _alreadyFetchedApunteEstatus AndAlso Not value Then
-					Me._apunteEstatus = Nothing
+					Me.DesetupSyncApunteEstatus(True, False)
 				End If
 				_alreadyFetchedApunteEstatus = value
 			End Set
@@ -1918,7 +1918,7 @@ Namespace EntityClasses
 			End Get
 			Set
 				If _alreadyFetchedApunteTipo AndAlso Not value Then
-					Me._apunteTipo = Nothing
+					Me.DesetupSyncApunteTipo(True, False)
 				End If
 				_alreadyFetchedApunteTipo = value
 			End Set
@@ -1971,7 +1971,7 @@ Namespace EntityClasses
 			End Get
 			Set
 				If _alreadyFetchedCliente AndAlso Not value Then
-					Me._cliente = Nothing
+					Me.DesetupSyncCliente(True, False)
 				End If
 				_alreadyFetchedCliente = value
 			End Set
@@ -2024,7 +2024,7 @@ Namespace EntityClasses
 			End Get
 			Set
 				If _alreadyFetchedEmpresa AndAlso Not value Then
-					Me._empresa = Nothing
+					Me.DesetupSyncEmpresa(True, False)
 				End If
 				_alreadyFetchedEmpresa = value
 			End Set
@@ -2079,7 +2079,7 @@ Namespace EntityClasses
 			End Get
 			Set
 				If _alreadyFetchedEntidadOrigen AndAlso Not value Then
-					Me._entidadOrigen = Nothing
+					Me.DesetupSyncEntidadOrigen(True, False)
 				End If
 				_alreadyFetchedEntidadOrigen = value
 			End Set
@@ -2132,7 +2132,7 @@ Namespace EntityClasses
 			End Get
 			Set
 				If _alreadyFetchedEntidadDestino AndAlso Not value Then
-					Me._entidadDestino = Nothing
+					Me.DesetupSyncEntidadDestino(True, False)
 				End If
 				_alreadyFetchedEntidadDestino = value
 			End Set
@@ -2185,7 +2185,7 @@ Namespace EntityClasses
 			End Get
 			Set
 				If _alreadyFetchedImportacion AndAlso Not value Then
-					Me._importacion = Nothing
+					Me.DesetupSyncImportacion(True, False)
 				End If
 				_alreadyFetchedImportacion = value
 			End Set
@@ -2238,7 +2238,7 @@ Namespace EntityClasses
 			End Get
 			Set
 				If _alreadyFetchedPlan AndAlso Not value Then
-					Me._plan = Nothing
+					Me.DesetupSyncPlan(True, False)
 				End If
 				_alreadyFetchedPlan = value
 			End Set
@@ -2291,7 +2291,7 @@ Namespace EntityClasses
 			End Get
 			Set
 				If _alreadyFetchedProveedor AndAlso Not value Then
-					Me._proveedor = Nothing
+					Me.DesetupSyncProveedor(True, False)
 				End If
 				_alreadyFetchedProveedor = value
 			End Set
