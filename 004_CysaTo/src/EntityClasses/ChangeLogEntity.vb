@@ -1079,7 +1079,7 @@ Namespace EntityClasses
 				' fetches again. Setting True, or False when it was already False, keeps the
 				' member as it is.
 				If (Me._alreadyFetchedChangeLogAccionTipo AndAlso Not value) Then
-					Me._changeLogAccionTipo = Nothing
+					Me.DesetupSyncChangeLogAccionTipo(True, False)
 				End If
 				Me._alreadyFetchedChangeLogAccionTipo = Value
 			End Set
@@ -1137,7 +1137,7 @@ Namespace EntityClasses
 			End Get
 			Set
 				If (Me._alreadyFetchedChangeLogArea AndAlso Not value) Then
-					Me._changeLogArea = Nothing
+					Me.DesetupSyncChangeLogArea(True, False)
 				End If
 				Me._alreadyFetchedChangeLogArea = Value
 			End Set
@@ -1195,7 +1195,7 @@ Namespace EntityClasses
 			End Get
 			Set
 				If (Me._alreadyFetchedEmpresa AndAlso Not value) Then
-					Me._empresa = Nothing
+					Me.DesetupSyncEmpresa(True, False)
 				End If
 				Me._alreadyFetchedEmpresa = Value
 			End Set
@@ -1253,7 +1253,7 @@ Namespace EntityClasses
 			End Get
 			Set
 				If (Me._alreadyFetchedUsuario AndAlso Not value) Then
-					Me._usuario = Nothing
+					Me.DesetupSyncUsuario(True, False)
 				End If
 				Me._alreadyFetchedUsuario = Value
 			End Set
