@@ -1157,7 +1157,7 @@ Namespace EntityClasses
 				' Turning the flag off drops the reference, so the next read of Empresa goes to
 				' the database.
 				If _alreadyFetchedEmpresa AndAlso Not value Then
-					_empresa = Nothing
+					DesetupSyncEmpresa(True, False)
 				End If
 				_alreadyFetchedEmpresa = value
 			End Set
@@ -1221,7 +1221,7 @@ Namespace EntityClasses
 			Set(ByVal value As Boolean)
 				' Same as for Empresa: turning the flag off drops the reference.
 				If _alreadyFetchedImportacion AndAlso Not value Then
-					_importacion = Nothing
+					DesetupSyncImportacion(True, False)
 				End If
 				_alreadyFetchedImportacion = value
 			End Set
