@@ -805,10 +805,10 @@ Namespace EntityClasses
             End Get
             Set(value As Boolean)
                 ' Turning the flag off drops the cached reference, so the next access reloads it.
-                ' The link is not unsynced and the FK field is not touched. Turning it on loads
+                ' The link is unsynced but the FK field is not touched. Turning it on loads
                 ' nothing.
                 If _alreadyFetchedApunteTipo AndAlso Not value Then
-                    Me._apunteTipo = Nothing
+                    Me.DesetupSyncApunteTipo(True, False)
                 End If
 
                 _alreadyFetchedApunteTipo = value
@@ -868,10 +868,10 @@ Namespace EntityClasses
                 Return _alreadyFetchedConcepto
             End Get
             Set(value As Boolean)
-                ' Same rule as AlreadyFetchedApunteTipo: turning the flag off only drops the
-                ' cached Concepto reference.
+                ' Same rule as AlreadyFetchedApunteTipo: turning the flag off unsyncs and drops
+                ' the cached Concepto reference.
                 If _alreadyFetchedConcepto AndAlso Not value Then
-                    Me._concepto = Nothing
+                    Me.DesetupSyncConcepto(True, False)
                 End If
 
                 _alreadyFetchedConcepto = value
