@@ -963,7 +963,7 @@ Namespace EntityClasses
 				' Resetting the flag drops the loaded group reference, so the next read of
 				' ConceptoGrupo runs the lazy load again.
 				If _alreadyFetchedConceptoGrupo AndAlso Not value Then
-					Me._conceptoGrupo = Nothing
+					Me.DesetupSyncConceptoGrupo(True, False)
 				End If
 				_alreadyFetchedConceptoGrupo = value
 			End Set
