@@ -814,7 +814,7 @@ Namespace EntityClasses
 				' Resetting the flag to False drops the cached company, so the next access loads
 				' it again.
 				If _alreadyFetchedEmpresa AndAlso Not value Then
-					_empresa = Nothing
+					DesetupSyncEmpresa(True, False)
 				End If
 				_alreadyFetchedEmpresa = value
 			End Set
