@@ -719,7 +719,7 @@ Namespace EntityClasses
 				' Setting the flag from True to False drops the loaded company so the next read
 				' refetches it. Setting it to True loads nothing.
 				If _alreadyFetchedEmpresa AndAlso Not value Then
-					_empresa = Nothing
+					DesetupSyncEmpresa(True, False)
 				End If
 				_alreadyFetchedEmpresa = value
 			End Set
