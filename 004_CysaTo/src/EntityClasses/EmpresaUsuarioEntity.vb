@@ -829,7 +829,7 @@ Namespace EntityClasses
 				' Setting the flag from True to False drops the cached instance, so the next read
 				' reloads it. Setting it to True loads nothing.
 				If _alreadyFetchedEmpresa AndAlso Not value Then
-					Me._empresa = Nothing
+					Me.DesetupSyncEmpresa(True, False)
 				End If
 				_alreadyFetchedEmpresa = value
 			End Set
@@ -887,7 +887,7 @@ Namespace EntityClasses
 			Set
 				' Clearing the flag drops the cached Usuario so the next read reloads it.
 				If _alreadyFetchedUsuario AndAlso Not value Then
-					Me._usuario = Nothing
+					Me.DesetupSyncUsuario(True, False)
 				End If
 				_alreadyFetchedUsuario = value
 			End Set
