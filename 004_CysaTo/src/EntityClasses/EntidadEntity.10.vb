@@ -809,11 +809,11 @@ Namespace EntityClasses
                 Return _alreadyFetchedEmpresa
             End Get
             Set(ByVal value As Boolean)
-                ' Unlike the collections, the single related entity is dropped by reference, not
-                ' cleared, so a caller that already holds the EmpresaEntity keeps an intact
-                ' object.
+                ' Unlike the collections, the single related entity is unsynced and dropped by
+                ' reference, not cleared, so a caller that already holds the EmpresaEntity keeps
+                ' its fields.
                 If _alreadyFetchedEmpresa AndAlso Not value Then
-                    _empresa = Nothing
+                    DesetupSyncEmpresa(True, False)
                 End If
                 _alreadyFetchedEmpresa = value
             End Set
@@ -885,7 +885,7 @@ Namespace EntityClasses
                 ' Same as AlreadyFetchedEmpresa: True to False drops the reference; any other
                 ' change only stores the flag.
                 If _alreadyFetchedEntidadTipo AndAlso Not value Then
-                    _entidadTipo = Nothing
+                    DesetupSyncEntidadTipo(True, False)
                 End If
                 _alreadyFetchedEntidadTipo = value
             End Set
