@@ -800,7 +800,7 @@ Namespace EntityClasses
 				' Turning the flag from true to false drops the loaded Empresa, so the next read
 				' fetches again. Setting it to true loads nothing.
 				If Me._alreadyFetchedEmpresa AndAlso Not value
-					Me._empresa = Nothing
+					Me.DesetupSyncEmpresa(True, False)
 				End If
 				Me._alreadyFetchedEmpresa = Value
 			End Set
@@ -858,7 +858,7 @@ Namespace EntityClasses
 				' Turning the flag from true to false drops the loaded group, so the next read
 				' fetches again. Setting it to true loads nothing.
 				If Me._alreadyFetchedGrupoEmpresa AndAlso Not value
-					Me._grupoEmpresa = Nothing
+					Me.DesetupSyncGrupoEmpresa(True, False)
 				End If
 				Me._alreadyFetchedGrupoEmpresa = Value
 			End Set
