@@ -1018,7 +1018,7 @@ Namespace EntityClasses
 				' lazy-loads. Setting True keeps whatever is cached, even Nothing, and stops
 				' further lazy loads.
 				If Me._alreadyFetchedImportacionCampoTipo AndAlso Not value Then
-					Me._importacionCampoTipo = Nothing
+					Me.DesetupSyncImportacionCampoTipo(True, False)
 				End If
 				Me._alreadyFetchedImportacionCampoTipo = value
 			End Set
@@ -1083,7 +1083,7 @@ Namespace EntityClasses
 				' Switching from True to False clears the cached ImportacionTipo so the next read
 				' reloads it. Setting True leaves the cache as is.
 				If Me._alreadyFetchedImportacionTipo AndAlso Not value Then
-					Me._importacionTipo = Nothing
+					Me.DesetupSyncImportacionTipo(True, False)
 				End If
 				Me._alreadyFetchedImportacionTipo = value
 			End Set
