@@ -2586,7 +2586,7 @@ Namespace EntityClasses
 				' Going from True to False drops the held company, so the next read loads it again
 				' by Idempresa.
 				If _alreadyFetchedEmpresa AndAlso Not value Then
-					_empresa = Nothing
+					DesetupSyncEmpresa(True, False)
 				End If
 				_alreadyFetchedEmpresa = Value
 			End Set
@@ -2651,7 +2651,7 @@ Namespace EntityClasses
 				' Going from True to False drops the held application, so the next read reloads
 				' it.
 				If _alreadyFetchedImportacionAplicacion AndAlso Not value Then
-					_importacionAplicacion = Nothing
+					DesetupSyncImportacionAplicacion(True, False)
 				End If
 				_alreadyFetchedImportacionAplicacion = Value
 			End Set
@@ -2715,7 +2715,7 @@ Namespace EntityClasses
 			Set (Value As Boolean)
 				' Going from True to False drops the held user, so the next read reloads it.
 				If _alreadyFetchedUsuario AndAlso Not value Then
-					_usuario = Nothing
+					DesetupSyncUsuario(True, False)
 				End If
 				_alreadyFetchedUsuario = Value
 			End Set
