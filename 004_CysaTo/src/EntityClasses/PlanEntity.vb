@@ -2828,7 +2828,7 @@ Namespace EntityClasses
 				' Only a change from True to False drops the cached entity. Setting True loads
 				' nothing and leaves the member as it is.
 				If _alreadyFetchedApunteTipo AndAlso Not value Then
-					Me._apunteTipo = Nothing
+					Me.DesetupSyncApunteTipo(True, False)
 				End If
 				_alreadyFetchedApunteTipo = value
 			End Set
@@ -2894,7 +2894,7 @@ Namespace EntityClasses
 			Set(ByVal value As Boolean)
 				' Only True to False drops the cached Cliente. Setting True loads nothing.
 				If _alreadyFetchedCliente AndAlso Not value Then
-					Me._cliente = Nothing
+					Me.DesetupSyncCliente(True, False)
 				End If
 				_alreadyFetchedCliente = value
 			End Set
@@ -2960,7 +2960,7 @@ Namespace EntityClasses
 			Set(ByVal value As Boolean)
 				' Only True to False drops the cached Empresa. Setting True loads nothing.
 				If _alreadyFetchedEmpresa AndAlso Not value Then
-					Me._empresa = Nothing
+					Me.DesetupSyncEmpresa(True, False)
 				End If
 				_alreadyFetchedEmpresa = value
 			End Set
@@ -3026,7 +3026,7 @@ Namespace EntityClasses
 			Set(ByVal value As Boolean)
 				' Only True to False drops the cached EntidadDestino. Setting True loads nothing.
 				If _alreadyFetchedEntidadDestino AndAlso Not value Then
-					Me._entidadDestino = Nothing
+					Me.DesetupSyncEntidadDestino(True, False)
 				End If
 				_alreadyFetchedEntidadDestino = value
 			End Set
@@ -3093,7 +3093,7 @@ Namespace EntityClasses
 				' Only True to False drops the cached PlanFrecuenciaTipo. Setting True loads
 				' nothing.
 				If _alreadyFetchedPlanFrecuenciaTipo AndAlso Not value Then
-					Me._planFrecuenciaTipo = Nothing
+					Me.DesetupSyncPlanFrecuenciaTipo(True, False)
 				End If
 				_alreadyFetchedPlanFrecuenciaTipo = value
 			End Set
@@ -3159,7 +3159,7 @@ Namespace EntityClasses
 			Set(ByVal value As Boolean)
 				' Only True to False drops the cached Proveedor. Setting True loads nothing.
 				If _alreadyFetchedProveedor AndAlso Not value Then
-					Me._proveedor = Nothing
+					Me.DesetupSyncProveedor(True, False)
 				End If
 				_alreadyFetchedProveedor = value
 			End Set
