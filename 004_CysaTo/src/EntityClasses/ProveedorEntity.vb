@@ -3053,10 +3053,10 @@ Namespace EntityClasses
 				Return _alreadyFetchedEmpresa
 			End Get
 			Set(ByVal value As Boolean)
-				' Only the local reference is dropped. Idempresa and the Empresa side stay as they
-				' are, and the next read queries again.
+				' The Empresa side is unsynced and the reference dropped. Idempresa stays as it is,
+				' and the next read queries again.
 				If _alreadyFetchedEmpresa AndAlso Not value Then
-					_empresa = Nothing
+					DesetupSyncEmpresa(True, False)
 				End If
 				_alreadyFetchedEmpresa = value
 			End Set
@@ -3114,9 +3114,9 @@ Namespace EntityClasses
 				Return _alreadyFetchedImportacion
 			End Get
 			Set(ByVal value As Boolean)
-				' Drops the local reference only; IdImpExt is left unchanged.
+				' Unsyncs and drops the reference; IdImpExt is left unchanged.
 				If _alreadyFetchedImportacion AndAlso Not value Then
-					_importacion = Nothing
+					DesetupSyncImportacion(True, False)
 				End If
 				_alreadyFetchedImportacion = value
 			End Set
