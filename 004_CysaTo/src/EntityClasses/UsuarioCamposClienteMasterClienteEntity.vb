@@ -168,7 +168,7 @@ Namespace EntityClasses
                 ' Clearing the flag also drops the cached entity, so the next access reloads from
                 ' the database. Setting it to True keeps the current reference.
                 If _alreadyFetchedCliente AndAlso Not value Then
-                    _cliente = Nothing
+                    DesetupSyncCliente(True, False)
                 End If
                 _alreadyFetchedCliente = value
             End Set
@@ -231,7 +231,7 @@ Namespace EntityClasses
                 ' Resetting the flag discards the cached field definition so the next read
                 ' refetches it.
                 If _alreadyFetchedUsuarioCamposClienteMaster AndAlso Not value Then
-                    _usuarioCamposClienteMaster = Nothing
+                    DesetupSyncUsuarioCamposClienteMaster(True, False)
                 End If
                 _alreadyFetchedUsuarioCamposClienteMaster = value
             End Set
