@@ -834,7 +834,7 @@ Namespace EntityClasses
 				' Only a change from True to False drops the cached company, so the next read
 				' lazily loads it again. Setting True never loads anything.
 				If _alreadyFetchedEmpresa AndAlso Not value Then
-					Me._empresa = Nothing
+					Me.DesetupSyncEmpresa(True, False)
 				End If
 				_alreadyFetchedEmpresa = value
 			End Set
@@ -896,7 +896,7 @@ Namespace EntityClasses
 				' Clearing the flag from True drops the cached entity, so the next read loads it
 				' again. Setting True alone loads nothing.
 				If _alreadyFetchedUsuarioCamposEmpresaMaster AndAlso Not value Then
-					Me._usuarioCamposEmpresaMaster = Nothing
+					Me.DesetupSyncUsuarioCamposEmpresaMaster(True, False)
 				End If
 				_alreadyFetchedUsuarioCamposEmpresaMaster = value
 			End Set
