@@ -886,7 +886,7 @@ Namespace EntityClasses
                 ' Turning the flag from True to False also drops the held entity, so the next
                 ' access reloads it. Setting it to True keeps whatever reference is held.
                 If _alreadyFetchedEntidad AndAlso Not value Then
-                    _entidad = Nothing
+                    DesetupSyncEntidad(True, False)
                 End If
                 _alreadyFetchedEntidad = value
             End Set
@@ -951,7 +951,7 @@ Namespace EntityClasses
                 ' Same rule for UsuarioCamposEntidadBancoMaster: clearing the flag clears the
                 ' reference.
                 If _alreadyFetchedUsuarioCamposEntidadBancoMaster AndAlso Not value Then
-                    _usuarioCamposEntidadBancoMaster = Nothing
+                    DesetupSyncUsuarioCamposEntidadBancoMaster(True, False)
                 End If
                 _alreadyFetchedUsuarioCamposEntidadBancoMaster = value
             End Set
