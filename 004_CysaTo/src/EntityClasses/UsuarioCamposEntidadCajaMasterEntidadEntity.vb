@@ -870,7 +870,7 @@ Namespace EntityClasses
                 ' Turning the flag from True to False also drops the cached entity, so the next
                 ' read must load it again.
                 If _alreadyFetchedEntidad AndAlso Not value Then
-                    _entidad = Nothing
+                    DesetupSyncEntidad(True, False)
                 End If
                 _alreadyFetchedEntidad = value
 			End Set
@@ -934,7 +934,7 @@ Namespace EntityClasses
                 ' Clearing the flag also clears the cached entity, so the next read goes back to
                 ' the database.
                 If _alreadyFetchedUsuarioCamposEntidadCajaMaster AndAlso Not value Then
-                    _usuarioCamposEntidadCajaMaster = Nothing
+                    DesetupSyncUsuarioCamposEntidadCajaMaster(True, False)
                 End If
                 _alreadyFetchedUsuarioCamposEntidadCajaMaster = value
 			End Set
