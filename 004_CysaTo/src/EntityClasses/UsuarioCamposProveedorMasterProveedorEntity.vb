@@ -810,7 +810,7 @@ Namespace EntityClasses
 				' fetches again. Switching it to True keeps whatever is linked and stops further
 				' lazy loads.
 				If _alreadyFetchedProveedor AndAlso Not value Then
-					_proveedor = Nothing
+					DesetupSyncProveedor(True, False)
 				End If
 				_alreadyFetchedProveedor = value
 			End Set
@@ -875,7 +875,7 @@ Namespace EntityClasses
 				' Turning the flag off discards the cached entity so that it is reloaded on the
 				' next access.
 				If _alreadyFetchedUsuarioCamposProveedorMaster AndAlso Not value Then
-					_usuarioCamposProveedorMaster = Nothing
+					DesetupSyncUsuarioCamposProveedorMaster(True, False)
 				End If
 				_alreadyFetchedUsuarioCamposProveedorMaster = value
 			End Set
