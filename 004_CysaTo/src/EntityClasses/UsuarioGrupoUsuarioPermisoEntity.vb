@@ -894,7 +894,7 @@ Namespace EntityClasses
 				' Only a change from True to False clears the held entity. Setting True never
 				' fetches, and setting False twice keeps the reference.
 				If _alreadyFetchedUsuarioGrupo AndAlso Not value
-					_usuarioGrupo = Nothing
+					DesetupSyncUsuarioGrupo(True, False)
 				End If
 				_alreadyFetchedUsuarioGrupo = value
 			End Set
@@ -961,7 +961,7 @@ Namespace EntityClasses
 				' Going from True to False drops the held UsuarioPermiso so the next read queries
 				' again. Setting True does not load anything.
 				If _alreadyFetchedUsuarioPermiso AndAlso Not value
-					_usuarioPermiso = Nothing
+					DesetupSyncUsuarioPermiso(True, False)
 				End If
 				_alreadyFetchedUsuarioPermiso = value
 			End Set
