@@ -744,7 +744,7 @@ Namespace EntityClasses
 				' Turning the flag from true to false drops the cached entity, so the next read
 				' fetches it again.
 				If Me._alreadyFetchedUsuario AndAlso Not value Then
-					Me._usuario = Nothing
+					Me.DesetupSyncUsuario(True, False)
 				End If
 				Me._alreadyFetchedUsuario = value
 			End Set
@@ -808,7 +808,7 @@ Namespace EntityClasses
 				' Turning the flag from true to false drops the cached entity, so the next read
 				' fetches it again.
 				If Me._alreadyFetchedUsuarioGrupo AndAlso Not value Then
-					Me._usuarioGrupo = Nothing
+					Me.DesetupSyncUsuarioGrupo(True, False)
 				End If
 				Me._alreadyFetchedUsuarioGrupo = value
 			End Set
