@@ -737,7 +737,7 @@ Namespace EntityClasses
 												CType(Nothing, IPredicateExpression), _
 												CType(Nothing, IRelationCollection), _
 												"Entidad", _
-												SD.LLBLGen.Pro.ORMSupportClasses.RelationType.OneToOne)
+												SD.LLBLGen.Pro.ORMSupportClasses.RelationType.ManyToOne)
 			End Get
 		End Property
 
