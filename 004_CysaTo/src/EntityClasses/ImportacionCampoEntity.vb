@@ -823,7 +823,7 @@ Namespace EntityClasses
 			Get
 				' The (0) index relies on GetRelationsForField adding exactly one relation for
 				' "ImportacionCampoTipo". 25 is the value LLBLGenProEntityTypeValue returns.
-				Return New PrefetchPathElement(New ImportacionCampoTipoCollection(), CType(GetRelationsForField("ImportacionCampoTipo")(0), IEntityRelation), 25, 26, 0, Nothing, Nothing, Nothing, "ImportacionCampoTipo", SD.LLBLGen.Pro.ORMSupportClasses.RelationType.OneToOne)
+				Return New PrefetchPathElement(New ImportacionCampoTipoCollection(), CType(GetRelationsForField("ImportacionCampoTipo")(0), IEntityRelation), 25, 26, 0, Nothing, Nothing, Nothing, "ImportacionCampoTipo", SD.LLBLGen.Pro.ORMSupportClasses.RelationType.ManyToOne)
 			End Get
 		End Property
 
@@ -831,7 +831,7 @@ Namespace EntityClasses
 			Get
 				' The (0) index relies on GetRelationsForField adding exactly one relation for
 				' "ImportacionTipo".
-				Return New PrefetchPathElement(New ImportacionTipoCollection(), CType(GetRelationsForField("ImportacionTipo")(0), IEntityRelation), 25, 27, 0, Nothing, Nothing, Nothing, "ImportacionTipo", SD.LLBLGen.Pro.ORMSupportClasses.RelationType.OneToOne)
+				Return New PrefetchPathElement(New ImportacionTipoCollection(), CType(GetRelationsForField("ImportacionTipo")(0), IEntityRelation), 25, 27, 0, Nothing, Nothing, Nothing, "ImportacionTipo", SD.LLBLGen.Pro.ORMSupportClasses.RelationType.ManyToOne)
 			End Get
 		End Property
 
