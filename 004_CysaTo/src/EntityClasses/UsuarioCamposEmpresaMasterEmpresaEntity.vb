@@ -707,7 +707,7 @@ Namespace EntityClasses
 				' (0) relies on GetRelationsForField knowing the name "Empresa"; an unknown name
 				' gives an empty collection and the index would throw.
 				Return New PrefetchPathElement(New EmpresaCollection(), CType(UsuarioCamposEmpresaMasterEmpresaEntity.GetRelationsForField("Empresa")(0), IEntityRelation), 36, 17, 0, Nothing, Nothing, Nothing, "Empresa",
-						SD.LLBLGen.Pro.ORMSupportClasses.RelationType.OneToOne)
+						SD.LLBLGen.Pro.ORMSupportClasses.RelationType.ManyToOne)
 			End Get
 		end property
 
@@ -717,7 +717,7 @@ Namespace EntityClasses
 				' Index (0) relies on "UsuarioCamposEmpresaMaster" being matched in
 				' GetRelationsForField, which returns an empty collection for any other name.
 				Return New PrefetchPathElement(New UsuarioCamposEmpresaMasterCollection(), CType(UsuarioCamposEmpresaMasterEmpresaEntity.GetRelationsForField("UsuarioCamposEmpresaMaster")(0), IEntityRelation), 36, 35, 0, Nothing, Nothing, Nothing, "UsuarioCamposEmpresaMaster",
-						SD.LLBLGen.Pro.ORMSupportClasses.RelationType.OneToOne)
+						SD.LLBLGen.Pro.ORMSupportClasses.RelationType.ManyToOne)
 			End Get
 		end property
 
