@@ -198,7 +198,8 @@ Public Class GTAccesoCapaDatosSoportePruebas
 
     ''' <summary>
     ''' Job M9: the plan search as frmPlanificacionBuscar sends it by default, the company's date range,
-    ''' with the text "semanal", finds the weekly plan that falls within the range.
+    ''' with the text "semanal", finds the weekly plan that falls within the range; a search by
+    ''' frequency alone finds it when its number of entries reaches the frequency.
     ''' </summary>
     <Fact>
     Public Sub BuscarPlanificaciones_PorTextoEnElRangoDeFechas()
@@ -214,6 +215,15 @@ Public Class GTAccesoCapaDatosSoportePruebas
             {enDBCriterioBusquedaPlanificacion.FechaFinal, New Date(2026, 12, 31)},
             {enDBCriterioBusquedaPlanificacion.Concepto, "semanal"}}
         Assert.Equal(objPlan.Idplan, Assert.Single(SoportePlanificaciones.ObtenerPlanificacionesBusqueda(objEmpresa.Idempresa, dicCriterio, False).Cast(Of PlanEntity)).Idplan)
+
+        ' A frequency with every plan type, and no number of entries, as frmPlanificacionBuscar sends
+        ' it: the plan's 4 entries reach a frequency of 3, not one of 5.
+        dicCriterio = New Dictionary(Of enDBCriterioBusquedaPlanificacion, Object) From {
+            {enDBCriterioBusquedaPlanificacion.FrequencyRange, 3},
+            {enDBCriterioBusquedaPlanificacion.PlanFrecuenciaTipos, New List(Of Integer) From {-1}}}
+        Assert.Single(SoportePlanificaciones.ObtenerPlanificacionesBusqueda(objEmpresa.Idempresa, dicCriterio, False))
+        dicCriterio(enDBCriterioBusquedaPlanificacion.FrequencyRange) = 5
+        Assert.Empty(SoportePlanificaciones.ObtenerPlanificacionesBusqueda(objEmpresa.Idempresa, dicCriterio, False))
     End Sub
 
     ''' <summary>
