@@ -354,7 +354,7 @@ Public Class GTComboBoxDropDownList
 
 #Region " Eventos btnDropDown "
     Private Sub _btnDropDownButtonMouseDown(ByVal sender As MimeNix.GTBoton)
-        If _bEsInitializado Then Call ManejarSwitchDropDown(False)
+        If _bEsInitializado And _bEsEnabled Then Call ManejarSwitchDropDown(False)
     End Sub
 #End Region
 
