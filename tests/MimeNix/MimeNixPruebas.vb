@@ -181,4 +181,26 @@ Public Class MimeNixPruebas
         End Using
     End Sub
 
+    <Fact>
+    Public Sub GTComboBoxDropDownList_AlVaciarseQuedaSinSeleccion()
+        Using frm As Form = NuevoFormulario()
+            Dim combo As New GTComboBoxDropDownList()
+            combo.Location = New Point(10, 10)
+            combo.Width = 250
+            frm.Controls.Add(combo)
+            combo.NroItemsMostrar = 8
+            combo.BeginUpdate()
+            combo.AgregarItem(New SimpleItem(-1, "Banco", 1))
+            combo.AgregarItem(New SimpleItem(-1, "Caja", 2))
+            combo.EndUpdate()
+            frm.Show()
+            combo.SelectedIndex = 1
+
+            ' A form reloads the list: the old selection is gone, not an index into the empty list.
+            combo.Clear()
+            Assert.Equal(-1, combo.SelectedIndex)
+            Assert.Null(combo.SelectedItem)
+        End Using
+    End Sub
+
 End Class
