@@ -230,7 +230,7 @@ Public Class GTComboBoxCheck
     End Sub
 
     Private Sub _btnDropDownButtonMouseDown(ByVal sender As GTBoton)
-        If _bEsInitializado Then ManejarSwitchDropDown(False)
+        If _bEsInitializado And _bEsEnabled Then ManejarSwitchDropDown(False)
     End Sub
 
     Private Sub _clbComboBoxItemsKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)

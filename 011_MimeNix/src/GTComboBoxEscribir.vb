@@ -483,7 +483,7 @@ Public Class GTComboBoxEscribir
     End Sub
 
     Private Sub _btnDropDownButtonMouseDown(ByVal sender As GTBoton)
-        If (_bEsInitializado) Then
+        If (_bEsInitializado And _bEsEnabled) Then
             ManejarSwitchDropDown(False)
         End If
     End Sub
