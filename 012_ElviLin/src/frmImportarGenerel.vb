@@ -625,7 +625,7 @@ Public Class frmImportarGenerel
                 strLines = System.IO.File.ReadAllLines(strFullFileName, System.Text.Encoding.Default)
             Catch ex As Exception
                 strMsgError = vbNewLine + vbNewLine + TelsaTra.DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex)
-                AyudaPantalla.MostrarMensajeModal(Me, Me.Header, SoporteDeIdiomas.TomarTextoConArgs(45602, {SoporteDeIdiomas.TomarTextoConArgs(45602, strFullFileName, strMsgError)}), frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.OK, "")    'el archivo no se ha podido abrir                
+                AyudaPantalla.MostrarMensajeModal(Me, Me.Header, SoporteDeIdiomas.TomarTextoConArgs(45602, strFullFileName, strMsgError), frmMsgBox.enMsgBoxTipo.Error, frmMsgBox.enMsgBoxBotones.OK, "")    'el archivo no se ha podido abrir                
                 Me.btnSeleccionarArchivo.Focus()
                 bResult = False
             End Try
