@@ -1117,7 +1117,7 @@ Public Class ctrlPlugInMiTesoreriaClientes
         gridColCliente.Width = 70
         gridColCliente.MaxWidth = 70
         gridColCliente.MinWidth = 20
-        gridColCliente.Hidden = True
+        gridColCliente.Hidden = Not _bMostrarEliminadosChecked
         grp.Columns.AddRange(New Object() {gridColCliente})
 
         'termino de cargarlo
