@@ -665,12 +665,13 @@ Public Class ctrlPlugInMiTesoreriaProveedores
     End Sub
 
     Private Sub ManejarProveedoresMostrarEliminados()
+        Dim bAnterior As Boolean = _bMostrarEliminadosChecked
         Me.Cursor = Cursors.WaitCursor
 
         Try
             ' The checked state is read from the toolbar button itself, then the grid reloads with
-            ' or without deleted suppliers. Errors are swallowed, but the cursor is always
-            ' restored.
+            ' or without deleted suppliers. On an error the previous state is put back, and the
+            ' cursor is always restored.
             _bMostrarEliminadosChecked = CType(ToolBar.Toolbars(0).Tools(HER_ProveedoresMostrarEliminados), StateButtonTool).Checked
 
             ' Actualizamos el grid
@@ -678,6 +679,10 @@ Public Class ctrlPlugInMiTesoreriaProveedores
             ' Actualizamos la columna
             _grdProveedores.DisplayLayout.Bands(0).Columns(COL_EsBorrado).Hidden = Not _bMostrarEliminadosChecked
         Catch ex As Exception
+            _bMostrarEliminadosChecked = bAnterior
+            CType(ToolBar.Toolbars(0).Tools(HER_ProveedoresMostrarEliminados), StateButtonTool).InitializeChecked(bAnterior)
+            IsLoading = False
+            ActualizarHabilitacionYTooltipsParaHerramientas()
         Finally
             Me.Cursor = Cursors.Default
         End Try
