@@ -814,6 +814,8 @@ Public Class ctrlPlugInMiTesoreriaPlanificaciones
         Catch ex As Exception
             Me._bMostrarEliminadosChecked = bAnterior
             DirectCast(Me.ToolBar.Toolbars(0).Tools(Me.HER_PlanificacionesMostrarEliminados), Infragistics.Win.UltraWinToolbars.StateButtonTool).InitializeChecked(bAnterior)
+            Me.IsLoading = False
+            Me.ActualizarHabilitacionYTooltipsParaHerramientas()
             AyudaPantalla.MostrarMensajeModal(Me, SoporteDeIdiomas.TomarTexto(enIdiomaConstantesTextosEnum.txtMostrarItemsEliminados), DALNENIAAyudaError.ObtenerUltimoInnerExptionMsj(ex), frmMsgBox.enMsgBoxTipo.Informacion, frmMsgBox.enMsgBoxBotones.BotonAceptar, "", "", "")
         Finally
             Me.Cursor = Cursors.Default
