@@ -344,8 +344,8 @@ Partial Public Class ctrlPlugInMiTesoreriaEscritorio
             ' An omitted date defaults to Nothing, which is 1 January of year 1, so Year < 2000
             ' means "no date given". Only then is the date taken from the active row, whose Tag
             ' must be a TesoreriaDia or CType throws.
-            If Not _grdTesoreriaDiaria.ActiveRow Is Nothing And dtActivoItemFecha.Year < 2000 Then
-                dtActivoItemFecha = CType(_grdTesoreriaDiaria.ActiveRow.Tag, TesoreriaDia).Fecha
+            If Not _grdDia.ActiveRow Is Nothing And dtActivoItemFecha.Year < 2000 Then
+                dtActivoItemFecha = CType(_grdDia.ActiveRow.Tag, TesoreriaDia).Fecha
 
             End If
 
