@@ -130,6 +130,29 @@ Public Class MiTesoreriaPruebas
     End Sub
 
     ''' <summary>
+    ''' Trabajo M13: un pago de 30, un incremento de 50 y un decremento de 70, pendientes hoy; cada
+    ''' fila de Notificaciones muestra su propio importe, con el signo del escritorio.
+    ''' </summary>
+    <Fact>
+    Public Sub Notificaciones_IncrementoYDecremento_MuestranSuImporte()
+        Dim objAlfa As EmpresaEntity = PlugInsVentana.EmpresaAgregar("Alfa", 1)
+        Dim objBanco As EntidadEntity = EntidadAgregar(objAlfa, enDBEntidadTipo.Banco, "Banco 1", 0)
+        ApunteAgregar(objAlfa.Idempresa, enDBApunteTipo.Pago, objBanco.Identidad, 30)
+        ApunteAgregar(objAlfa.Idempresa, enDBApunteTipo.IncrementoCajaOBanco, objBanco.Identidad, 50)
+        ApunteAgregar(objAlfa.Idempresa, enDBApunteTipo.DecrementoCajaOBanco, objBanco.Identidad, 70)
+        PlugInsVentana.Sesion(New UsuarioEntity(1), objAlfa)
+
+        Using frm As New PlugInsVentana()
+            frm.Abrir("mnuMiTesoreriaNotificaciones")
+            Dim filas As List(Of UltraGridRow) = frm.Buscar(Of UltraGrid)("grdNotificaciones").Rows.Cast(Of UltraGridRow).ToList()
+            Dim Importe = Function(intTipo As enDBApunteTipo) CStr(filas.Single(Function(r) CType(r.Tag, ApunteEntity).IdapunteTipo = intTipo).Cells("colSaldo").Value)
+
+            Assert.Equal({PresentacionNumeros.GetDoubleAsMoneyString(-30), PresentacionNumeros.GetDoubleAsMoneyString(50), PresentacionNumeros.GetDoubleAsMoneyString(-70)},
+                         {Importe(enDBApunteTipo.Pago), Importe(enDBApunteTipo.IncrementoCajaOBanco), Importe(enDBApunteTipo.DecrementoCajaOBanco)})
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Trabajo M14: con Periodos abierto, el usuario guarda un plan cuyo apunte vence hoy y
     ''' Planificaciones envia ModPlanes; el doble clic en el periodo de hoy abre sus notificaciones.
     ''' </summary>
