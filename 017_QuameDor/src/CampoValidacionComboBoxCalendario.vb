@@ -24,12 +24,12 @@ Public Class CampoValidacionComboBoxCalendario
                     ByVal ctrlTarget As GTComboBoxCalendario, _
                     ByVal iIDIdiomaCampoNombre As Integer)
 
-        ' ctrlTarget must not be Nothing, because its DiaSelecionado is read here, before the
-        ' check below.
+        Dim dtDiaOriginal As Date = Nothing
+        If ctrlTarget Is Nothing = False Then dtDiaOriginal = CalendarioInfo.ObtenerPrimerDelDia(ctrlTarget.DiaSelecionado)
         Me.InitializeValidacion(owner, errProveedor, CampoValidacionBase.enCampoTipo.ComboBoxCalendario, CampoValidacionBase.enValidacionTipo.AllCharaceters, ctrlTarget, _
                                 iIDIdiomaCampoNombre, String.Empty, _
                                 False, -1, -1, _
-                                CalendarioInfo.ObtenerPrimerDelDia(ctrlTarget.DiaSelecionado))
+                                dtDiaOriginal)
 
         If ctrlTarget Is Nothing = False Then
             AddHandler ctrlTarget.KeyDown, AddressOf Me._KeyDownInternal
