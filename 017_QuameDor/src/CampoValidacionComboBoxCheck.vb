@@ -35,6 +35,8 @@ Public Class CampoValidacionComboBoxCheck : Inherits CampoValidacionBase
 
       ' The list read from CheckedItems here becomes ValorOriginal, which EsCampoCambiar
       ' compares with later.
+      Dim lsCheckedOriginal As List(Of SimpleItemCheckList) = Nothing
+      If cbcTarget IsNot Nothing Then lsCheckedOriginal = cbcTarget.CheckedItems
       Me.InitializeValidacion(owner, _
                               errProveedor, _
                               enCampoTipo.ComboBoxCheck, _
@@ -45,7 +47,7 @@ Public Class CampoValidacionComboBoxCheck : Inherits CampoValidacionBase
                               bIsRequired, _
                               -1, _
                               -1, _
-                              cbcTarget.CheckedItems)
+                              lsCheckedOriginal)
 
       If cbcTarget IsNot Nothing Then
          AddHandler cbcTarget.KeyDown, AddressOf _KeyDownInternal
