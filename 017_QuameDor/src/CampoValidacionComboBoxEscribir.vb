@@ -100,6 +100,8 @@ Public Class CampoValidacionComboBoxEscribir : Inherits CampoValidacionBase
                                               ByVal iMinLength As Int32)
 
       ' The text at construction becomes ValorOriginal.
+      Dim strTextoOriginal As String = Nothing
+      If cbeTarget IsNot Nothing Then strTextoOriginal = cbeTarget.Text
       Me.InitializeValidacion(owner, _
                               errProveedor, _
                               enCampoTipo.ComboBoxEsribir, _
@@ -110,7 +112,7 @@ Public Class CampoValidacionComboBoxEscribir : Inherits CampoValidacionBase
                               bIsRequired, _
                               iMaxLength, _
                               iMinLength, _
-                              cbeTarget.Text)
+                              strTextoOriginal)
 
 
       If cbeTarget IsNot Nothing Then
