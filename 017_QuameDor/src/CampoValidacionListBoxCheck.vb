@@ -33,7 +33,9 @@ Public Class CampoValidacionListBoxCheck
 
         ' The last argument is the starting value. EsCampoCambiar casts ValorOriginal to List(Of
         ' SimpleItemCheckList), so it has to be the checked-items list.
-        InitializeValidacion(owner, errProveedor, enCampoTipo.ListBoxCheck, validacionTipo, clbTarget, iIDIdiomaCampoNombre, String.Empty, bIsRequired, -1, -1, clbTarget.CheckedItems)
+        Dim lsCheckedOriginal As List(Of SimpleItemCheckList) = Nothing
+        If Not clbTarget Is Nothing Then lsCheckedOriginal = clbTarget.CheckedItems
+        InitializeValidacion(owner, errProveedor, enCampoTipo.ListBoxCheck, validacionTipo, clbTarget, iIDIdiomaCampoNombre, String.Empty, bIsRequired, -1, -1, lsCheckedOriginal)
 
         If Not clbTarget Is Nothing Then
 
