@@ -34,7 +34,9 @@ Public Class CampoValidacionTextBox
 
         ' The text at construction becomes the original value that EsCampoCambiar compares
         ' against.
-        InitializeValidacion(owner, errProveedor, enCampoTipo.TextBox, validacionTipo, txtTarget, iIDIdiomaCampoNombre, strCampoNombre, bIsRequired, iMaxLength, iMinLength, txtTarget.Text)
+        Dim strTextoOriginal As String = Nothing
+        If Not txtTarget Is Nothing Then strTextoOriginal = txtTarget.Text
+        InitializeValidacion(owner, errProveedor, enCampoTipo.TextBox, validacionTipo, txtTarget, iIDIdiomaCampoNombre, strCampoNombre, bIsRequired, iMaxLength, iMinLength, strTextoOriginal)
 
         If Not txtTarget Is Nothing Then
 
