@@ -34,7 +34,9 @@ Public Class CampoValidacionTextBoxMultiline
     Private Overloads Sub InitializeValidacion(ByVal owner As ICampoValidacion, ByVal errProveedor As System.Windows.Forms.ErrorProvider, ByVal validacionTipo As enValidacionTipo, ByVal txtTarget As GTTextBoxMultiline, ByVal iIDIdiomaCampoNombre As Integer, ByVal bIsRequired As Boolean, ByVal iMaxLength As Integer, ByVal iMinLength As Integer)
 
         ' The text at construction becomes the original value for EsCampoCambiar.
-        InitializeValidacion(owner, errProveedor, enCampoTipo.TextBoxMultiLine, validacionTipo, txtTarget, iIDIdiomaCampoNombre, String.Empty, bIsRequired, iMaxLength, iMinLength, txtTarget.Text)
+        Dim strTextoOriginal As String = Nothing
+        If Not txtTarget Is Nothing Then strTextoOriginal = txtTarget.Text
+        InitializeValidacion(owner, errProveedor, enCampoTipo.TextBoxMultiLine, validacionTipo, txtTarget, iIDIdiomaCampoNombre, String.Empty, bIsRequired, iMaxLength, iMinLength, strTextoOriginal)
 
         If Not txtTarget Is Nothing Then
 
