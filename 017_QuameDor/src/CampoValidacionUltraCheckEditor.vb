@@ -21,7 +21,9 @@ Public Class CampoValidacionUltraCheckEditor
 
         ' Always AllCharaceters and never required. The Checked state at construction is the
         ' original value.
-        InitializeValidacion(owner, errProveedor, enCampoTipo.UltraCheckEditor, enValidacionTipo.AllCharaceters, uceTarget, iIDIdiomaCampoNombre, String.Empty, False, -1, -1, uceTarget.Checked)
+        Dim bCheckedOriginal As Boolean = False
+        If Not uceTarget Is Nothing Then bCheckedOriginal = uceTarget.Checked
+        InitializeValidacion(owner, errProveedor, enCampoTipo.UltraCheckEditor, enValidacionTipo.AllCharaceters, uceTarget, iIDIdiomaCampoNombre, String.Empty, False, -1, -1, bCheckedOriginal)
 
         ' The error icon goes to the bottom left.
         Me.ErrorIconAlignment = System.Windows.Forms.ErrorIconAlignment.BottomLeft
