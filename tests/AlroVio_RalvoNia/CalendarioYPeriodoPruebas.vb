@@ -11,7 +11,7 @@ Public Class CalendarioYPeriodoPruebas
         Dim dtFecha As New Date(2026, 3, 15, 13, 45, 10)
 
         Assert.Equal(New Date(2026, 3, 15), CalendarioInfo.ObtenerPrimerDelDia(dtFecha))
-        Assert.Equal(New Date(2026, 3, 15, 23, 59, 59, 99), CalendarioInfo.ObtenerUltimoDelDia(dtFecha))
+        Assert.Equal(New Date(2026, 3, 15, 23, 59, 59, 999), CalendarioInfo.ObtenerUltimoDelDia(dtFecha))
         Assert.Equal(New Date(2026, 3, 9), CalendarioInfo.ObtenerPrimerDiaDelSemana(dtFecha))
         Assert.Equal(New Date(2026, 2, 28), CalendarioInfo.ObtenerUltimoDiaDelMes(New Date(2026, 2, 10)))
     End Sub
