@@ -57,6 +57,8 @@ Public Class UsuarioConectadoPruebas
         Assert.Equal("-1.234.567,89", PresentacionNumeros.GetDoubleAsString(-1234567.891))
         Assert.Equal("1234567,89", PresentacionNumeros.GetDoubleAsString(1234567.891, False))
         Assert.Equal(1234.5, PresentacionNumeros.GetStringAsDouble("1.234,5"))
+        ' Dos simbolos decimales no son un numero: vale 0.
+        Assert.Equal(0.0, PresentacionNumeros.GetStringAsDouble("1,2,3"))
         Assert.Equal("1.234,50 EUR", PresentacionNumeros.GetDoubleAsMoneyString(1234.5, ",", 2, ".", 3, "EUR", True))
         Assert.Equal("1'234.5", PresentacionNumeros.GetDoubleAsString(1234.5, ".", 1, "'", 3))
     End Sub
