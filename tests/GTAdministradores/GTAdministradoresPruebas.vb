@@ -120,6 +120,23 @@ Public Class GTAdministradoresPruebas
         Assert.Equal(Date.Today, SoporteEmpresas.ObtenerEmpresa(SistemaPreferencias.EmpresaSeleccionada.Empresa.Idempresa).TiempoUltimoControlPeriodoEmpresa.Date)
     End Sub
 
+    <Fact>
+    Public Sub TiempoAdministrador_AniversarioHoy_LlevaLosPeriodos()
+        Dim lstCDS As New List(Of enCDS)
+        Dim tiempo As New TiempoAdministrador(New Form())
+
+        ' Periods start on today's date; the program ran yesterday, in the same period year.
+        EmpresaSeleccionar(Date.Today.AddYears(-2), Date.Now)
+        AddHandler tiempo.OnCDS, Sub(cds As enCDS, data As Object) lstCDS.Add(cds)
+        tiempo.StartTiempoControl()
+
+        SistemaPreferencias.EmpresaSeleccionada.Empresa.TiempoUltimoControlPeriodoEmpresa = Date.Today.AddDays(-1)
+        GetType(TiempoAdministrador).GetMethod("_Elapsed", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tiempo, New Object() {Nothing, EventArgs.Empty})
+        tiempo.MataMe()
+
+        Assert.Equal(New enCDS() {enCDS.PeriodosLlevados}, lstCDS.ToArray())
+    End Sub
+
     ''' <summary>
     ''' The ribbon as frmAplicacion builds it: the administrator over a toolbars manager holding the
     ''' ribbon's menu tools (its MENURIBBON_* keys).
