@@ -105,4 +105,28 @@ Public Class GTAplicacionUIPruebas
         Assert.Equal("1.1.4", SoporteInfoSistema.ObtenerInfoSistema(enDBInfoSistema.DBVersion))
     End Sub
 
+    <Fact>
+    Public Sub Versionado_CatalogoDeUnaVersionDesconocida_NoSeActualiza()
+        Dim strMsjErr As String = String.Empty
+
+        ' A catalog from a newer install.
+        CatalogoNuevo()
+        SoporteInfoSistema.EditarInfoSistema(enDBInfoSistema.DBVersion, "9.9.9")
+        EmpezarUsuario()
+
+        Dim blnOk As Boolean = True
+        Dim hilo As New Threading.Thread(Sub()
+                                             blnOk = ManejarBBDD.BBDDVerificar(strMsjErr)
+                                             Aplicacion.SplashCerrar()
+                                         End Sub)
+        hilo.IsBackground = True
+        hilo.SetApartmentState(Threading.ApartmentState.STA)
+        hilo.Start()
+
+        ' The start ends with an error instead of waiting for ever.
+        Assert.True(hilo.Join(60000))
+        Assert.False(blnOk)
+        Assert.Equal("9.9.9", SoporteInfoSistema.ObtenerInfoSistema(enDBInfoSistema.DBVersion))
+    End Sub
+
 End Class
