@@ -32,6 +32,7 @@ Public Class SoporteBBDDCrearYActualizar
             stream = assembly.GetManifestResourceStream(strAssemblyName.Name & "." & strName)
             strData = New IO.StreamReader(stream, System.Text.Encoding.UTF8)
             strSqlTmp = strData.ReadToEnd
+            strData.Dispose()
         Catch ex As Exception
             Throw New Exception(ex.Message, ex.InnerException)
         End Try
