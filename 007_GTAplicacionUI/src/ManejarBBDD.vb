@@ -548,7 +548,7 @@ Public Class ManejarBBDD
         Try
             Dim thisExe As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
             Dim strm As System.IO.Stream = thisExe.GetManifestResourceStream(thisExe.GetName().Name & "." & strName)
-            Using reader As New System.IO.StreamReader(strm, System.Text.Encoding.UTF7)
+            Using reader As New System.IO.StreamReader(strm, System.Text.Encoding.UTF8)
                 GetSql = reader.ReadToEnd()
             End Using
         Catch ex As Exception
