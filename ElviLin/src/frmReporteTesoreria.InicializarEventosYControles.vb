@@ -231,8 +231,8 @@ Partial Public Class frmReporteTesoreria
           End If
 
           If bMantenerSeleccionada Then
-            ' The item ID is -1 and the entity ID goes in the tag slot. The entity itself is
-            ' attached to the item.
+            ' No language text (-1), the name is given. The entity ID is the item ID, and the entity
+            ' itself goes in the tag.
             cbcTarget.AgregarItem(New SimpleItemCheckList(-1, sText, aEntidadEntityBanco.Identidad, aArraySeleccionada.Contains(aEntidadEntityBanco.Identidad), aEntidadEntityBanco))
           Else
             cbcTarget.AgregarItem(New SimpleItemCheckList(-1, sText, aEntidadEntityBanco.Identidad, True, aEntidadEntityBanco))
