@@ -271,7 +271,7 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo M2: con factura obligatoria (64) y unica (16384), como en una empresa nueva, y concepto de
+    ''' Con factura obligatoria (64) y unica (16384), como en una empresa nueva, y concepto de
     ''' texto libre (16), el usuario agrega dos incrementos del banco el mismo dia: los dos quedan
     ''' guardados, aunque los dos guardan la factura vacia.
     ''' </summary>
@@ -298,7 +298,7 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo M7: con factura unica (16384), un cobro con factura PP-77 se convierte en plan de tres
+    ''' Con factura unica (16384), un cobro con factura PP-77 se convierte en plan de tres
     ''' apuntes, como lo abre frmApunteCrearPlan: su propia factura no cuenta como repetida.
     ''' </summary>
     <Fact>
@@ -322,7 +322,7 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo M11: el usuario abre un plan de un apunte para editarlo, lo pasa a cuatro apuntes de
+    ''' El usuario abre un plan de un apunte para editarlo, lo pasa a cuatro apuntes de
     ''' 90 y acepta: el plan queda con sus cuatro apuntes de 90.
     ''' </summary>
     <Fact>
@@ -348,7 +348,7 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo M7: al convertir un apunte en plan el usuario escribe un signo menos en el numero de
+    ''' Al convertir un apunte en plan el usuario escribe un signo menos en el numero de
     ''' apuntes: la pantalla sigue abierta.
     ''' </summary>
     <Fact>
@@ -366,7 +366,7 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajos M9/M10: con logs de apuntes (256), un cobro de un cliente se convierte en plan de dos
+    ''' Con logs de apuntes (256), un cobro de un cliente se convierte en plan de dos
     ''' apuntes. El apunte nuevo del plan lleva su log en los apuntes, con su cliente como cliente, y
     ''' el historial del plan no lleva los logs de sus apuntes.
     ''' </summary>
@@ -392,7 +392,7 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajos M9/M10: con logs de apuntes (256), un cobro sin cliente se convierte en plan de dos
+    ''' Con logs de apuntes (256), un cobro sin cliente se convierte en plan de dos
     ''' apuntes y el usuario le pone un cliente: el log del cambio del cobro lleva el cliente de antes
     ''' (ninguno) y el nuevo.
     ''' </summary>
@@ -515,7 +515,7 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo C28: con autentificacion TLS guardada, el usuario abre las preferencias del sistema,
+    ''' Con autentificacion TLS guardada, el usuario abre las preferencias del sistema,
     ''' borra la cuenta y acepta: se rechaza con el error junto a la cuenta.
     ''' </summary>
     <Fact>
@@ -636,7 +636,7 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo C12: el usuario agrega en el grupo Ventas un concepto con el nombre de uno que ya esta
+    ''' El usuario agrega en el grupo Ventas un concepto con el nombre de uno que ya esta
     ''' en el grupo (Cuota): se rechaza con su mensaje junto al nombre y no se guarda.
     ''' </summary>
     <Fact>
@@ -657,7 +657,7 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo C9: el usuario edita el tercer banco y lo pone en la posicion 1: queda primero y los
+    ''' El usuario edita el tercer banco y lo pone en la posicion 1: queda primero y los
     ''' otros siguen en su orden.
     ''' </summary>
     <Fact>
@@ -678,7 +678,7 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo C6: el usuario edita otra empresa que la seleccionada y pulsa su boton de entidades
+    ''' El usuario edita otra empresa que la seleccionada y pulsa su boton de entidades
     ''' (opcion 2): la lista que se abre muestra los bancos de esa empresa.
     ''' </summary>
     <Fact>
@@ -707,7 +707,7 @@ Public Class ElviLinFormulariosPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo C6: en la lista de entidades de la empresa, con su banco y su caja, el usuario hace
+    ''' En la lista de entidades de la empresa, con su banco y su caja, el usuario hace
     ''' doble clic en la caja: se abre la caja para editarla.
     ''' </summary>
     <Fact>

@@ -197,7 +197,7 @@ Public Class GTAccesoCapaDatosSoportePruebas
     End Sub
 
     ''' <summary>
-    ''' Job M9: the plan search as frmPlanificacionBuscar sends it by default, the company's date range,
+    ''' The plan search as frmPlanificacionBuscar sends it by default, the company's date range,
     ''' with the text "semanal", finds the weekly plan that falls within the range; a search by
     ''' frequency alone finds it when its number of entries reaches the frequency.
     ''' </summary>
@@ -227,7 +227,7 @@ Public Class GTAccesoCapaDatosSoportePruebas
     End Sub
 
     ''' <summary>
-    ''' Job M12: deleting a plan as the plans plug-in's worker does removes its pending entries; the
+    ''' Deleting a plan as the plans plug-in's worker does removes its pending entries; the
     ''' applied one stays.
     ''' </summary>
     <Fact>

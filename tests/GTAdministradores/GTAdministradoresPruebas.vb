@@ -154,7 +154,7 @@ Public Class GTAdministradoresPruebas
     End Function
 
     ''' <summary>
-    ''' Job S9: Alfa has two entries due today, Beta one. The user changes from Alfa to Beta and
+    ''' Alfa has two entries due today, Beta one. The user changes from Alfa to Beta and
     ''' frmAplicacion sends ActEmpresa: the ribbon counts Beta's notifications.
     ''' </summary>
     <Fact>
@@ -182,7 +182,7 @@ Public Class GTAdministradoresPruebas
     End Sub
 
     ''' <summary>
-    ''' Job B1: after midnight an entry that was not due yesterday is due today (here one added after
+    ''' After midnight an entry that was not due yesterday is due today (here one added after
     ''' the ribbon last counted). The timer sends DiaNuevo: the ribbon counts it.
     ''' </summary>
     <Fact>

@@ -8,7 +8,7 @@ Imports MitaVo
 Imports Xunit
 
 ''' <summary>
-''' Trabajos X1 y X2: EmpresaExportar escribe una empresa a un archivo .emx y EmpresaImportar la lee y
+''' EmpresaExportar escribe una empresa a un archivo .emx y EmpresaImportar la lee y
 ''' la crea como empresa nueva, sobre el catálogo GestiónTesoreria creado como lo crea el programa.
 ''' </summary>
 <Collection("DALNENIA")>

@@ -70,7 +70,7 @@ Public Class ConfiguracionPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo C1-C4: el usuario entra y pulsa Empresas; la lista muestra las empresas activas y las
+    ''' El usuario entra y pulsa Empresas; la lista muestra las empresas activas y las
     ''' inactivas que el administra (no la inactiva de otro usuario), con la fila activa en la primera.
     ''' </summary>
     <Fact>
@@ -99,7 +99,7 @@ Public Class ConfiguracionPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo C1-C4: Alfa tiene el valor "Banca" en el campo de usuario de empresas y Beta, creada
+    ''' Alfa tiene el valor "Banca" en el campo de usuario de empresas y Beta, creada
     ''' despues del campo, no tiene valor: la fila de Beta no muestra el valor de Alfa.
     ''' </summary>
     <Fact>
@@ -127,7 +127,7 @@ Public Class ConfiguracionPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo C24: un usuario que administra los grupos pero no puede cambiarlos elige un grupo y
+    ''' Un usuario que administra los grupos pero no puede cambiarlos elige un grupo y
     ''' pulsa Supr: Eliminar esta deshabilitado y no se abre ninguna pregunta.
     ''' </summary>
     <Fact>
@@ -151,7 +151,7 @@ Public Class ConfiguracionPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo C10: en Entidades el usuario elige un banco (sin apuntes, con otro banco activo), pulsa
+    ''' En Entidades el usuario elige un banco (sin apuntes, con otro banco activo), pulsa
     ''' Eliminar y contesta Si: el banco sale de la lista y del catalogo.
     ''' </summary>
     <Fact>
@@ -175,7 +175,7 @@ Public Class ConfiguracionPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo C7: con Bancos y cajas abierto, el escritorio agrega un cobro de 50 en Banco 1 (saldo
+    ''' Con Bancos y cajas abierto, el escritorio agrega un cobro de 50 en Banco 1 (saldo
     ''' inicial 100) y avisa como tras cada alta: la fila del banco muestra el saldo de hoy, 150.
     ''' </summary>
     <Fact>
@@ -194,7 +194,7 @@ Public Class ConfiguracionPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo C6: el usuario edita la empresa en Empresas, en su lista de entidades (opcion 2) agrega
+    ''' El usuario edita la empresa en Empresas, en su lista de entidades (opcion 2) agrega
     ''' un banco, que se guarda al momento, y cierra la empresa sin otros cambios: Bancos y cajas
     ''' muestra el banco nuevo.
     ''' </summary>
@@ -218,7 +218,7 @@ Public Class ConfiguracionPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo C16: en Alarmas el usuario elige una alarma, pulsa Eliminar y contesta Si: la alarma
+    ''' En Alarmas el usuario elige una alarma, pulsa Eliminar y contesta Si: la alarma
     ''' sale de la lista y del catalogo.
     ''' </summary>
     <Fact>
@@ -247,7 +247,7 @@ Public Class ConfiguracionPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo C22: en Usuarios el administrador elige a otro usuario, pulsa Eliminar y contesta Si:
+    ''' En Usuarios el administrador elige a otro usuario, pulsa Eliminar y contesta Si:
     ''' el usuario sale de la lista y queda borrado en el catalogo.
     ''' </summary>
     <Fact>

@@ -76,7 +76,7 @@ Public Class EscritorioPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo M4: un usuario cuyo grupo solo puede leer apuntes (LeerApunte) elige un apunte del dia
+    ''' Un usuario cuyo grupo solo puede leer apuntes (LeerApunte) elige un apunte del dia
     ''' y pulsa Intro: el apunte se abre para verlo, no para editarlo.
     ''' </summary>
     <Fact>

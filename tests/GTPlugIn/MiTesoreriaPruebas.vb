@@ -59,7 +59,7 @@ Public Class MiTesoreriaPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo M16: el usuario entra con una empresa seleccionada y pulsa Clientes; la lista muestra
+    ''' El usuario entra con una empresa seleccionada y pulsa Clientes; la lista muestra
     ''' los clientes de esa empresa (y no los de otra), con su nombre y codigo.
     ''' </summary>
     <Fact>
@@ -86,7 +86,7 @@ Public Class MiTesoreriaPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo M13: con Notificaciones abierto, el usuario guarda un plan cuyo apunte vence hoy y
+    ''' Con Notificaciones abierto, el usuario guarda un plan cuyo apunte vence hoy y
     ''' Planificaciones envia ModPlanes: la lista muestra el apunte del plan al momento.
     ''' </summary>
     <Fact>
@@ -109,7 +109,7 @@ Public Class MiTesoreriaPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo M13: un cobro sin cliente y un pago sin proveedor, pendientes hoy; Notificaciones
+    ''' Un cobro sin cliente y un pago sin proveedor, pendientes hoy; Notificaciones
     ''' marca el cobro "Sin cliente" (10044) y el pago "Sin proveedor" (10045).
     ''' </summary>
     <Fact>
@@ -130,7 +130,7 @@ Public Class MiTesoreriaPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo M13: un pago de 30, un incremento de 50 y un decremento de 70, pendientes hoy; cada
+    ''' Un pago de 30, un incremento de 50 y un decremento de 70, pendientes hoy; cada
     ''' fila de Notificaciones muestra su propio importe, con el signo del escritorio.
     ''' </summary>
     <Fact>
@@ -153,7 +153,7 @@ Public Class MiTesoreriaPruebas
     End Sub
 
     ''' <summary>
-    ''' Trabajo M14: con Periodos abierto, el usuario guarda un plan cuyo apunte vence hoy y
+    ''' Con Periodos abierto, el usuario guarda un plan cuyo apunte vence hoy y
     ''' Planificaciones envia ModPlanes; el doble clic en el periodo de hoy abre sus notificaciones.
     ''' </summary>
     <Fact>

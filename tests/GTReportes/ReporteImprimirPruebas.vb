@@ -6,7 +6,7 @@ Imports GTReportes
 Imports Xunit
 
 ''' <summary>
-''' Printing a previewed report (job R11): the preview's print option on the printer stand-in
+''' Printing a previewed report: the preview's print option on the printer stand-in
 ''' (stubs/Impresora, which must be running) writes the job as a PDF file in its folder, IMPRESORA_PDF.
 ''' Needs a display (xvfb-run).
 ''' </summary>

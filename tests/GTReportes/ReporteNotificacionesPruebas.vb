@@ -49,7 +49,7 @@ Public Class ReporteNotificacionesPruebas
     End Sub
 
     ''' <summary>
-    ''' Job R9: the report names a pending entry's status (1) as the entry screens and grids name it,
+    ''' The report names a pending entry's status (1) as the entry screens and grids name it,
     ''' by the status's own text (ApunteEstatus.IDIdiomaApunteEstatus).
     ''' </summary>
     <Fact>
