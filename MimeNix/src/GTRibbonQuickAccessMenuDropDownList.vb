@@ -273,7 +273,7 @@ Public Class GTRibbonQuickAccessMenuDropDownList
         Return iIndexItem
     End Function
     Public Function AgregarItem(ByVal iIDIdiomaNombreItem As Integer, ByVal strNombre As String, ByVal iID As Integer, Optional ByVal tag As Object = Nothing) As Integer
-        Return AgregarItem(iIDIdiomaNombreItem, strNombre, iID, tag)
+        Return AgregarItem(New SimpleItem(iIDIdiomaNombreItem, strNombre, iID, tag))
     End Function
     Public Function InsertarItem(ByVal iIndex As Integer, ByVal item As SimpleItem) As Integer
         Dim iIndexItem As Integer = -1

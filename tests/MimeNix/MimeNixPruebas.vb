@@ -72,6 +72,16 @@ Public Class MimeNixPruebas
 #End Region
 
     <Fact>
+    Public Sub GTRibbonQuickAccessMenuDropDownList_AgregarItemPorNombre_LoAgrega()
+        Using menu As New GTRibbonQuickAccessMenuDropDownList()
+            menu.BeginUpdate()
+            Assert.Equal(0, menu.AgregarItem(-1, "Banco", 1))
+            Assert.Equal(1, menu.AgregarItem(-1, "Caja", 2))
+            menu.EndUpdate()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GTListBoxCheck_DaLosItemsQueElUsuarioMarco()
         Dim itemAvisado As SimpleItemCheckList = Nothing
 
