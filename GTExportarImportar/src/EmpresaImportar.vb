@@ -98,7 +98,7 @@ Public Class EmpresaImportar
             End Try
 
             ser = New XmlSerializer(GetType(EspejoEmpresa))
-            fs = New FileStream(strRutaArchivoYNombre, FileMode.Open)
+            fs = New FileStream(strRutaArchivoYNombre, FileMode.Open, FileAccess.Read)
             settings = New XmlReaderSettings
             ' Under Prohibit, a file that contains a DOCTYPE raises an XmlException, reported with
             ' text 49602. With no resolver, no external resource is fetched while the file is
@@ -417,7 +417,7 @@ Public Class EmpresaImportar
                             ObtenerUltimoInnerExptionMsj(ex)
                 bOk = False
             Finally
-                trans.Dispose()
+                If Not trans Is Nothing Then trans.Dispose()
             End Try
 
         End If
