@@ -748,11 +748,11 @@ Public Class ctrlPlugInConfiguracionEmpresas
                 End If
 
             Catch ex As Exception
-                dbTrans.Rollback()
+                If Not dbTrans Is Nothing Then dbTrans.Rollback()
                 MsjError = ObtenerUltimoInnerExptionMsj(ex)
                 BaseThreadExitoso = False
             Finally
-                dbTrans.Dispose()
+                If Not dbTrans Is Nothing Then dbTrans.Dispose()
             End Try
 
         End Sub
