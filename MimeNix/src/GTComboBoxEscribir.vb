@@ -192,11 +192,11 @@ Public Class GTComboBoxEscribir
             Select Case _actualKeyAccion
                 Case enKeyAccion.ArribaShiftTab
                     ManejarSwitchDropDown(True)
-                    Me.ParentForm.SelectNextControl(Me, True, True, True, True)
+                    Me.ParentForm.SelectNextControl(Me, False, True, True, True)
 
                 Case enKeyAccion.AbajoTab
                     ManejarSwitchDropDown(True)
-                    Me.ParentForm.SelectNextControl(Me, False, True, True, True)
+                    Me.ParentForm.SelectNextControl(Me, True, True, True, True)
 
                 Case enKeyAccion.Arriba, enKeyAccion.CtrlArriba
                     ' While the full list is open it holds focus (see LlevarDimenciones), so these

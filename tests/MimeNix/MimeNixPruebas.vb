@@ -6,8 +6,9 @@ Imports RalvoNia
 Imports Xunit
 
 ''' <summary>
-''' GTListBoxCheck and GTComboBoxCheck report the items the user ticked. The mouse is driven at
-''' the X server (XTest), as a user's clicks. Needs a display (xvfb-run) and libXtst.
+''' GTListBoxCheck and GTComboBoxCheck report the items the user ticked. The mouse and the keys
+''' are driven at the X server (XTest), as a user's clicks and keystrokes. Needs a display
+''' (xvfb-run) and libXtst.
 ''' </summary>
 Public Class MimeNixPruebas
 
@@ -43,6 +44,30 @@ Public Class MimeNixPruebas
         XFlush(display)
         XCloseDisplay(display)
         If bEsperar Then Esperar(300)
+    End Sub
+
+    <DllImport("libX11.so.6")>
+    Private Shared Function XKeysymToKeycode(ByVal display As IntPtr, ByVal lngKeysym As UIntPtr) As Byte
+    End Function
+    <DllImport("libXtst.so.6")>
+    Private Shared Function XTestFakeKeyEvent(ByVal display As IntPtr, ByVal intTecla As UInteger, ByVal intPulsado As Integer, ByVal lngRetraso As UIntPtr) As Integer
+    End Function
+
+    Private Const XK_Tab As UInteger = &HFF09UI
+
+    ''' <summary>
+    ''' A key pressed and released at the X server, as a user's keystroke; it is left to the message
+    ''' loop that is running, which is the loop that lets a form see Tab and the keys its controls
+    ''' take as input.
+    ''' </summary>
+    Private Shared Sub Tecla(ByVal lngKeysym As UInteger)
+        Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
+        Assert.NotEqual(IntPtr.Zero, display)
+        Dim intTecla As Byte = XKeysymToKeycode(display, New UIntPtr(lngKeysym))
+        XTestFakeKeyEvent(display, intTecla, 1, UIntPtr.Zero)
+        XTestFakeKeyEvent(display, intTecla, 0, UIntPtr.Zero)
+        XFlush(display)
+        XCloseDisplay(display)
     End Sub
 
     Private Shared Sub Esperar(ByVal intMs As Integer)
@@ -210,6 +235,34 @@ Public Class MimeNixPruebas
             combo.Clear()
             Assert.Equal(-1, combo.SelectedIndex)
             Assert.Null(combo.SelectedItem)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GTComboBoxEscribir_TabLlevaAlControlSiguiente()
+        Dim intPaso As Integer = 0
+        Dim ctrlConFoco As Control = Nothing
+
+        Using frm As Form = NuevoFormulario()
+            Dim antes As New TextBox() With {.Text = "Antes", .Location = New Point(10, 10), .Width = 100, .TabIndex = 0}
+            Dim combo As New GTComboBoxEscribir() With {.Location = New Point(10, 50), .Width = 250, .TabIndex = 1}
+            Dim despues As New TextBox() With {.Text = "Despues", .Location = New Point(10, 100), .Width = 100, .TabIndex = 2}
+            frm.Controls.AddRange(New Control() {antes, combo, despues})
+
+            ' The user clicks into the combo's text and presses Tab; the key goes through the form's
+            ' own message loop, as in the program.
+            Using tmr As New Timer() With {.Interval = 400}
+                AddHandler tmr.Tick, Sub()
+                                         intPaso += 1
+                                         If intPaso = 1 Then Clic(combo.Controls.OfType(Of GTTextBoxBase)().First(), False)
+                                         If intPaso = 2 Then Tecla(XK_Tab)
+                                         If intPaso = 3 Then ctrlConFoco = frm.ActiveControl : frm.Close()
+                                     End Sub
+                tmr.Start()
+                frm.ShowDialog()
+            End Using
+
+            Assert.Same(despues, ctrlConFoco)
         End Using
     End Sub
 
