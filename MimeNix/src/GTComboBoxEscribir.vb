@@ -514,7 +514,7 @@ Public Class GTComboBoxEscribir
             _bEsActualizado = True
 
             ' The text is read while the open flags still say which list is open. Closing first
-            ' would leave neither list open, and the text would be emptied.
+            ' would leave neither list open, and the text would come from the full list.
             LlevarItemSelecionadaPresentacion()
             ManejarSwitchDropDown(True)
 
@@ -796,6 +796,8 @@ Public Class GTComboBoxEscribir
             _selectedItem = lbComboBoxItems.SelectedItem
         ElseIf (_bEsDroppedDownEscribir) Then
             _selectedItem = lbComboBoxItemsEscribir.SelectedItem
+        Else
+            _selectedItem = lbComboBoxItems.SelectedItem
         End If
 
         If Not (_selectedItem Is Nothing) Then

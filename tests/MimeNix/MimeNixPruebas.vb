@@ -54,6 +54,7 @@ Public Class MimeNixPruebas
     End Function
 
     Private Const XK_Tab As UInteger = &HFF09UI
+    Private Const XK_Down As UInteger = &HFF54UI
 
     ''' <summary>
     ''' A key pressed and released at the X server, as a user's keystroke; it is left to the message
@@ -263,6 +264,37 @@ Public Class MimeNixPruebas
             End Using
 
             Assert.Same(despues, ctrlConFoco)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GTComboBoxEscribir_FlechaConLaListaCerradaMuestraElItem()
+        Dim intPaso As Integer = 0
+
+        Using frm As Form = NuevoFormulario()
+            Dim combo As New GTComboBoxEscribir() With {.Location = New Point(10, 10), .Width = 250}
+            frm.Controls.Add(combo)
+            combo.BeginUpdate()
+            combo.AgregarItem(-1, "Banco", 1)
+            combo.AgregarItem(-1, "Caja", 2)
+            combo.EndUpdate()
+            Dim boton As GTBoton = combo.Controls.OfType(Of GTBoton)().First()
+
+            ' With both lists closed, the drop-down button gets the focus (a click on it would open
+            ' the full list) and the user presses Down; the key goes through the form's own loop.
+            Using tmr As New Timer() With {.Interval = 400}
+                AddHandler tmr.Tick, Sub()
+                                         intPaso += 1
+                                         If intPaso = 1 Then Clic(combo.Controls.OfType(Of GTTextBoxBase)().First(), False)
+                                         If intPaso = 2 Then boton.Focus()
+                                         If intPaso = 3 Then Tecla(XK_Down)
+                                         If intPaso = 4 Then frm.Close()
+                                     End Sub
+                tmr.Start()
+                frm.ShowDialog()
+            End Using
+
+            Assert.Equal("Banco", combo.Text)
         End Using
     End Sub
 
