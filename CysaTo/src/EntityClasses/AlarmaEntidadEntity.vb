@@ -245,19 +245,10 @@ Namespace EntityClasses
 		End Sub
 
 		''' <summary>
-		''' No entity is listed as depending on this one, so the list is always empty.
-		''' </summary>
-		Public Overrides Function GetDependingRelatedEntities() As System.Collections.Generic.List(Of IEntity)
-			Dim toReturn As New System.Collections.Generic.List(Of IEntity)()
-
-			Return toReturn
-		End Function
-
-		''' <summary>
 		''' Lists the loaded related entities that this row holds key values for. The list is empty
 		''' when neither has been loaded.
 		''' </summary>
-		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of IEntity)
+		Public Overrides Function GetDependingRelatedEntities() As System.Collections.Generic.List(Of IEntity)
 			Dim toReturn As New System.Collections.Generic.List(Of IEntity)()
 
 			If Not _alarma Is Nothing Then
@@ -266,6 +257,15 @@ Namespace EntityClasses
 			If Not _entidad Is Nothing Then
 				toReturn.Add(_entidad)
 			End If
+
+			Return toReturn
+		End Function
+
+		''' <summary>
+		''' No entity is listed as depending on this one, so the list is always empty.
+		''' </summary>
+		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of IEntity)
+			Dim toReturn As New System.Collections.Generic.List(Of IEntity)()
 
 			Return toReturn
 		End Function

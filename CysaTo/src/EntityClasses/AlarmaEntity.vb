@@ -385,17 +385,9 @@ Namespace EntityClasses
 		End Sub
 
 
-		''' <summary> Gets a list of all entities referenced as 'dependent' ('child side'). Dependent entities can thus not be saved unless their depending entities are saved FIRST</summary>
-		''' <returns>List of all dependent entities.</returns>
-		Public Overrides Function GetDependingRelatedEntities() As System.Collections.Generic.List(Of IEntity)
-			' Always returns an empty list.
-			Dim toReturn As List(Of IEntity) = New List(Of IEntity)()
-			Return toReturn
-		End Function
-
-		''' <summary> Gets a list of all entities referenced as 'depending' ('parent side'). Depending entities thus can not be saved unless the entities they depend on are saved first.</summary>
+		''' <summary> Gets a list of all entities referenced as 'depending' ('parent side'), the entities this entity depends on. This entity can thus not be saved unless its depending entities are saved FIRST</summary>
 		''' <returns>List of all depending entities.</returns>
-		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of IEntity)
+		Public Overrides Function GetDependingRelatedEntities() As System.Collections.Generic.List(Of IEntity)
 			Dim toReturn As List(Of IEntity) = New List(Of IEntity)()
 			' Returns icon, type and company, the entities this alarm's FK fields point at,
 			' skipping any that are Nothing.
@@ -408,6 +400,14 @@ Namespace EntityClasses
 			If Not Me._empresa Is Nothing Then
 				toReturn.Add(Me._empresa)
 			End If
+			Return toReturn
+		End Function
+
+		''' <summary> Gets a list of all entities referenced as 'dependent' ('child side'), the entities which depend on this entity. Dependent entities thus can not be saved unless this entity is saved first.</summary>
+		''' <returns>List of all dependent entities.</returns>
+		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of IEntity)
+			' Always returns an empty list.
+			Dim toReturn As List(Of IEntity) = New List(Of IEntity)()
 			return toReturn
 		End Function
 

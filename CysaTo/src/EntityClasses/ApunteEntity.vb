@@ -468,18 +468,9 @@ Namespace EntityClasses
 			End Select
 		End Sub
 
-		''' <summary>Gets a collection of related entities referenced by this entity which depend on this entity (this entity is the PK side of their FK fields).</summary>
-		''' <returns>List with IEntity instance</returns>
-		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-			' This list is empty because every relation of this entity is n:1, with this entity on
-			' the FK side.
-			Dim toReturn As New List(Of IEntity)()
-			Return toReturn
-		End Function
-
 		''' <summary>Gets a collection of related entities referenced by this entity which this entity depends on (this entity is the FK side of their PK fields).</summary>
 		''' <returns>List with IEntity instance</returns>
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
 			' Only related entities currently held are listed. A relation never read or assigned
 			' is left out even when its FK field has a value.
 			Dim toReturn As New List(Of IEntity)()
@@ -510,6 +501,15 @@ Namespace EntityClasses
 			If Not _proveedor Is Nothing Then
 				toReturn.Add(_proveedor)
 			End If
+			Return toReturn
+		End Function
+
+		''' <summary>Gets a collection of related entities referenced by this entity which depend on this entity (this entity is the PK side of their FK fields).</summary>
+		''' <returns>List with IEntity instance</returns>
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			' This list is empty because every relation of this entity is n:1, with this entity on
+			' the FK side.
+			Dim toReturn As New List(Of IEntity)()
 			Return toReturn
 		End Function
 

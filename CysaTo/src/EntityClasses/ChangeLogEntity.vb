@@ -282,16 +282,8 @@ Namespace EntityClasses
 			End Select
 		End Sub
 
-		''' <summary>Gets a collection of related entities referenced by this entity which depend on this entity (this entity is the PK side of their FK fields).</summary>
-		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-			' Always empty: no relation of this entity has another entity holding a foreign key to
-			' it.
-			Dim toReturn As New List(Of IEntity)()
-			Return toReturn
-		End Function
-
 		''' <summary>Gets a collection of related entities referenced by this entity which this entity depends on (this entity is the FK side of their PK fields).</summary>
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
 			' Returns the related entities this record holds foreign keys to; relations never set
 			' are skipped.
 			Dim toReturn As New List(Of IEntity)()
@@ -307,6 +299,14 @@ Namespace EntityClasses
 			If Not _usuario Is Nothing Then
 				toReturn.Add(_usuario)
 			End If
+			Return toReturn
+		End Function
+
+		''' <summary>Gets a collection of related entities referenced by this entity which depend on this entity (this entity is the PK side of their FK fields).</summary>
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			' Always empty: no relation of this entity has another entity holding a foreign key to
+			' it.
+			Dim toReturn As New List(Of IEntity)()
 			Return toReturn
 		End Function
 

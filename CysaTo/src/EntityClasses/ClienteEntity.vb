@@ -1640,15 +1640,8 @@ Namespace EntityClasses
 			End Select
 		End Sub
 
-		''' <summary>Gets a collection of related entities referenced by this entity which depend on this entity. Returns an empty list for this entity.</summary>
-		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-			' This entity reports no entities depending on it.
-			Dim toReturn As New List(Of IEntity)()
-			return toReturn
-		End Function
-
 		''' <summary>Gets a collection of related entities referenced by this entity which this entity depends on.</summary>
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
 			Dim toReturn As New List(Of IEntity)()
 			' Lists the referenced company and import batch only when set, since this entity holds
 			' the FKs to them.
@@ -1659,6 +1652,13 @@ Namespace EntityClasses
 				toReturn.Add(_importacion)
 			End If
 
+			return toReturn
+		End Function
+
+		''' <summary>Gets a collection of related entities referenced by this entity which depend on this entity. Returns an empty list for this entity.</summary>
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			' This entity reports no 1:1 entities depending on it.
+			Dim toReturn As New List(Of IEntity)()
 			return toReturn
 		End Function
 

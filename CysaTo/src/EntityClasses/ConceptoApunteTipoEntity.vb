@@ -250,16 +250,9 @@ Namespace EntityClasses
             End Select
         End Sub
 
-        ''' <summary>Gets a list of all entity objects which depend on this entity.</summary>
-        ''' <returns>List with IEntity objects which depend on this entity, otherwise an empty list.</returns>
-        Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-            Dim toReturn As List(Of IEntity) = New List(Of IEntity)()
-            Return toReturn
-        End Function
-
         ''' <summary>Gets a list of all entity objects this entity depends on (the related entities of its foreign keys).</summary>
         ''' <returns>List with IEntity objects this entity depends on, otherwise an empty list.</returns>
-        Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+        Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
             Dim toReturn As List(Of IEntity) = New List(Of IEntity)()
             ' Reads the fields, not the properties, so only entities already loaded are returned
             ' and no lazy fetch is triggered.
@@ -269,6 +262,13 @@ Namespace EntityClasses
             If Not Me._concepto Is Nothing Then
                 toReturn.Add(Me._concepto)
             End If
+            Return toReturn
+        End Function
+
+        ''' <summary>Gets a list of all entity objects which depend on this entity.</summary>
+        ''' <returns>List with IEntity objects which depend on this entity, otherwise an empty list.</returns>
+        Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+            Dim toReturn As List(Of IEntity) = New List(Of IEntity)()
             Return toReturn
         End Function
 

@@ -250,22 +250,22 @@ Namespace EntityClasses
 			End Select
 		End Sub
 
-		''' <summary>Gets a collection of related entities referenced by this entity which depend on this entity (this entity is the PK side of their FK fields).</summary>
-		''' <returns>Collection with 0 or more IEntity objects, referenced by this entity</returns>
-		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-			Dim toReturn As New List(Of IEntity)()
-			Return toReturn
-		End Function
-
 		''' <summary>Gets a collection of related entities referenced by this entity which this entity depends on (this entity is the FK side of their PK fields).</summary>
 		''' <returns>Collection with 0 or more IEntity objects, referenced by this entity</returns>
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
 			Dim toReturn As New List(Of IEntity)()
 			' The group is the one entity whose primary key this entity's FK points at, and it is
 			' listed only when loaded.
 			If Not _conceptoGrupo Is Nothing Then
 				toReturn.Add(_conceptoGrupo)
 			End If
+			Return toReturn
+		End Function
+
+		''' <summary>Gets a collection of related entities referenced by this entity which depend on this entity (this entity is the PK side of their FK fields).</summary>
+		''' <returns>Collection with 0 or more IEntity objects, referenced by this entity</returns>
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			Dim toReturn As New List(Of IEntity)()
 			Return toReturn
 		End Function
 

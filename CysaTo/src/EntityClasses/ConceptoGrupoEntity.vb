@@ -242,18 +242,18 @@ Namespace EntityClasses
 		End Sub
 
 		Public Overrides Function GetDependingRelatedEntities() As System.Collections.Generic.List(Of IEntity)
-			' This entity reports no related entities of this kind, so the list is always empty.
-			Dim toReturn As New System.Collections.Generic.List(Of IEntity)()
-			Return toReturn
-		End Function
-
-		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of IEntity)
 			Dim toReturn As New System.Collections.Generic.List(Of IEntity)()
 			' Lists the company this entity references through Idempresa. When no company is set,
 			' the list is empty.
 			If Not _empresa Is Nothing Then
 				toReturn.Add(_empresa)
 			End If
+			Return toReturn
+		End Function
+
+		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of IEntity)
+			' This entity reports no related entities of this kind, so the list is always empty.
+			Dim toReturn As New System.Collections.Generic.List(Of IEntity)()
 			Return toReturn
 		End Function
 

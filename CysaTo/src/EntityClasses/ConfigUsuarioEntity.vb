@@ -404,23 +404,23 @@ Namespace EntityClasses
             End Select
         End Sub
 
-        ''' <summary> Gets a list of all entities which depend on this entity and are related with a delete dependency.</summary>
-        ''' <returns>List of entities to delete before this entity can be deleted.</returns>
-        Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-            ' Nothing has to be deleted before this entity, so the list is always empty.
-            Dim toReturn As New List(Of IEntity)()
-            Return toReturn
-        End Function
-
         ''' <summary> Gets a list of all entities this entity depends on, which have to be saved before this entity.</summary>
         ''' <returns>List of entities to save before this entity can be saved.</returns>
-        Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+        Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
             Dim toReturn As New List(Of IEntity)()
             ' The user is saved first so the Idusuario value this row refers to exists when this
             ' row is written.
             If Not _usuario Is Nothing Then
                 toReturn.Add(_usuario)
             End If
+            Return toReturn
+        End Function
+
+        ''' <summary> Gets a list of all entities which depend on this entity, which have to be saved after this entity.</summary>
+        ''' <returns>List of entities to save after this entity is saved.</returns>
+        Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+            ' Nothing has to be saved after this entity, so the list is always empty.
+            Dim toReturn As New List(Of IEntity)()
             Return toReturn
         End Function
 

@@ -294,13 +294,6 @@ Namespace EntityClasses
 		''' <summary>Gets a list of all entities this entity instance depends on via m:1 or 1:1 relations.</summary>
 		''' <remarks>Used internally by the Delete() for recursive deletes and by the save routine to save 'required' entities first before the current entity is saved.</remarks>
 		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-			' Always empty: no entity is reported here.
-			Dim toReturn As New List(Of IEntity)()
-			Return toReturn
-		End Function
-		''' <summary>Gets a list of all entities which depend on this entity instance.</summary>
-		''' <remarks>Used internally by the Delete() for recursive deletes and by the save routine to save 'required' entities first before the current entity is saved.</remarks>
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
 			Dim toReturn As New List(Of IEntity)()
 
 			' Only a company that is already loaded is listed; one not yet lazily fetched is not
@@ -309,6 +302,13 @@ Namespace EntityClasses
 				toReturn.Add(Me._empresa)
 			End If
 
+			Return toReturn
+		End Function
+		''' <summary>Gets a list of all entities which depend on this entity instance.</summary>
+		''' <remarks>Used internally by the Delete() for recursive deletes and by the save routine to save the dependent entities after the current entity is saved.</remarks>
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			' Always empty: no entity is reported here.
+			Dim toReturn As New List(Of IEntity)()
 			Return toReturn
 		End Function
 		''' <summary>Gets a list of all entity collections grouped by this entity instance. </summary>

@@ -267,16 +267,6 @@ Namespace EntityClasses
 		''' <summary> Gets a list of all entities this entity depends upon. </summary>
 		''' <returns>A list with the depending related entities</returns>
 		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-			' Always empty. The held Empresa and Usuario are reported by
-			' GetDependentRelatedEntities instead.
-			Dim toReturn As New List(Of IEntity)()
-			Return toReturn
-		End Function
-
-
-		''' <summary> Gets a list of all related entities stored in the member variables. </summary>
-		''' <returns>A list with the dependent related entities</returns>
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
 			Dim toReturn As New List(Of IEntity)()
 			' Only instances actually held are listed. Unloaded relations are not fetched here.
 			If Not Me._empresa Is Nothing Then
@@ -285,6 +275,16 @@ Namespace EntityClasses
 			If Not Me._usuario Is Nothing Then
 				toReturn.Add(Me._usuario)
 			End If
+			Return toReturn
+		End Function
+
+
+		''' <summary> Gets a list of all entities which depend on this entity. </summary>
+		''' <returns>A list with the dependent related entities</returns>
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			' Always empty. The held Empresa and Usuario are reported by
+			' GetDependingRelatedEntities instead.
+			Dim toReturn As New List(Of IEntity)()
 			Return toReturn
 		End Function
 

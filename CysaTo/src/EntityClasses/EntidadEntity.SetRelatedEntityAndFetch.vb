@@ -240,17 +240,8 @@ Namespace EntityClasses
 		End Sub
 
 		''' <summary>Gets a list of all entities where the PK fields of those entities are contained in the FK fields of the current entity. Can be used for recursive delete operations, however these values should be locked before retrieval. </summary>
-		''' <returns>A list of IEntity instances which are depending on this entity and the fields involved in the relation are dirty, otherwise empty list</returns>
+		''' <returns>A list of IEntity instances which this entity depends on, otherwise empty list</returns>
 		Public Overrides Function GetDependingRelatedEntities() As System.Collections.Generic.List(Of SD.LLBLGen.Pro.ORMSupportClasses.IEntity)
-			' Always a new, empty list. Nothing is reported as depending on this entity's foreign
-			' key fields.
-			Dim toReturn As New List(Of IEntity)()
-			Return toReturn
-		End Function
-
-		''' <summary>Gets a list of all entities where the FK fields of this entity are contained in the PK of those entities. Can be used for recursive save operations. </summary>
-		''' <returns>A list of IEntity instances which are dependent of this entity for saving.</returns>
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
 			' Empresa and EntidadTipo hold the primary keys that this entity's foreign keys refer
 			' to. A recursive save must save them first. Unset references are skipped, so the list
 			' holds zero, one or two items.
@@ -263,6 +254,15 @@ Namespace EntityClasses
 			If Not Me._entidadTipo Is Nothing Then
 				toReturn.Add(Me._entidadTipo)
 			End If
+			Return toReturn
+		End Function
+
+		''' <summary>Gets a list of all entities where the FK fields of those entities are contained in the PK of this entity. Can be used for recursive save operations. </summary>
+		''' <returns>A list of IEntity instances which are dependent of this entity for saving.</returns>
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			' Always a new, empty list. No 1:1 entity is reported as depending on this entity's
+			' primary key fields.
+			Dim toReturn As New List(Of IEntity)()
 			Return toReturn
 		End Function
 

@@ -254,17 +254,9 @@ Namespace EntityClasses
 			End Select
 		End Sub
 
-		''' <summary>Gets a collection of related entities referenced by this entity which depend on this entity.</summary>
-		''' <returns>Collection with 0 or more IEntity objects, referenced by this entity</returns>
-		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-			' No entity depends on this one, so the list is always empty.
-			Dim toReturn As New List(Of IEntity)()
-			Return toReturn
-		End Function
-
 		''' <summary>Gets a collection of related entities referenced by this entity which this entity depends on.</summary>
 		''' <returns>Collection with 0 or more IEntity objects, referenced by this entity</returns>
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
 			' Both related entities are ones this entity depends on through its key fields, so
 			' each is listed whenever it is loaded. An unloaded one is left out.
 			Dim toReturn As New List(Of IEntity)()
@@ -274,6 +266,14 @@ Namespace EntityClasses
 			If Not Me._grupoEmpresa Is Nothing Then
 				toReturn.Add(Me._grupoEmpresa)
 			End If
+			Return toReturn
+		End Function
+
+		''' <summary>Gets a collection of related entities referenced by this entity which depend on this entity.</summary>
+		''' <returns>Collection with 0 or more IEntity objects, referenced by this entity</returns>
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			' No entity depends on this one, so the list is always empty.
+			Dim toReturn As New List(Of IEntity)()
 			Return toReturn
 		End Function
 

@@ -273,18 +273,9 @@ Namespace EntityClasses
 			End Select
 		End Sub
 		
-		''' <summary> Retrieves the related entities which depend on this entity.</summary>
-		''' <returns>An empty list.</returns>
-		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-			' Nothing depends on this entity, because it sits only on the foreign-key side of its
-			' relations.
-			Dim toReturn As New List(Of IEntity)()
-			Return toReturn
-		End Function
-
 		''' <summary> Retrieves the related entities of type 'ImportacionCampoTipoEntity' and 'ImportacionTipoEntity' on which this entity depends.</summary>
 		''' <returns>A list with 0, 1 or 2 related entities.</returns>
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
 			' These are the entities this row's foreign keys point to. A relation that is not
 			' loaded is left out, so the list holds 0, 1 or 2 items.
 			Dim toReturn As New List(Of IEntity)()
@@ -294,6 +285,15 @@ Namespace EntityClasses
 			If Not Me._importacionTipo Is Nothing Then
 				toReturn.Add(Me._importacionTipo)
 			End If
+			Return toReturn
+		End Function
+
+		''' <summary> Retrieves the related entities which depend on this entity.</summary>
+		''' <returns>An empty list.</returns>
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			' Nothing depends on this entity, because it sits only on the foreign-key side of its
+			' relations.
+			Dim toReturn As New List(Of IEntity)()
 			Return toReturn
 		End Function
 

@@ -620,14 +620,6 @@ Namespace EntityClasses
 		''' <summary>Gets a list of all entities this Entity references. This method is used by the transaction logic</summary>
 		''' <returns>A list of Entity objects this entity references</returns>
 		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-			' The list is always empty.
-			Dim toReturn As New List(Of IEntity)()
-			Return toReturn
-		End Function
-
-		''' <summary>Gets a list of all entities this Entity is referenced by. This method is used by the transaction logic</summary>
-		''' <returns>A list of Entity objects this entity is referenced by</returns>
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
 			' Only the company, application and user already held in memory are listed. Members
 			' still Nothing are skipped, and nothing is fetched to fill them.
 			Dim toReturn As New List(Of IEntity)()
@@ -641,6 +633,14 @@ Namespace EntityClasses
 				toReturn.Add(Me._usuario)
 			End If
 
+			Return toReturn
+		End Function
+
+		''' <summary>Gets a list of all entities this Entity is referenced by. This method is used by the transaction logic</summary>
+		''' <returns>A list of Entity objects this entity is referenced by</returns>
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			' The list is always empty.
+			Dim toReturn As New List(Of IEntity)()
 			Return toReturn
 		End Function
 

@@ -647,21 +647,9 @@ Namespace EntityClasses
 			' __LLBLGENPRO_USER_CODE_REGION_END
 		End Sub
 
-		''' <summary>Gets a list of all entities contained in the references dictionary as a relation which points to it. This means that every
-		''' entity returned has to be deleted before this entity can be deleted.</summary>
-		Public Overrides Function GetDependingRelatedEntities() As System.Collections.Generic.List(Of SD.LLBLGen.Pro.ORMSupportClasses.IEntity)
-			' The shown code adds nothing, so the list is empty and the Apunte collection is not
-			' included.
-			Dim toReturn As New System.Collections.Generic.List(Of SD.LLBLGen.Pro.ORMSupportClasses.IEntity)()
-			' __LLBLGENPRO_USER_CODE_REGION_START GetDependingRelatedEntities
-			' __LLBLGENPRO_USER_CODE_REGION_END
-
-			Return toReturn
-		End Function
-		
 		''' <summary>Gets a list of all entities referenced as a relation which points to it. This means that this entity has to be deleted BEFORE
 		''' any entity returned has been deleted.</summary>
-		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of SD.LLBLGen.Pro.ORMSupportClasses.IEntity)
+		Public Overrides Function GetDependingRelatedEntities() As System.Collections.Generic.List(Of SD.LLBLGen.Pro.ORMSupportClasses.IEntity)
 			' Lists only related m:1 entities currently held in memory; nothing is fetched here,
 			' and members that are Nothing are skipped. A plan with no related objects loaded
 			' returns an empty list.
@@ -684,6 +672,18 @@ Namespace EntityClasses
 			If Not Me._proveedor Is Nothing Then
 				toReturn.Add(Me._proveedor)
 			End If
+			' __LLBLGENPRO_USER_CODE_REGION_START GetDependingRelatedEntities
+			' __LLBLGENPRO_USER_CODE_REGION_END
+
+			Return toReturn
+		End Function
+		
+		''' <summary>Gets a list of all entities contained in the references dictionary as a relation which points to it. This means that every
+		''' entity returned has to be deleted before this entity can be deleted.</summary>
+		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of SD.LLBLGen.Pro.ORMSupportClasses.IEntity)
+			' The shown code adds nothing, so the list is empty and the Apunte collection is not
+			' included.
+			Dim toReturn As New System.Collections.Generic.List(Of SD.LLBLGen.Pro.ORMSupportClasses.IEntity)()
 
 			Return toReturn
 		End Function

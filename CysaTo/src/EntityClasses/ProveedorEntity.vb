@@ -745,6 +745,12 @@ Namespace EntityClasses
 		''' <returns>List with all entities this entity depends on</returns>
 		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
 			Dim toReturn As List(Of IEntity) = New List(Of IEntity)()
+			If ( Not Me._empresa Is Nothing) Then
+				toReturn.Add(Me._empresa)
+			End If
+			If ( Not Me._importacion Is Nothing) Then
+				toReturn.Add(Me._importacion)
+			End If
 			Return toReturn
 		End Function
 
@@ -753,12 +759,6 @@ Namespace EntityClasses
 		''' <returns>List with all entities which depend on this entity</returns>
 		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
 			Dim toReturn As List(Of IEntity) = New List(Of IEntity)()
-			If ( Not Me._empresa Is Nothing) Then
-				toReturn.Add(Me._empresa)
-			End If
-			If ( Not Me._importacion Is Nothing) Then
-				toReturn.Add(Me._importacion)
-			End If
 			Return toReturn
 		End Function
 

@@ -471,14 +471,8 @@ Namespace EntityClasses
             End Select
         End Sub
 
-        ''' <summary>Gets the list of entities related to this one which depend on this entity (entities with FK fields pointing to this entity).</summary>
-        Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-            Dim toReturn As New List(Of IEntity)()
-            Return toReturn
-        End Function
-
         ''' <summary>Gets the list of entities related to this one which this entity depends on.</summary>
-        Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+        Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
             Dim toReturn As New List(Of IEntity)()
             If _cliente IsNot Nothing Then
                 toReturn.Add(_cliente)
@@ -487,6 +481,12 @@ Namespace EntityClasses
                 toReturn.Add(_usuarioCamposClienteMaster)
             End If
 
+            Return toReturn
+        End Function
+
+        ''' <summary>Gets the list of entities related to this one which depend on this entity (entities with FK fields pointing to this entity).</summary>
+        Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+            Dim toReturn As New List(Of IEntity)()
             Return toReturn
         End Function
 

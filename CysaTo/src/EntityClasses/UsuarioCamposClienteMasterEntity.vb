@@ -263,24 +263,24 @@ Namespace EntityClasses
 			End Select
 		End Sub
 
-		''' <summary>Returns an ArrayList with all the current related entities with role 'depending on this entity' (so all pointers and related entities pointing / mapped on field(s) on this entity. This set is used when for example a save action is performed, to determine which entities have to be saved first prior to this entity (e.g., the related entities in this ArrayList have to be saved first.)</summary>
-		''' <returns>ArrayList with related entity objects.</returns>
-		''' <remarks>Will also return entities which are fetched by lazy loading.</remarks>
-		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-			' Always empty for this entity.
-			Dim toReturn As New List(Of IEntity)()
-			Return toReturn
-		End Function
-
 		''' <summary>Returns an ArrayList with all the current entities this entity has a dependency on, meaning the entities this entity points to, directly or indirectly. This set is used when for example a save action is performed, to determine which entities have to be saved first prior to this entity</summary>
 		''' <returns>ArrayList with entities this entity depends on.</returns>
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+		''' <remarks>Will also return entities which are fetched by lazy loading.</remarks>
+		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
 			Dim toReturn As New List(Of IEntity)()
 			' The company is the only entity that must be saved before this one, since Idempresa
 			' takes its value.
 			If Not Me._empresa Is Nothing Then
 				toReturn.Add(Me._empresa)
 			End If
+			Return toReturn
+		End Function
+
+		''' <summary>Returns an ArrayList with all the current related entities with role 'depending on this entity' (so all pointers and related entities pointing / mapped on field(s) on this entity. This set is used when for example a save action is performed, to determine which entities have to be saved after this entity (e.g., the related entities in this ArrayList have to be saved after it.)</summary>
+		''' <returns>ArrayList with related entity objects.</returns>
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			' Always empty for this entity.
+			Dim toReturn As New List(Of IEntity)()
 			Return toReturn
 		End Function
 

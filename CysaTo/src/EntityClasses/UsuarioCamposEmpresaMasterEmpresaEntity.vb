@@ -231,10 +231,17 @@ Namespace EntityClasses
 			End Select
 		End Sub
 
-		''' <summary>Gets a List with all entities which are depending on this entity due to existing ref. constraints, or 2-WAY ref constraints. The entities in the list will have to be saved first before this entity can be saved.</summary>
-		''' <returns>List with entities which are depending on this entity and which have to be made persistent before this entity can be made persistent</returns>
+		''' <summary>Gets a List with all entities which this entity depends on due to existing ref. constraints, or 2-WAY ref constraints. The entities in the list will have to be saved first before this entity can be saved.</summary>
+		''' <returns>List with entities which this entity depends on and which have to be made persistent before this entity can be made persistent</returns>
 		Public Overrides Function GetDependingRelatedEntities() As System.Collections.Generic.List(Of IEntity)
 			Dim toReturn As List(Of IEntity) = New List(Of IEntity)()
+			' Both FK targets are listed when set, and null members are skipped.
+			If Not Me._empresa Is Nothing Then
+				toReturn.Add(Me._empresa)
+			End If
+			If Not Me._usuarioCamposEmpresaMaster Is Nothing Then
+				toReturn.Add(Me._usuarioCamposEmpresaMaster)
+			End If
 			Return toReturn
 		End Function
 
@@ -242,14 +249,7 @@ Namespace EntityClasses
 		''' <returns>List with entities which depend on this entity and which have to be made persistent after this entity is made persistent</returns>
 		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of IEntity)
 			Dim toReturn As List(Of IEntity) = New List(Of IEntity)()
-			' Both FK targets are listed when set, and null members are skipped.
-			' GetDependingRelatedEntities always returns an empty list.
-			If Not Me._empresa Is Nothing Then
-				toReturn.Add(Me._empresa)
-			End If
-			If Not Me._usuarioCamposEmpresaMaster Is Nothing Then
-				toReturn.Add(Me._usuarioCamposEmpresaMaster)
-			End If
+			' GetDependentRelatedEntities always returns an empty list.
 			Return toReturn
 		End Function
 

@@ -268,21 +268,6 @@ Namespace EntityClasses
         ''' for this entity </summary>
         ''' <returns>a list of related entities which act as dependencies for this entity</returns>
         Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-            ' No dependencies are reported, so the save logic here does not order any related
-            ' entity before this one.
-            Dim toReturn As New List(Of IEntity)
-            Return toReturn
-        End Function
-
-
-        ''' <summary>Gets all related entities which are related to this entity (depedents). Only properties which have already been set are returned: no
-        ''' related entities are fetched.  Dependents are entities which have to be saved after this entity has been saved. It will first save this entity, fetch
-        ''' the property identified by fieldIndex of the entity returned by the property and will save that entity with the value of the PK of this entity. 
-        ''' Examples are:
-        ''' a PK in this entity which value is used in a field in a dependent entity to point to this entity (1:1 relations) and FK
-        ''' fields in this entity which point to the dependents</summary>
-        ''' <returns>a list of related entities which act as dependents for this entity</returns>
-        Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
             ' Lists whichever related references are currently set. Nothing is fetched to build
             ' the list, so an empty list can mean the relations simply were not loaded.
             Dim toReturn As New List(Of IEntity)
@@ -293,6 +278,20 @@ Namespace EntityClasses
                 toReturn.Add(_usuarioCamposEntidadBancoMaster)
             End If
 
+            Return toReturn
+        End Function
+
+
+        ''' <summary>Gets all related entities which are related to this entity (depedents). Only properties which have already been set are returned: no
+        ''' related entities are fetched.  Dependents are entities which have to be saved after this entity has been saved. It will first save this entity, fetch
+        ''' the property identified by fieldIndex of the entity returned by the property and will save that entity with the value of the PK of this entity. 
+        ''' Examples are:
+        ''' a PK in this entity which value is used in a field in a dependent entity to point to this entity (1:1 relations)</summary>
+        ''' <returns>a list of related entities which act as dependents for this entity</returns>
+        Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+            ' No dependents are reported, so the save logic here does not order any related
+            ' entity after this one.
+            Dim toReturn As New List(Of IEntity)
             Return toReturn
         End Function
 

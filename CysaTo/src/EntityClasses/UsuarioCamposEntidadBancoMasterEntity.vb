@@ -258,26 +258,26 @@ Namespace EntityClasses
 			End Select
 		End Sub
 
-		''' <summary>Gets a collection of related entities referenced by this entity which depend on this entity and this entity doesn't stand on its own. (e.g. OrderDetailEntity). The resultset is fetched from the persistent storage
-		''' if not yet fetched.</summary>
-		''' <returns>Entity collection</returns>
-		Public Overrides Function GetDependingRelatedEntities() as List(Of IEntity)
-			' Always empty: no related entity depends on this one.
-			Dim toReturn As New List(Of IEntity)()
-			Return toReturn
-		End Function
-
-		''' <summary>Gets a collection of related entities referenced by this entity which don't depend on this entity (and thus can be seen as dependent entities of this entity). (e.g. this entity is of type OrderDetailEntity, the
+		''' <summary>Gets a collection of related entities referenced by this entity which don't depend on this entity (and thus can be seen as entities this entity depends on). (e.g. this entity is of type OrderDetailEntity, the
 		''' returned collection could contain an OrderEntity). The resultset is fetched from the persistent storage
 		''' if not yet fetched.</summary>
 		''' <returns>Entity collection</returns>
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+		Public Overrides Function GetDependingRelatedEntities() as List(Of IEntity)
 			Dim toReturn As New List(Of IEntity)()
 			' Empresa is the only entity this row depends on, through the Idempresa FK. It is
 			' returned only when it has been loaded or assigned, never fetched here.
 			If Not _empresa Is Nothing Then
 				toReturn.Add(_empresa)
 			End If
+			Return toReturn
+		End Function
+
+		''' <summary>Gets a collection of related entities referenced by this entity which depend on this entity and don't stand on their own. (e.g. OrderDetailEntity). The resultset is fetched from the persistent storage
+		''' if not yet fetched.</summary>
+		''' <returns>Entity collection</returns>
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			' Always empty: no related entity depends 1:1 on this one.
+			Dim toReturn As New List(Of IEntity)()
 			Return toReturn
 		End Function
 

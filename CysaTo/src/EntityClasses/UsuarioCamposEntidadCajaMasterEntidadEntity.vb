@@ -241,18 +241,9 @@ Namespace EntityClasses
 			End Select
 		End Sub
 
-		''' <summary>Gets a collection of related entities referenced by this entity which depend on this entity (this entity is the PK side of their FK fields).</summary>
-		''' <returns>Collection with 0 or more IEntity objects, referenced by this entity</returns>
-		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
-			' Nothing in the relations of this class points back to this entity through a foreign
-			' key, so the list is always empty.
-			Dim toReturn As New List(Of IEntity)()
-			Return toReturn
-		End Function
-
 		''' <summary>Gets a collection of related entities referenced by this entity which this entity depends on (this entity is the FK side of their PK fields).</summary>
 		''' <returns>Collection with 0 or more IEntity objects, referenced by this entity</returns>
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
 			Dim toReturn As New List(Of IEntity)()
 			' Both related entities sit on the primary key side of this row's foreign keys, so
 			' they are listed as entities this one depends on. Only linked ones are included.
@@ -262,6 +253,15 @@ Namespace EntityClasses
 			If Not _usuarioCamposEntidadCajaMaster Is Nothing Then
 				toReturn.Add(_usuarioCamposEntidadCajaMaster)
 			End If
+			Return toReturn
+		End Function
+
+		''' <summary>Gets a collection of related entities referenced by this entity which depend on this entity (this entity is the PK side of their FK fields).</summary>
+		''' <returns>Collection with 0 or more IEntity objects, referenced by this entity</returns>
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			' Nothing in the relations of this class points back to this entity through a foreign
+			' key, so the list is always empty.
+			Dim toReturn As New List(Of IEntity)()
 			Return toReturn
 		End Function
 

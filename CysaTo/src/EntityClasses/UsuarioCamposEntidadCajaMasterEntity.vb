@@ -241,23 +241,23 @@ Namespace EntityClasses
 			End Select
 		End Sub
 		
-		''' <summary>Gets a collection of related entities referenced by this entity which depend (also) on this entity, e.g.: OrderDetailEntity depends on OrderEntity,
-		''' in contrast to CustomerEntity, because the CustomerEntity doesn't depend on Order. This method is for deserialization purposes</summary>
+		''' <summary>Gets a collection of related entities referenced by this entity which this entity depends on, e.g.: CustomerEntity, because the Order 
+		''' depends on customer. This method is for deserialization purposes</summary>
 		''' <returns>A list of all depending related entities, or an empty List if no related entities are available</returns>
 		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
 			Dim toReturn As new List(Of IEntity)()
 			
-			Return toReturn
-		End Function
-		
-		''' <summary>Gets a collection of related entities referenced by this entity which are depending on this entity, e.g.: CustomerEntity, because the Order 
-		''' depends on customer. This method is for deserialization purposes</summary>
-		''' <returns>A list of all depending related entities, or an empty List if no related entities are available</returns>
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
-			Dim toReturn As new List(Of IEntity)()
 			If Not Me._empresa Is Nothing Then
 				toReturn.Add(Me._empresa)
 			End If
+			Return toReturn
+		End Function
+		
+		''' <summary>Gets a collection of related entities referenced by this entity which depend (also) on this entity, e.g.: OrderDetailEntity depends on OrderEntity,
+		''' in contrast to CustomerEntity, because the CustomerEntity doesn't depend on Order. This method is for deserialization purposes</summary>
+		''' <returns>A list of all dependent related entities, or an empty List if no related entities are available</returns>
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			Dim toReturn As new List(Of IEntity)()
 			
 			Return toReturn
 		End Function

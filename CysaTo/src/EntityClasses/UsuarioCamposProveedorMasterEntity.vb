@@ -339,19 +339,19 @@ Namespace EntityClasses
 		''' <returns>Generic list of IEntity implementations which this entity is depending on and has to be saved before this entity.</returns>
 		Public Overrides Function GetDependingRelatedEntities() As List(Of IEntity)
 			Dim toReturn As List(Of IEntity) = New List(Of IEntity)()
-			Return toReturn
-		End Function
-
-		''' <summary> Gets a list of all entities related to this entity through a one-one relation, or many-one relation where the
-		'''			  dependency exists on the other entity, that's to say: this entity depends on the entities in the list returned.</summary>
-		''' <returns>Generic list of IEntity implementations which this entity depends on and have to be saved after this entity.</returns> 
-		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
-			Dim toReturn As List(Of IEntity) = New List(Of IEntity)()
 			' Only a company that is loaded in memory is returned. An FK value without a loaded
 			' company adds nothing.
 			If (Not Me._empresa Is Nothing) Then
 				toReturn.Add(Me._empresa)
 			End If
+			Return toReturn
+		End Function
+
+		''' <summary> Gets a list of all entities related to this entity through a one-one relation, or many-one relation where the
+		'''			  dependency exists on the other entity, that's to say: the entities in the list returned depend on this entity.</summary>
+		''' <returns>Generic list of IEntity implementations which depend on this entity and have to be saved after this entity.</returns> 
+		Public Overrides Function GetDependentRelatedEntities() As List(Of IEntity)
+			Dim toReturn As List(Of IEntity) = New List(Of IEntity)()
 			Return toReturn
 		End Function
 

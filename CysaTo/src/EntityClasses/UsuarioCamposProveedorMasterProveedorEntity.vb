@@ -232,17 +232,9 @@ Namespace EntityClasses
 			End Select
 		End Sub
 		
-		''' <summary>Gets a List with all the entities which depend on the current instance of this entity.</summary>
-		''' <returns></returns>
-		Public Overrides Function GetDependingRelatedEntities() As System.Collections.Generic.List(Of IEntity)
-			' No entity depends on this one, so the list is always empty.
-			Dim toReturn As New List(Of IEntity)()
-			Return toReturn
-		End Function
-
 		''' <summary>Gets a List with all the entities this entity depends on. These entities have to be saved before this instance is saved.</summary>
 		''' <returns></returns>
-		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of IEntity)
+		Public Overrides Function GetDependingRelatedEntities() As System.Collections.Generic.List(Of IEntity)
 			Dim toReturn As New List(Of IEntity)()
 			' Both related entities supply this row's key fields, so each one that is linked must
 			' be saved before this entity.
@@ -252,6 +244,14 @@ Namespace EntityClasses
 			If Not Me._usuarioCamposProveedorMaster Is Nothing Then
 				toReturn.Add(Me._usuarioCamposProveedorMaster)
 			End If
+			Return toReturn
+		End Function
+
+		''' <summary>Gets a List with all the entities which depend on the current instance of this entity.</summary>
+		''' <returns></returns>
+		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of IEntity)
+			' No entity depends on this one, so the list is always empty.
+			Dim toReturn As New List(Of IEntity)()
 			Return toReturn
 		End Function
 

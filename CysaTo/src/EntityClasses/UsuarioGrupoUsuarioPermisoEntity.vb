@@ -244,18 +244,9 @@ Namespace EntityClasses
 			End Select
 		End Sub
 		
-		''' <summary>Gets a list of all entities which depend on this entity which are directly related to this entity</summary>
-		''' <returns>Generic List of dependent related entities</returns>
-		Public Overrides Function GetDependingRelatedEntities() As System.Collections.Generic.List(Of IEntity)
-			Dim toReturn As System.Collections.Generic.List(Of IEntity) = new System.Collections.Generic.List(Of IEntity)()
-			
-			' Nothing depends on this link entity, so the list is always empty.
-			Return toReturn
-		End Function
-		
 		''' <summary>Gets a list of all entities which this entity depends on which are directly related to this entity</summary>
 		''' <returns>Generic List of entities which this entity depends on</returns>
-		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of IEntity)
+		Public Overrides Function GetDependingRelatedEntities() As System.Collections.Generic.List(Of IEntity)
 			Dim toReturn As System.Collections.Generic.List(Of IEntity) = new System.Collections.Generic.List(Of IEntity)()
 				' This entity holds the keys to both sides, so it depends on the group and the
 				' permission. References that are not loaded are left out, which gives a list of
@@ -267,6 +258,15 @@ Namespace EntityClasses
 					toReturn.Add(_usuarioPermiso)
 				End If
 			
+			Return toReturn
+		End Function
+		
+		''' <summary>Gets a list of all entities which depend on this entity which are directly related to this entity</summary>
+		''' <returns>Generic List of dependent related entities</returns>
+		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of IEntity)
+			Dim toReturn As System.Collections.Generic.List(Of IEntity) = new System.Collections.Generic.List(Of IEntity)()
+			
+			' Nothing depends on this link entity, so the list is always empty.
 			Return toReturn
 		End Function
 

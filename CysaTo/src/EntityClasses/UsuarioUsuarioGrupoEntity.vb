@@ -211,16 +211,7 @@ Namespace EntityClasses
 			End Select
 		End Sub
 
-		''' <summary>
-		''' Always empty: no entity is listed here.
-		''' </summary>
 		Public Overrides Function GetDependingRelatedEntities() As System.Collections.Generic.List(Of IEntity)
-			Dim toReturn As New System.Collections.Generic.List(Of IEntity)()
-
-			Return toReturn
-		End Function
-
-		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of IEntity)
 			Dim toReturn As New System.Collections.Generic.List(Of IEntity)()
 			' Only non-null related entities are listed. These are the entities this entity's key
 			' fields point to.
@@ -230,6 +221,15 @@ Namespace EntityClasses
 			If Not Me._usuarioGrupo Is Nothing Then
 				toReturn.Add(Me._usuarioGrupo)
 			End If
+			Return toReturn
+		End Function
+
+		''' <summary>
+		''' Always empty: no entity is listed here.
+		''' </summary>
+		Public Overrides Function GetDependentRelatedEntities() As System.Collections.Generic.List(Of IEntity)
+			Dim toReturn As New System.Collections.Generic.List(Of IEntity)()
+
 			Return toReturn
 		End Function
 
